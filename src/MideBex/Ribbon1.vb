@@ -1,0 +1,31 @@
+Imports Microsoft.Office.Tools.Ribbon
+
+Namespace MideBex
+    ''' <summary>The add-in's ribbon tab: one button for each screen that nothing else opens.</summary>
+    Public Class Ribbon1
+        Inherits RibbonBase
+
+        Friend Tab1 As RibbonTab
+        Friend Group1 As RibbonGroup
+        Friend WithEvents ButtonDZC As RibbonButton
+
+        Public Sub New()
+            MyBase.New(ValleVan.Globals.Factory)
+            Tab1 = Factory.CreateRibbonTab()
+            Group1 = Factory.CreateRibbonGroup()
+            ButtonDZC = Factory.CreateRibbonButton()
+            Tab1.Label = "邮件"
+            Group1.Label = "分发邮件"
+            ButtonDZC.Label = "注册码"
+            ButtonDZC.Name = "ButtonDZC"
+            Group1.Items.Add(ButtonDZC)
+            Tab1.Groups.Add(Group1)
+            Tabs.Add(Tab1)
+        End Sub
+
+        Private Sub ButtonDZC_Click(sender As Object, e As RibbonControlEventArgs) Handles ButtonDZC.Click
+            Dim form As New ValleVan.DZC
+            form.Show()
+        End Sub
+    End Class
+End Namespace
