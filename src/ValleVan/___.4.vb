@@ -132,8 +132,8 @@ Partial Public Class 中分发
                 End If
 
                 If jcy = False Then
-                    cgff = "【dorvonix_未注册】" & cgff
-                    xpl = "【dorvonix】高效办公助手：http://blog.example/ [未注册]" & xpl & vbCrLf & vbCrLf
+                    cgff = "【dorvonix_未注册】"
+                    xpl = "【dorvonix】高效办公助手：http://blog.example/ [未注册]" & vbCrLf & vbCrLf
                 End If
 
                 If Check2.Checked = True Then
@@ -141,7 +141,7 @@ Partial Public Class 中分发
                     If Check4.Checked = True Then
 
                         格式()
-                        ' Cell content is inserted into snx3 before the hbgyb prefix is added
+                        ' Cell content is inserted into snx3 before the xpl prefix is added
                         ' below, so the prefix is never searched for the token.
                         htm0 = Replace(snx3, "+DY【单元格内容】+GS【单元格格式】", dygqx)
 
@@ -155,8 +155,8 @@ Partial Public Class 中分发
                 End If
 
                 If zcm = "" Or zcm = "ftj" Then
-                    snx2 = hbgya & snx2
-                    htm0 = hbgyb & htm0 & vbCrLf & vbCrLf
+                    snx2 = cgff & snx2
+                    htm0 = xpl & htm0 & vbCrLf & vbCrLf
                 End If
 
                 Err.Clear()

@@ -1,0 +1,16 @@
+''' <summary>The mail of the first recipient as it will be sent: the subject ylbt and the body ylzw.</summary>
+Public Class 邮件预览
+    Inherits 小窗口
+    Friend ReadOnly Text1 As TextBox
+    Friend ReadOnly WebBrowser1 As New WebBrowser With {.Name = "WebBrowser1", .Left = 12, .Top = 44}
+
+    Public Sub New()
+        MyBase.New("邮件预览", 640, 480)
+        Text1 = 加行("Text1", "主题：", ValleVan.ylbt, 0)
+        Text1.ReadOnly = True
+        WebBrowser1.Size = New Drawing.Size(616, 424)
+        Controls.Add(WebBrowser1)
+        WebBrowser1.Url = New Uri("about:blank")
+        WebBrowser1.Document.Write(ValleVan.ylzw)
+    End Sub
+End Class
