@@ -396,6 +396,11 @@ Public Class 中收人
         Exit Sub
     End Sub
 
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        ' 取 消: back to the mail screen without handing the list over.
+        Me.Close()
+    End Sub
+
     Private Sub 中收人_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If pdkqng = "NQ" Then
             Module1.分发.Show()

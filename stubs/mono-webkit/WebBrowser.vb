@@ -86,9 +86,15 @@ Namespace Mono.WebKit
         End Function
         Public Sub Home() Implements INavigation.Home
         End Sub
+        ''' <summary>Mono's control reloads on every Refresh: the document stays as it is.</summary>
         Public Sub Reload() Implements INavigation.Reload
+            Dim url = _document.Url
+            RaiseEvent LoadStarted(Me, New LoadStartedEventArgs(url, ""))
+            RaiseEvent LoadCommited(Me, New LoadCommitedEventArgs(url))
+            RaiseEvent LoadFinished(Me, New LoadFinishedEventArgs(url))
         End Sub
         Public Sub Reload([option] As ReloadOption) Implements INavigation.Reload
+            Reload()
         End Sub
         Public Sub [Stop]() Implements INavigation.Stop
         End Sub
@@ -98,10 +104,8 @@ Namespace Mono.WebKit
         End Sub
         ''' <summary>Loads a new, empty document and raises the events Mono's control waits for.</summary>
         Public Sub Go(url As String) Implements INavigation.Go
-            RaiseEvent LoadStarted(Me, New LoadStartedEventArgs(url, ""))
             _document = New Document(url)
-            RaiseEvent LoadCommited(Me, New LoadCommitedEventArgs(url))
-            RaiseEvent LoadFinished(Me, New LoadFinishedEventArgs(url))
+            Reload()
         End Sub
         Public Sub Go(url As String, flags As LoadFlags) Implements INavigation.Go
             Go(url)
