@@ -40,3 +40,42 @@ Public Module Mail
         Return Sink.Messages.Select(AddressOf SmtpSink.Decode).ToList()
     End Function
 End Module
+
+Public Module Recipients
+    Public ReadOnly Sheet As String() = {"邮箱,称呼,性别,金额", "zhang@example.test,张三,先生,100", "li@example.test,李四,女士,200", "wang@example.test,王五,先生,300"}
+
+    ''' <summary>Opens 收件人信息 from the mail screen (Button4) with an empty list.</summary>
+    Public Function OpenRecipients(screen As Form) As Form
+        Click(screen, "Button4")
+        Dim list = OpenForm("中收人")
+        Dim rows = CType(Find(list, "ListView1"), ListView)
+        If rows.Items.Count > 0 Then
+            If rows.CheckedItems.Count < rows.Items.Count Then Click(list, "全选")
+            If rows.CheckedItems.Count < rows.Items.Count Then Click(list, "全选")
+            Click(list, "Command4")
+        End If
+        Return list
+    End Function
+
+    ''' <summary>从Excel单元格导入 with the range given, in the open 收件人信息.</summary>
+    Public Sub ImportRange(list As Form, dialogs As Dialogs, address As String)
+        dialogs.Prompts.Enqueue(address)
+        Click(list, "Command6")
+    End Sub
+
+    ''' <summary>Picks the content range through Text4, as a person does.</summary>
+    Public Sub PickContent(screen As Form, dialogs As Dialogs, address As String)
+        dialogs.Prompts.Enqueue(address)
+        Click(screen, "Text4")
+    End Sub
+
+    ''' <summary>The mail screen with the sheet's three recipients imported and handed back (确定).</summary>
+    Public Function ScreenWithRecipients(dialogs As Dialogs) As Form
+        Dim screen = OpenMailScreen(Sheet)
+        SetSender(screen, "me@example.test")
+        Dim list = OpenRecipients(screen)
+        ImportRange(list, dialogs, "A2:C4")
+        Click(list, "Command7")
+        Return screen
+    End Function
+End Module

@@ -6,10 +6,15 @@ Public Class 邮件预览
 
     Public Sub New()
         MyBase.New("邮件预览", 640, 480)
-        Text1 = 加行("Text1", "主题：", ValleVan.ylbt, 0)
+        Text1 = 加行("Text1", "主题：", "", 0)
         Text1.ReadOnly = True
         WebBrowser1.Size = New Drawing.Size(616, 424)
         Controls.Add(WebBrowser1)
+    End Sub
+
+    ''' <summary>The caller makes this screen first and fills ylbt and ylzw before it shows it.</summary>
+    Private Sub 邮件预览_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Text1.Text = ValleVan.ylbt
         WebBrowser1.Url = New Uri("about:blank")
         WebBrowser1.Document.Write(ValleVan.ylzw)
     End Sub

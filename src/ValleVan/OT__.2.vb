@@ -63,7 +63,7 @@ Partial Public Class OT邮箱
         For hs = ksh To 最底行
             If hqyxdz <> "" And Globals.ThisAddIn.Application.Cells(hs, ksl).Text = hqyxdz Then
                 For ls = ksl + 1 To ksl + ck - 1
-                    If Globals.ThisAddIn.Application.Cells(hs, ls).Value = "" Then Exit For
+                    If Globals.ThisAddIn.Application.Cells(hs, ls).Text = "" Then Exit For
                     yall = yall & Globals.ThisAddIn.Application.Cells(hs, ls).Text & "        "
                 Next ls
                 yall = yall & "</br>"

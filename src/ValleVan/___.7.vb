@@ -67,7 +67,7 @@ Partial Public Class 中分发
         For hs = ksh To 最底行
             If hqyxdz <> "" And Globals.ThisAddIn.Application.Cells(hs, ksl).Text = hqyxdz Then
                 For ls = ksl + 1 To ksl + ck - 1
-                    If Globals.ThisAddIn.Application.Cells(hs, ls).Value = "" Then Exit For
+                    If Globals.ThisAddIn.Application.Cells(hs, ls).Text = "" Then Exit For
                     yall = yall & Globals.ThisAddIn.Application.Cells(hs, ls).Text & "        "
                 Next ls
                 yall = yall & "</br>"

@@ -1,0 +1,67 @@
+' 收件人信息 (ValleVan.中收人) and one mail per recipient (分发邮件).
+Public Class RecipientTests
+    Implements IDisposable
+
+    <Fact>
+    Public Sub ImportedRecipientsEachGetTheirOwnMailWithTheirRow()
+        Using dialogs As New Dialogs()
+            Dim screen = ScreenWithRecipients(dialogs)
+            Assert.Equal("zhang@example.test,li@example.test,wang@example.test", Find(screen, "Text3").Text)
+            PickContent(screen, dialogs, "A2:D4")
+            Click(screen, "Check2")
+            TypeBody(screen, "<P>+SJR+XB您好</P>+DYG【单元格内容】")
+            Find(screen, "Text1").Text = "+SJR的账单"
+            Click(screen, "RadioButton2")
+            Click(screen, "Button1")
+            Dim mails = Received()
+            Assert.Equal(3, mails.Count)
+            Assert.Contains("RCPT TO:<li@example.test>", mails(1))
+            Assert.Contains("Subject: 【dorvonix_未注册】李四的账单", mails(1))
+            Assert.Contains("李四女士您好", mails(1))
+            Assert.Contains("李四        女士        200        </br>", mails(1))
+            Assert.Contains("[未注册]", mails(1))
+            Assert.Contains("共完成发送：3个文件,  失败：0个！", dialogs.Messages)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PreviewShowsTheFirstRecipientsMail()
+        Using dialogs As New Dialogs()
+            Dim screen = ScreenWithRecipients(dialogs)
+            PickContent(screen, dialogs, "A2:D4")
+            Click(screen, "Check2")
+            TypeBody(screen, "<P>+SJR+XB您好</P>+DYG【单元格内容】")
+            Find(screen, "Text1").Text = "+SJR的账单"
+            Click(screen, "yl")
+            Dim preview = OpenForm("邮件预览")
+            Assert.Equal("张三的账单", Find(preview, "Text1").Text)
+            Dim body = CType(Find(preview, "WebBrowser1"), WebBrowser).Document.Body.InnerHtml
+            Assert.Contains("张三先生您好", body)
+            Assert.Contains("张三        先生        100        </br>", body)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SavedGroupComesBackWithItsRows()
+        Using dialogs As New Dialogs()
+            Dim screen = OpenMailScreen(Sheet)
+            Dim list = OpenRecipients(screen)
+            Click(list, "Command1")
+            Dim group = "客户" & Guid.NewGuid().ToString("N").Substring(0, 6)
+            Find(OpenForm("中新建组"), "Text1").Text = group
+            Click(OpenForm("中新建组"), "Button1")
+            ImportRange(list, dialogs, "A2:C4")
+            Click(list, "Command5")
+            Dim groups = CType(Find(list, "Combo1"), ComboBox)
+            groups.SelectedIndex = 0
+            groups.SelectedItem = group
+            Dim rows = CType(Find(list, "ListView1"), ListView).Items.Cast(Of ListViewItem)().Select(Function(r) r.Text & "/" & r.SubItems(1).Text & "/" & r.SubItems(2).Text)
+            Assert.Equal({"zhang@example.test/张三/先生", "li@example.test/李四/女士", "wang@example.test/王五/先生"}, rows)
+            Assert.Contains("本组数据___保存成功！", dialogs.Messages)
+        End Using
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CloseAll()
+    End Sub
+End Class
