@@ -65,3 +65,27 @@ Public Class RecipientTests
         CloseAll()
     End Sub
 End Class
+
+Public Class UnregisteredTests
+    Implements IDisposable
+
+    <Fact>
+    Public Sub TwentyFiveRecipientsUnregisteredSendTwenty()
+        Using dialogs As New Dialogs()
+            Dim rows = {"邮箱,称呼"}.Concat(Enumerable.Range(1, 25).Select(Function(i) "p" & i & "@example.test,客户" & i)).ToArray()
+            Dim screen = OpenMailScreen(rows)
+            SetSender(screen, "me@example.test")
+            Dim list = OpenRecipients(screen)
+            ImportRange(list, dialogs, "A2:B26")
+            Click(list, "Command7")
+            Click(screen, "RadioButton2")
+            Click(screen, "Button1")
+            Assert.Equal(20, Received().Count)
+            Assert.Contains(dialogs.Messages, Function(m) m.StartsWith("普通用户可以发送20封邮件"))
+        End Using
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CloseAll()
+    End Sub
+End Class

@@ -17,6 +17,10 @@ Public Class 中附件
         Button1 = 加按钮("Button1", "添 加", 96, 180)
         Button2 = 加按钮("Button2", "删 除", 182, 180)
         Button3 = 加按钮("Button3", "确 定", 268, 180)
+    End Sub
+
+    ''' <summary>The caller makes this screen before it picks the files, so the list is read at Load.</summary>
+    Private Sub 中附件_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         For i = 0 To UBound(arfj)
             If arfj(i) <> "" Then 加入(arfj(i), arfjm(i))
         Next
@@ -49,7 +53,7 @@ Public Class 中附件
             arfjx(i) = arfjm(i) & "+" & Space(33) & "+" & arfj(i)
         Next
         fjzs = 路径.Count
-        调用者().Button7.Text = "已添加" & fjzs & "个附件(添加/修改)"
+        调用者控件("Button7").Text = "已添加" & fjzs & "个附件(添加/修改)"
         Close()
     End Sub
 

@@ -13,9 +13,13 @@ Public Class 小窗口
     End Sub
 
     ''' <summary>The ValleVan mail screen that opened this one: 分发 when pdkqng is "NQ", else OTYX.</summary>
-    Protected Shared Function 调用者() As Object
+    Protected Shared Function 调用者() As Form
         If ValleVan.pdkqng = "NQ" Then Return ValleVan.分发
         Return ValleVan.OTYX
+    End Function
+
+    Protected Shared Function 调用者控件(名称 As String) As Object
+        Return 调用者().Controls.Find(名称, True)(0)
     End Function
 
     ''' <summary>
@@ -24,12 +28,12 @@ Public Class 小窗口
     ''' </summary>
     Protected Shared Sub 粘贴(html As String)
         On Error Resume Next
-        调用者().WebBrowser1.Document.DomDocument.Selection.createRange.pasteHTML(html)
+        调用者控件("WebBrowser1").Document.DomDocument.Selection.createRange.pasteHTML(html)
     End Sub
 
     Protected Shared Function 选中内容() As String
         On Error Resume Next
-        Return 调用者().WebBrowser1.Document.DomDocument.Selection.createRange.htmlText
+        Return 调用者控件("WebBrowser1").Document.DomDocument.Selection.createRange.htmlText
     End Function
 
     ''' <summary>A caption and a text box on row 行 (from 0).</summary>
