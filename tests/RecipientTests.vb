@@ -42,6 +42,22 @@ Public Class RecipientTests
     End Sub
 
     <Fact>
+    Public Sub FormattedPreviewPutsTheTitleRowAndTheRecipientsRowInATable()
+        Using dialogs As New Dialogs()
+            Dim screen = ScreenWithRecipients(dialogs)
+            PickContent(screen, dialogs, "A2:D4")
+            dialogs.Prompts.Enqueue("A1:D1")
+            Click(screen, "TextBox1")
+            Assert.Equal("A1:D1", Find(screen, "TextBox1").Text)
+            Click(screen, "Check4")
+            TypeBody(screen, "+DY【单元格内容】+GS【单元格格式】")
+            Click(screen, "yl")
+            Dim body = CType(Find(OpenForm("邮件预览"), "WebBrowser1"), WebBrowser).Document.Body.InnerHtml
+            Assert.Matches("^<table style='width:90%;border-collapse:collapse;'><tr>(<TD[^>]*><font[^>]*>(称呼|性别|金额)</font></td>){3}</tr><tr>.*>张三<.*>先生<.*>100<.*</tr></table>$", body)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SavedGroupComesBackWithItsRows()
         Using dialogs As New Dialogs()
             Dim screen = OpenMailScreen(Sheet)

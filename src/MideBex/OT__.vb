@@ -194,7 +194,7 @@ Partial Public Class OT邮箱
     ''' Cancels the close and hides the form instead, so the instance and its field values survive
     ''' and the form can be shown again with the group boxes reset.
     ''' </summary>
-    Private Sub OT邮箱_FormClosing(sender As System.Object, e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub OT邮箱_FormClosing(sender As System.Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         On Error Resume Next
         GroupBox4.Visible = False
         GroupBox2.Visible = True
@@ -281,7 +281,7 @@ Partial Public Class OT邮箱
     ''' Hides the form while the user picks in the sheet and clears Ls3 first so the result reflects
     ''' this pick only, then shows the form again with 提示B on top.
     ''' </summary>
-    Private Sub OnSelectCellClick(sender As System.Object, e As System.EventArgs)
+    Private Sub OnSelectCellClick(sender As System.Object, e As System.EventArgs) Handles Text4.Click
         Me.Hide()
         SharedState.MailSettings.Ls3 = ""
         单元格()
@@ -292,9 +292,9 @@ Partial Public Class OT邮箱
     End Sub
 
     ''' <summary>
-    ''' Menu counterpart of OnSelectCellClick with the same hide, clear, pick and show sequence.
+    ''' Picture1's counterpart of OnSelectCellClick (Text4), with the same hide, clear, pick and show sequence.
     ''' </summary>
-    Private Sub OnSelectCellMenuClick(sender As System.Object, e As System.EventArgs)
+    Private Sub OnSelectCellMenuClick(sender As System.Object, e As System.EventArgs) Handles Picture1.Click
         Me.Hide()
         SharedState.MailSettings.Ls3 = ""
         单元格()

@@ -328,7 +328,7 @@ Partial Public Class 中分发
     ''' Closing is cancelled: the form is reset and hidden instead, so the same instance can be
     ''' shown again.
     ''' </summary>
-    Private Sub HandleFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub HandleFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         On Error Resume Next
         复原()
         Me.Hide()

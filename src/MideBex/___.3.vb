@@ -22,7 +22,7 @@ Namespace MideBex
         ''' settings or the browser control. The hint text put into Text3 must match the literal
         ''' checked in OnText3Enter and OnText3Leave, or the hint will no longer clear or come back.
         ''' </summary>
-        Private Sub OnFormLoad(sender As Object, e As EventArgs)
+        Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles MyBase.Load
             On Error Resume Next
             Text3.Text = "收件人1@example.com,收件人2@example.com,收件人3@example.com"
             GetToolTip().SetToolTip(Me.Check1, "未开通群发助手的不要勾选")
@@ -122,7 +122,7 @@ Namespace MideBex
         ''' and PictureBox2. EnableInputs reverses these settings, so the two methods should be
         ''' changed together.
         ''' </summary>
-        Private Sub DisableInputs(sender As Object, e As EventArgs)
+        Private Sub DisableInputs(sender As Object, e As EventArgs) Handles RadioButton1.Click
             On Error Resume Next
             Label9.Enabled = False
             Label10.Enabled = False
@@ -170,7 +170,7 @@ Namespace MideBex
         ''' EnableInputs is the counterpart of DisableInputs: it re-enables the option controls and
         ''' hides Picture2 and PictureBox2 again.
         ''' </summary>
-        Private Sub EnableInputs(sender As Object, e As EventArgs)
+        Private Sub EnableInputs(sender As Object, e As EventArgs) Handles RadioButton2.Click
             On Error Resume Next
             Check1.Enabled = True
             Check2.Enabled = True
