@@ -336,7 +336,7 @@ Partial Public Class ES邮箱
     ''' Resets and hides instead of closing. Cancelling keeps this instance alive so it can be shown
     ''' again.
     ''' </summary>
-    Private Sub OnFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub OnFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         On Error Resume Next
         复原()
         Me.Hide()

@@ -9,7 +9,7 @@ Partial Public Class ES邮箱
     ''' write the current body into SavedHtml before editing, so after one of them this swap brings
     ''' back the body as it was before that edit.
     ''' </summary>
-    Private Sub SwapBodyWithClipboard(ByVal sender As Object, ByVal e As System.EventArgs) Handles cx.Click
+    Private Sub SwapBodyWithClipboard(ByVal sender As Object, ByVal e As System.EventArgs) Handles CloseIconPicture.Click
         On Error Resume Next
         Dim storedHtml As String
         storedHtml = AppSession.SessionSettings.SavedHtml
@@ -21,7 +21,7 @@ Partial Public Class ES邮箱
     ''' Does exactly the same exchange as the cx handler, so either button swaps the body with the
     ''' same stored copy.
     ''' </summary>
-    Private Sub SwapHtmlWithClipboard(ByVal sender As Object, ByVal e As System.EventArgs) Handles hf.Click
+    Private Sub SwapHtmlWithClipboard(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolbarPicture.Click
         On Error Resume Next
         Dim storedHtml As String
         storedHtml = AppSession.SessionSettings.SavedHtml
@@ -29,7 +29,7 @@ Partial Public Class ES邮箱
         Me.WebBrowser1.Document.Body.InnerHtml = storedHtml
     End Sub
 
-    Private Sub OpenLinkDialog(ByVal sender As Object, ByVal e As System.EventArgs) Handles lj.Click
+    Private Sub OpenLinkDialog(ByVal sender As Object, ByVal e As System.EventArgs) Handles RefreshPicture.Click
         On Error Resume Next
 
         ' Shown modelessly, so this editor stays usable while the link window is open.
@@ -42,7 +42,7 @@ Partial Public Class ES邮箱
         预览D()
     End Sub
 
-    Private Sub ApplyFontColorOne(ByVal sender As Object, ByVal e As System.EventArgs) Handles zts.Click
+    Private Sub ApplyFontColorOne(ByVal sender As Object, ByVal e As System.EventArgs) Handles MinimizePicture.Click
         On Error Resume Next
         Dim colorForm As New 颜色3
         ' The shared session setting is written before the colour window is shown; the two colour
@@ -51,7 +51,7 @@ Partial Public Class ES邮箱
         colorForm.Show()
     End Sub
 
-    Private Sub ApplyFontColorTwo(ByVal sender As Object, ByVal e As System.EventArgs) Handles bjs.Click
+    Private Sub ApplyFontColorTwo(ByVal sender As Object, ByVal e As System.EventArgs) Handles ThumbnailPicture.Click
         On Error Resume Next
         Dim colorForm As New 颜色3
         AppSession.SessionSettings.ColorTarget = "254"
@@ -285,7 +285,7 @@ Partial Public Class ES邮箱
 
     End Sub
 
-    Private Sub PollEnterKey(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PollEnterKey(ByVal sender As Object, ByVal e As System.EventArgs) Handles StatusTimer.Tick
         On Error Resume Next
         ' When another window is in the foreground, the fast StatusTimer is stopped and
         ' AutoSaveTimer takes over at 50 ms. UpdateTimersForFocus reverses this once this form is
@@ -321,7 +321,7 @@ Partial Public Class ES邮箱
         End With
     End Sub
 
-    Private Sub UpdateTimersForFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub UpdateTimersForFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles AutoSaveTimer.Tick
         On Error Resume Next
         ' The foreground handle is compared with this form's handle. Only a match re-enables
         ' StatusTimer and stops AutoSaveTimer; otherwise nothing changes.
@@ -332,7 +332,7 @@ Partial Public Class ES邮箱
         End If
     End Sub
 
-    Private Sub FinishCommandAndStop(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub FinishCommandAndStop(ByVal sender As Object, ByVal e As System.EventArgs) Handles RefreshTimer.Tick
         ' Runs the break insertion once and then disables RefreshTimer, so each detected Enter
         ' press arms one insertion only.
         ExecuteDocumentCommand()

@@ -61,8 +61,8 @@ Partial Public Class ES邮箱
         Dim MinR As String = Me.TextBox1.Text
         Dim MaxC As String = Me.Text4.Text
         OfficeIntegration.AddInHost.ThisAddIn.Application.DisplayAlerts = False
-        If MinR <> "" Then OfficeIntegration.AddInHost.ThisAddIn.Application.Range(MinR).Select() : OfficeIntegration.AddInHost.ThisAddIn.Application.Selection.Insert("", "", 2, 1, False, False, False)
-        If MaxC <> "" Then OfficeIntegration.AddInHost.ThisAddIn.Application.Range(MaxC).Select() : OfficeIntegration.AddInHost.ThisAddIn.Application.Selection.Insert("", "", 2, 1, False, False, False)
+        If MinR <> "" Then OfficeIntegration.AddInHost.ThisAddIn.Application.Range(MinR).Select() : OfficeIntegration.AddInHost.ThisAddIn.Application.Selection.Replace("", "", 2, 1, False, False, False)
+        If MaxC <> "" Then OfficeIntegration.AddInHost.ThisAddIn.Application.Range(MaxC).Select() : OfficeIntegration.AddInHost.ThisAddIn.Application.Selection.Replace("", "", 2, 1, False, False, False)
         OfficeIntegration.AddInHost.ThisAddIn.Application.DisplayAlerts = True
     End Sub
     ''' <summary>

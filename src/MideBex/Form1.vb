@@ -32,7 +32,7 @@ Partial Public Class ES邮箱
                 TextBox3.Text = ""
             End If
         Else
-            单元格式D()
+            单元格格式D()
             If TextBox4.Text <> "" Then
                 MSG = "亲爱的老王：" & Chr(10) & MailT & "结婚，诚挚邀请您于" & TextBox4.Text & Chr(10) & "赐予认可与祝福，真挚地邀请您参加"
                 TextBox3.Text = MSG

@@ -10,6 +10,8 @@ Namespace MideBex
         Friend WithEvents ButtonDZC As RibbonButton
         Friend WithEvents Button分发 As RibbonButton
         Friend WithEvents ButtonOutlook As RibbonButton
+        Friend WithEvents ButtonES As RibbonButton
+        Private ES As ES邮箱
 
         Public Sub New()
             MyBase.New(ValleVan.Globals.Factory)
@@ -18,6 +20,7 @@ Namespace MideBex
             ButtonDZC = Factory.CreateRibbonButton()
             Button分发 = Factory.CreateRibbonButton()
             ButtonOutlook = Factory.CreateRibbonButton()
+            ButtonES = Factory.CreateRibbonButton()
             Tab1.Label = "邮件"
             Group1.Label = "分发邮件"
             ButtonDZC.Label = "注册码"
@@ -26,8 +29,11 @@ Namespace MideBex
             Button分发.Name = "Button分发"
             ButtonOutlook.Label = "Outlook分发邮件"
             ButtonOutlook.Name = "ButtonOutlook"
+            ButtonES.Label = "ES邮箱"
+            ButtonES.Name = "ButtonES"
             Group1.Items.Add(Button分发)
             Group1.Items.Add(ButtonOutlook)
+            Group1.Items.Add(ButtonES)
             Group1.Items.Add(ButtonDZC)
             Tab1.Groups.Add(Group1)
             Tabs.Add(Tab1)
@@ -48,6 +54,12 @@ Namespace MideBex
             ' Any other value than "NQ" sends 中收人's list back to OTYX.
             ValleVan.pdkqng = ""
             ValleVan.Module1.OTYX.Show()
+        End Sub
+
+        Private Sub ButtonES_Click(sender As Object, e As RibbonControlEventArgs) Handles ButtonES.Click
+            ' The screen only hides when closed, so the one instance is shown again.
+            If ES Is Nothing Then ES = New ES邮箱
+            ES.Show()
         End Sub
     End Class
 End Namespace

@@ -13,12 +13,12 @@ Public Class 小窗口
     End Sub
 
     ''' <summary>The ValleVan mail screen that opened this one: 分发 when pdkqng is "NQ", else OTYX.</summary>
-    Protected Shared Function 调用者() As Form
+    Protected Overridable Function 调用者() As Form
         If ValleVan.pdkqng = "NQ" Then Return ValleVan.分发
         Return ValleVan.OTYX
     End Function
 
-    Protected Shared Function 调用者控件(名称 As String) As Object
+    Protected Function 调用者控件(名称 As String) As Object
         Return 调用者().Controls.Find(名称, True)(0)
     End Function
 
@@ -26,12 +26,12 @@ Public Class 小窗口
     ''' Pastes html over the selection of the caller's editor, as the caller's own code edits its
     ''' selection; where the browser has no DOM (Mono) the paste is skipped.
     ''' </summary>
-    Protected Shared Sub 粘贴(html As String)
+    Protected Sub 粘贴(html As String)
         On Error Resume Next
         调用者控件("WebBrowser1").Document.DomDocument.Selection.createRange.pasteHTML(html)
     End Sub
 
-    Protected Shared Function 选中内容() As String
+    Protected Function 选中内容() As String
         On Error Resume Next
         Return 调用者控件("WebBrowser1").Document.DomDocument.Selection.createRange.htmlText
     End Function

@@ -1,4 +1,4 @@
-''' <summary>The mail of the first recipient as it will be sent: the subject ylbt and the body ylzw.</summary>
+''' <summary>The mail of the first recipient as it will be sent: its subject and body.</summary>
 Public Class 邮件预览
     Inherits 小窗口
     Friend ReadOnly Text1 As TextBox
@@ -12,10 +12,19 @@ Public Class 邮件预览
         Controls.Add(WebBrowser1)
     End Sub
 
-    ''' <summary>The caller makes this screen first and fills ylbt and ylzw before it shows it.</summary>
+    ''' <summary>
+    ''' The caller makes this screen first and fills the mail before it shows it: a ValleVan screen
+    ''' ylbt and ylzw (and pdyxyl "Y"), ES邮箱 MailSettings.BodyText and MailBody.
+    ''' </summary>
     Private Sub 邮件预览_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Text1.Text = ValleVan.ylbt
         WebBrowser1.Url = New Uri("about:blank")
-        WebBrowser1.Document.Write(ValleVan.ylzw)
+        If ValleVan.pdyxyl = "Y" Then
+            ValleVan.pdyxyl = ""
+            Text1.Text = ValleVan.ylbt
+            WebBrowser1.Document.Write(ValleVan.ylzw)
+        Else
+            Text1.Text = SharedState.MailSettings.BodyText
+            WebBrowser1.Document.Write(SharedState.MailSettings.MailBody)
+        End If
     End Sub
 End Class

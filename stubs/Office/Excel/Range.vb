@@ -49,6 +49,8 @@ Namespace Microsoft.Office.Interop.Excel
         Public ThemeColor As Integer = 0
     End Class
 
+    ''' <summary>A range of cells. Item is its default member, as Excel's _Default is.</summary>
+    <System.Reflection.DefaultMember("Item")>
     Public Class Range
         Implements IConvertible
 
@@ -114,7 +116,15 @@ Namespace Microsoft.Office.Interop.Excel
             Next
         End Function
 
-        Default Public ReadOnly Property Item(RowIndex As Object, Optional ColumnIndex As Object = Nothing) As Object
+        ''' <summary>Excel's default member with no index, as a late-bound call reaches it: Value.</summary>
+        Public ReadOnly Property Item() As Object
+            Get
+                Return Value
+            End Get
+        End Property
+
+        ''' <summary>Excel's default member: the cell at RowIndex, ColumnIndex.</summary>
+        Public ReadOnly Property Item(RowIndex As Object, Optional ColumnIndex As Object = Nothing) As Object
             Get
                 Dim row = FirstRow + CInt(RowIndex) - 1
                 Dim column = FirstColumn + If(ColumnIndex Is Nothing, 0, CInt(ColumnIndex) - 1)
