@@ -111,5 +111,16 @@ Partial Public Class ES邮箱
             SharedState.MailSettings.RecipientTexts(i + 1) = fields(4)
         Next
     End Sub
+
+    ''' <summary>
+    ''' The content range that 单元格格式D and 预览值 read (workbook, sheet, address), as typed into
+    ''' Text4, on the active sheet.
+    ''' </summary>
+    Private Sub Text4_TextChanged(sender As Object, e As EventArgs) Handles Text4.TextChanged
+        On Error Resume Next
+        _cachedRecipients = Text4.Text
+        _cachedSubject = OfficeAddIn.AddInHost.ThisAddIn.Application.ActiveWorkbook.Name
+        _cachedSender = OfficeAddIn.AddInHost.ThisAddIn.Application.ActiveSheet.Name
+    End Sub
 End Class
 End Namespace
