@@ -44,7 +44,7 @@ Partial Public Class EX邮箱
         ' times. Each match overwrites c2, so the lowest matching row wins.
         For y = 行 + 1 To 10 '这里定位范围可以自定义修改！
             If OfficeIntegration.AddInHost.ThisAddIn.Application.Cells(y, 列).Value Like "*发件人*" Then
-                c2 = OfficeIntegration.AddInHost.ThisAddIn.Application.Cells(y, 列).Value(0, 0)
+                c2 = OfficeIntegration.AddInHost.ThisAddIn.Application.Cells(y, 列).Address(0, 0)
                 对齐 = "发件人"
             End If
         Next
@@ -52,7 +52,7 @@ Partial Public Class EX邮箱
         If 对齐 <> "发件人" Then
             For y = 行 + 1 To 10 '这里定位范围可以自定义修改！
                 If OfficeIntegration.AddInHost.ThisAddIn.Application.Cells(y, 列 - 1).Value Like "*发件人*" Then
-                    c2 = OfficeIntegration.AddInHost.ThisAddIn.Application.Cells(y, 列 - 1).Value(0, 0)
+                    c2 = OfficeIntegration.AddInHost.ThisAddIn.Application.Cells(y, 列 - 1).Address(0, 0)
                     对齐 = "发件人"
                 End If
             Next

@@ -11,7 +11,9 @@ Namespace MideBex
         Friend WithEvents Button分发 As RibbonButton
         Friend WithEvents ButtonOutlook As RibbonButton
         Friend WithEvents ButtonES As RibbonButton
+        Friend WithEvents ButtonEX As RibbonButton
         Private ES As ES邮箱
+        Private EX As EX邮箱
 
         Public Sub New()
             MyBase.New(ValleVan.Globals.Factory)
@@ -21,6 +23,7 @@ Namespace MideBex
             Button分发 = Factory.CreateRibbonButton()
             ButtonOutlook = Factory.CreateRibbonButton()
             ButtonES = Factory.CreateRibbonButton()
+            ButtonEX = Factory.CreateRibbonButton()
             Tab1.Label = "邮件"
             Group1.Label = "分发邮件"
             ButtonDZC.Label = "注册码"
@@ -33,7 +36,10 @@ Namespace MideBex
             ButtonES.Name = "ButtonES"
             Group1.Items.Add(Button分发)
             Group1.Items.Add(ButtonOutlook)
+            ButtonEX.Label = "EX邮箱"
+            ButtonEX.Name = "ButtonEX"
             Group1.Items.Add(ButtonES)
+            Group1.Items.Add(ButtonEX)
             Group1.Items.Add(ButtonDZC)
             Tab1.Groups.Add(Group1)
             Tabs.Add(Tab1)
@@ -60,6 +66,11 @@ Namespace MideBex
             ' The screen only hides when closed, so the one instance is shown again.
             If ES Is Nothing Then ES = New ES邮箱
             ES.Show()
+        End Sub
+
+        Private Sub ButtonEX_Click(sender As Object, e As RibbonControlEventArgs) Handles ButtonEX.Click
+            If EX Is Nothing Then EX = New EX邮箱
+            EX.Show()
         End Sub
     End Class
 End Namespace

@@ -30,3 +30,11 @@ Public Class 颜色3
         Return AppSession.SessionSettings.ColorTarget = "254"
     End Function
 End Class
+
+Public Class 图片2
+    Inherits 图片
+
+    Protected Overrides Function 调用者() As Form
+        Return Application.OpenForms.OfType(Of MideBex.EX邮箱)().FirstOrDefault()
+    End Function
+End Class
