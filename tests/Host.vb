@@ -38,9 +38,9 @@ Public Module Host
         End If
     End Sub
 
-    ''' <summary>Closes every screen, as a person would; the reused ones only hide.</summary>
+    ''' <summary>Closes every screen, hidden ones too, as a person would; the reused ones reset and hide.</summary>
     Public Sub CloseAll()
-        For Each form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible).ToList()
+        For Each form In Application.OpenForms.Cast(Of Form)().ToList()
             form.Close()
         Next
     End Sub

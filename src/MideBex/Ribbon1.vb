@@ -12,6 +12,8 @@ Namespace MideBex
         Friend WithEvents ButtonOutlook As RibbonButton
         Friend WithEvents ButtonES As RibbonButton
         Friend WithEvents ButtonEX As RibbonButton
+        Friend WithEvents Button分发邮 As RibbonButton
+        Private FFY As 分发邮
         Private ES As ES邮箱
         Private EX As EX邮箱
 
@@ -24,6 +26,7 @@ Namespace MideBex
             ButtonOutlook = Factory.CreateRibbonButton()
             ButtonES = Factory.CreateRibbonButton()
             ButtonEX = Factory.CreateRibbonButton()
+            Button分发邮 = Factory.CreateRibbonButton()
             Tab1.Label = "邮件"
             Group1.Label = "分发邮件"
             ButtonDZC.Label = "注册码"
@@ -39,7 +42,10 @@ Namespace MideBex
             ButtonEX.Label = "EX邮箱"
             ButtonEX.Name = "ButtonEX"
             Group1.Items.Add(ButtonES)
+            Button分发邮.Label = "分发邮"
+            Button分发邮.Name = "Button分发邮"
             Group1.Items.Add(ButtonEX)
+            Group1.Items.Add(Button分发邮)
             Group1.Items.Add(ButtonDZC)
             Tab1.Groups.Add(Group1)
             Tabs.Add(Tab1)
@@ -71,6 +77,11 @@ Namespace MideBex
         Private Sub ButtonEX_Click(sender As Object, e As RibbonControlEventArgs) Handles ButtonEX.Click
             If EX Is Nothing Then EX = New EX邮箱
             EX.Show()
+        End Sub
+
+        Private Sub Button分发邮_Click(sender As Object, e As RibbonControlEventArgs) Handles Button分发邮.Click
+            If FFY Is Nothing Then FFY = New 分发邮
+            FFY.Show()
         End Sub
     End Class
 End Namespace

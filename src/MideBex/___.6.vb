@@ -320,7 +320,7 @@ Partial Public Class 分发邮
     ''' <summary>
     ''' Cancelling the close and hiding instead keeps this instance and its fields alive for reuse.
     ''' </summary>
-    Private Sub OnFormClosing(ByVal e As Object, ByVal k As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub OnFormClosing(ByVal e As Object, ByVal k As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         On Error Resume Next
 
         GroupBox4.Visible = False
@@ -383,16 +383,15 @@ Partial Public Class 分发邮
 
         _workbookName = ThisAddIn.Application.ActiveWorkbook.Name
 
-        _sheetName = n.Parent
+        _sheetName = n.Parent.Name
 
         ' Address(0, 0) yields a relative address without $, such as "C2".
         _cellAddress = n.Address(0, 0)
 
         ThisAddIn.Application.Range(_cellAddress).Select()
 
-        ' L is the selected cell's value converted to Integer, not its row number. The scan starts
-        ' at row L + 1.
-        L = ThisAddIn.Application.Selection
+        ' L is the selected cell's row. The scan starts at row L + 1.
+        L = ThisAddIn.Application.Selection.Row
 
         k = ThisAddIn.Application.Selection.Column
 
@@ -403,7 +402,7 @@ Partial Public Class 分发邮
         For c = L + 1 To 10
 
             If ThisAddIn.Application.Cells(c, k) Like "*@*" Then
-                b = ThisAddIn.Application.Cells(c, k).Value(0, 0)
+                b = ThisAddIn.Application.Cells(c, k).Address(0, 0)
                 d = "Y"
             End If
 
@@ -414,7 +413,7 @@ Partial Public Class 分发邮
             For c = L + 1 To 10
 
                 If ThisAddIn.Application.Cells(c, k - 1) Like "*@*" Then
-                    b = ThisAddIn.Application.Cells(c, k - 1).Value(0, 0)
+                    b = ThisAddIn.Application.Cells(c, k - 1).Address(0, 0)
                     d = "Y"
                 End If
 
@@ -447,6 +446,8 @@ Partial Public Class 分发邮
         End If
 
 
+        ' The box shows the picked address, as the siblings' pickers show theirs.
+        TextBox1.Text = _cellAddress
         ' Restores the alerts that were switched off at the start.
         ThisAddIn.Application.DisplayAlerts = True
 
@@ -460,7 +461,7 @@ Partial Public Class 分发邮
     ''' The form is hidden so the sheet can be clicked during the InputBox. CellMessage is cleared
     ''' first so 提示B reflects only this run.
     ''' </summary>
-    Private Sub OnPrimaryActionClick(ByVal e As System.Object, ByVal k As System.EventArgs)
+    Private Sub OnPrimaryActionClick(ByVal e As System.Object, ByVal k As System.EventArgs) Handles PictureBox1.Click
 
         Me.Hide()
 
@@ -484,7 +485,7 @@ Partial Public Class 分发邮
     ''' <summary>
     ''' Does the same as OnPrimaryActionClick.
     ''' </summary>
-    Private Sub OnSecondaryActionClick(ByVal e As Object, ByVal k As System.EventArgs)
+    Private Sub OnSecondaryActionClick(ByVal e As Object, ByVal k As System.EventArgs) Handles TextBox1.Click
 
         Me.Hide()
         CellMessage = ""

@@ -57,7 +57,12 @@ Public Class 中附件
         Close()
     End Sub
 
+    Protected Overrides Function 调用者() As Form
+        Return 标记的调用者()
+    End Function
+
     Private Sub 中附件_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         调用者().Show()
+        清除标记()
     End Sub
 End Class

@@ -286,7 +286,9 @@ Namespace Microsoft.Office.Interop.Excel
             Return Text
         End Function
 
+        ''' <summary>An empty cell reads as an empty text, as COM's Empty does in a text context.</summary>
         Public Function GetTypeCode() As TypeCode Implements IConvertible.GetTypeCode
+            If First.Value Is Nothing Then Return TypeCode.String
             Return Convert.GetTypeCode(First.Value)
         End Function
 
