@@ -440,7 +440,7 @@ Partial Class 分发邮
         Me.ToolStripDropDownButton4.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuItem6, Me.ToolStripMenuItem10})
         Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButton21, Me.ToolStripButton22, Me.ToolStripButton23, Me.ToolStripButton24, Me.ToolStripSeparator9, Me.ToolStripButton34, Me.ToolStripSeparator13, Me.ToolStripDropDownButton3, Me.ToolStripDropDownButton4})
         Me.ToolStrip1.Dock = System.Windows.Forms.DockStyle.None
-        Me.ToolStrip1.Location = New System.Drawing.Point(20, 108)
+        Me.ToolStrip1.Location = New System.Drawing.Point(70, 106)
         Me.ToolStrip1.Name = "ToolStrip1"
         Me.Controls.Add(Me.ToolStrip1)
         '
