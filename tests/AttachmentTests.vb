@@ -64,6 +64,33 @@ Public Class AttachmentTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub WithCheck1EachRecipientGetsTheirOwnSheetAsAWorkbook()
+        Using dialogs As New Dialogs()
+            Dim folder = NewFolder()
+            IO.File.WriteAllLines(IO.Path.Combine(folder, "名单.csv"), Sheet)
+            IO.File.WriteAllLines(IO.Path.Combine(folder, "张三.csv"), {"张三的表,1"})
+            IO.File.WriteAllLines(IO.Path.Combine(folder, "李四.csv"), {"李四的表,2"})
+            Dim host = ExcelHost.Program.Start({"名单", "张三", "李四"}.Select(Function(n) IO.Path.Combine(folder, n & ".csv")).ToArray())
+            host.Show()
+            host.ButtonFor("分发邮件").PerformClick()
+            Dim screen = OpenForm("中分发")
+            SetSender(screen, "me@example.test")
+            While Sink.Messages.TryDequeue(Nothing)
+            End While
+            Dim list = OpenRecipients(screen)
+            ImportRange(list, dialogs, "A2:C3")
+            Click(list, "Command7")
+            Click(screen, "RadioButton2")
+            Click(screen, "Check1")
+            Click(screen, "Button1")
+            Dim mails = Received()
+            Assert.Contains("filename=""李四.xlsx""", mails(1))
+            Assert.Contains("李四的表,2", mails(1))
+            Assert.DoesNotContain("张三的表", mails(1))
+        End Using
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         CloseAll()
     End Sub

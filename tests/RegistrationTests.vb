@@ -23,6 +23,20 @@ Public Class RegistrationTests
         Assert.Equal("", Find(OpenForm("DZC"), "Text1").Text)
     End Sub
 
+    <Fact>
+    Public Sub CodeEnteredInHelpIsWhatDzcShows()
+        Using dialogs As New Dialogs()
+            Dim host = StartHost("a,b")
+            host.ButtonFor("分发邮件").PerformClick()
+            Click(OpenForm("中分发"), "Button3")
+            Dim help = OpenForm("中帮助")
+            Find(help, "Text1").Text = "HELP-CODE-42"
+            Click(help, "Button1")
+            host.ButtonFor("注册码").PerformClick()
+            Assert.Equal("HELP-CODE-42", Find(OpenForm("DZC"), "Text1").Text)
+        End Using
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         CloseAll()
     End Sub
