@@ -580,9 +580,9 @@ Partial Class 中分发
         '
         Me.xhx.Image = CType(resources.GetObject("xhx.Image"), System.Drawing.Image)
         Me.xhx.InitialImage = Nothing
-        Me.xhx.Location = New System.Drawing.Point(0, 229)
+        Me.xhx.Location = New System.Drawing.Point(237, 110)
         Me.xhx.Name = "xhx"
-        Me.xhx.Size = New System.Drawing.Size(320, 240)
+        Me.xhx.Size = New System.Drawing.Size(22, 25)
         Me.xhx.TabIndex = 104
         Me.xhx.TabStop = False
         '

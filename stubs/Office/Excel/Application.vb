@@ -69,6 +69,18 @@ Namespace Microsoft.Office.Interop.Excel
             Return s
         End Function
 
+        Public ReadOnly WorksheetFunction As New WorksheetFunction(Me)
+
+        ''' <summary>Evaluates a literal: a number, TRUE/FALSE, else the text itself.</summary>
+        Public Function Evaluate(Name As Object) As Object
+            Dim text = CStr(Name)
+            Dim number As Double
+            If Double.TryParse(text, Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, number) Then Return number
+            Dim truth As Boolean
+            If Boolean.TryParse(text, truth) Then Return truth
+            Return text
+        End Function
+
         ''' <summary>Excel's InputBox: Type 8 asks for a cell address and returns that Range; False on cancel.</summary>
         Public Function InputBox(Prompt As String, Optional Title As Object = Nothing, Optional [Default] As Object = Nothing,
                                  Optional Left As Object = Nothing, Optional Top As Object = Nothing, Optional HelpFile As Object = Nothing,
@@ -103,6 +115,18 @@ Namespace Microsoft.Office.Interop.Excel
                 address = address.Substring(bang + 1)
             End If
             Return sheet.Range(address)
+        End Function
+    End Class
+
+    Public Class WorksheetFunction
+        Private ReadOnly _app As Application
+
+        Friend Sub New(app As Application)
+            _app = app
+        End Sub
+
+        Public Function Dec2Hex(Arg1 As Object, Optional Arg2 As Object = Nothing) As String
+            Return _app.Dec2Hex(Arg1, Arg2)
         End Function
     End Class
 

@@ -25,6 +25,10 @@ Namespace Microsoft.Office.Interop.Excel
         End Function
     End Class
 
+    Public Class Characters
+        Public Count As Integer
+    End Class
+
     Public Class Font
         Public Name As String = "宋体"
         Public Size As Double = 11
@@ -138,12 +142,6 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        Public ReadOnly Property Worksheet As Worksheet
-            Get
-                Return _sheet
-            End Get
-        End Property
-
         Public ReadOnly Property Address(Optional RowAbsolute As Object = True, Optional ColumnAbsolute As Object = True) As String
             Get
                 Dim rowMark = If(CBool(RowAbsolute), "$", ""), columnMark = If(CBool(ColumnAbsolute), "$", "")
@@ -230,6 +228,22 @@ Namespace Microsoft.Office.Interop.Excel
                 Return First.Text
             End Get
         End Property
+
+        ''' <summary>No cell is merged here: a cell's merge area is the cell itself.</summary>
+        Public ReadOnly Property MergeArea As Range
+            Get
+                Return Me
+            End Get
+        End Property
+
+        Public ReadOnly Property Characters As Characters
+            Get
+                Return New Characters With {.Count = Text.Length}
+            End Get
+        End Property
+
+        Public Property Locked As Boolean = True
+        Public Property Hidden As Boolean = False
 
         Public ReadOnly Property Font As Font
             Get
