@@ -21,6 +21,10 @@ Public Class 中发人
         Button1 = 加按钮("Button1", "保 存", 268, 162)
     End Sub
 
+    Private Sub 中发人_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        _调用者 = 标记的调用者()
+    End Sub
+
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         yxt1 = Text1.Text.Trim()
         yxt2 = Text2.Text
@@ -31,12 +35,13 @@ Public Class 中发人
         Close()
     End Sub
 
+    Private _调用者 As Form
+
     Protected Overrides Function 调用者() As Form
-        Return 标记的调用者()
+        Return _调用者
     End Function
 
     Private Sub 中发人_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         调用者().Show()
-        清除标记()
     End Sub
 End Class

@@ -19,8 +19,9 @@ Public Class 中附件
         Button3 = 加按钮("Button3", "确 定", 268, 180)
     End Sub
 
-    ''' <summary>The caller makes this screen before it picks the files, so the list is read at Load.</summary>
+    ''' <summary>The caller makes this screen before it picks the files and leaves its mark, so both are read at Load.</summary>
     Private Sub 中附件_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        _调用者 = 标记的调用者()
         For i = 0 To UBound(arfj)
             If arfj(i) <> "" Then 加入(arfj(i), arfjm(i))
         Next
@@ -57,12 +58,13 @@ Public Class 中附件
         Close()
     End Sub
 
+    Private _调用者 As Form
+
     Protected Overrides Function 调用者() As Form
-        Return 标记的调用者()
+        Return _调用者
     End Function
 
     Private Sub 中附件_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         调用者().Show()
-        清除标记()
     End Sub
 End Class
