@@ -61,7 +61,7 @@ Public Class 小窗口
     End Function
 
     Protected Function 加按钮(名称 As String, 标题 As String, 左 As Integer, 上 As Integer) As Button
-        Dim 按钮 As New Button With {.Name = 名称, .Text = 标题, .Left = 左, .Top = 上, .Width = 80}
+        Dim 按钮 As New Button With {.Name = 名称, .Text = 标题, .Left = 左, .Top = 上, .Width = 80, .Height = 28}
         Controls.Add(按钮)
         Return 按钮
     End Function
