@@ -2,6 +2,15 @@ Namespace MideBex
 Partial Public Class ES邮箱
     Inherits System.Windows.Forms.Form
 
+    ' Controls that the code of this version uses and its field list leaves out.
+    Friend WithEvents Check4 As System.Windows.Forms.CheckBox
+    Friend WithEvents TextBox1, Text4, TextBox3, TextBox4, TextBox5, TextBox6, TextBox7 As System.Windows.Forms.TextBox
+    Friend WithEvents PictureBox1, SpacerPicture, AvatarPicture, CloseIconPicture, ToolbarPicture, RefreshPicture, MaximizePicture,
+        BannerPicture, PreviewPicture, MinimizePicture, ThumbnailPicture, yl As System.Windows.Forms.PictureBox
+    Friend WithEvents AccountComboBox, SecurityComboBox, EncodingComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents RecipientLabel, FooterLabel, ErrorLabel As System.Windows.Forms.Label
+    Friend WithEvents StatusTimer, AutoSaveTimer, RefreshTimer As System.Windows.Forms.Timer
+
     Private Declare Function GetForegroundWindow Lib "user32" () As Integer
     Private Declare Function GetAsyncKeyState Lib "user32" (ByVal vKey As Integer) As Short
 

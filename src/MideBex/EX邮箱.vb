@@ -55,14 +55,12 @@ Partial Public Class EX邮箱
     End Sub
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
-        SharedState.MailSettings.PromptText = "EX邮箱"
         Me.Hide()
         Dim 发件人 As New 中发人
         发件人.Show()
     End Sub
 
     Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
-        SharedState.MailSettings.PromptText = "EX邮箱"
         Me.Hide()
         Dim 附件 As New 中附件
         附件.Show()

@@ -10,12 +10,6 @@ Namespace MideBex
         Friend WithEvents ButtonDZC As RibbonButton
         Friend WithEvents Button分发 As RibbonButton
         Friend WithEvents ButtonOutlook As RibbonButton
-        Friend WithEvents ButtonES As RibbonButton
-        Friend WithEvents ButtonEX As RibbonButton
-        Friend WithEvents Button分发邮 As RibbonButton
-        Private FFY As 分发邮
-        Private ES As ES邮箱
-        Private EX As EX邮箱
 
         Public Sub New()
             MyBase.New(ValleVan.Globals.Factory)
@@ -24,9 +18,6 @@ Namespace MideBex
             ButtonDZC = Factory.CreateRibbonButton()
             Button分发 = Factory.CreateRibbonButton()
             ButtonOutlook = Factory.CreateRibbonButton()
-            ButtonES = Factory.CreateRibbonButton()
-            ButtonEX = Factory.CreateRibbonButton()
-            Button分发邮 = Factory.CreateRibbonButton()
             Tab1.Label = "邮件"
             Group1.Label = "分发邮件"
             ButtonDZC.Label = "注册码"
@@ -35,17 +26,8 @@ Namespace MideBex
             Button分发.Name = "Button分发"
             ButtonOutlook.Label = "Outlook分发邮件"
             ButtonOutlook.Name = "ButtonOutlook"
-            ButtonES.Label = "ES邮箱"
-            ButtonES.Name = "ButtonES"
             Group1.Items.Add(Button分发)
             Group1.Items.Add(ButtonOutlook)
-            ButtonEX.Label = "EX邮箱"
-            ButtonEX.Name = "ButtonEX"
-            Group1.Items.Add(ButtonES)
-            Button分发邮.Label = "分发邮"
-            Button分发邮.Name = "Button分发邮"
-            Group1.Items.Add(ButtonEX)
-            Group1.Items.Add(Button分发邮)
             Group1.Items.Add(ButtonDZC)
             Tab1.Groups.Add(Group1)
             Tabs.Add(Tab1)
@@ -66,22 +48,6 @@ Namespace MideBex
             ' Any other value than "NQ" sends 中收人's list back to OTYX.
             ValleVan.pdkqng = ""
             ValleVan.Module1.OTYX.Show()
-        End Sub
-
-        Private Sub ButtonES_Click(sender As Object, e As RibbonControlEventArgs) Handles ButtonES.Click
-            ' The screen only hides when closed, so the one instance is shown again.
-            If ES Is Nothing Then ES = New ES邮箱
-            ES.Show()
-        End Sub
-
-        Private Sub ButtonEX_Click(sender As Object, e As RibbonControlEventArgs) Handles ButtonEX.Click
-            If EX Is Nothing Then EX = New EX邮箱
-            EX.Show()
-        End Sub
-
-        Private Sub Button分发邮_Click(sender As Object, e As RibbonControlEventArgs) Handles Button分发邮.Click
-            If FFY Is Nothing Then FFY = New 分发邮
-            FFY.Show()
         End Sub
     End Class
 End Namespace

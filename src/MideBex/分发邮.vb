@@ -2,6 +2,14 @@ Namespace MideBex
 Partial Public Class 分发邮
     Inherits System.Windows.Forms.Form
 
+    ' Controls that the code of this version uses and its field list leaves out.
+    Friend WithEvents GroupBox2, GroupBox3, GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents WebBrowser1 As System.Windows.Forms.WebBrowser
+    Friend WithEvents Text1, Text3 As System.Windows.Forms.TextBox
+    Friend WithEvents Check3, Check7 As System.Windows.Forms.CheckBox
+    Friend WithEvents Button3, Button4, Button7 As System.Windows.Forms.Button
+    Friend WithEvents Label1, L1, FooterLabel As System.Windows.Forms.Label
+
     ''' <summary>The editor gets its document (about:blank, in EditMode) and the screen its defaults, as the siblings' Load does.</summary>
     Private Sub 分发邮_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         On Error Resume Next

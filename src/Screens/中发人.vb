@@ -21,10 +21,6 @@ Public Class 中发人
         Button1 = 加按钮("Button1", "保 存", 268, 162)
     End Sub
 
-    Private Sub 中发人_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        _调用者 = 标记的调用者()
-    End Sub
-
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         yxt1 = Text1.Text.Trim()
         yxt2 = Text2.Text
@@ -34,12 +30,6 @@ Public Class 中发人
         My.Computer.Registry.CurrentUser.CreateSubKey("Software\PRIVITOR").SetValue("vallevan", String.Join("=", yxt1, yxt2, yxt3, yxt4, yxt5))
         Close()
     End Sub
-
-    Private _调用者 As Form
-
-    Protected Overrides Function 调用者() As Form
-        Return _调用者
-    End Function
 
     Private Sub 中发人_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         调用者().Show()

@@ -19,9 +19,8 @@ Public Class 中附件
         Button3 = 加按钮("Button3", "确 定", 268, 180)
     End Sub
 
-    ''' <summary>The caller makes this screen before it picks the files and leaves its mark, so both are read at Load.</summary>
+    ''' <summary>The caller makes this screen before it picks the files, so the list is read at Load.</summary>
     Private Sub 中附件_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        _调用者 = 标记的调用者()
         For i = 0 To UBound(arfj)
             If arfj(i) <> "" Then 加入(arfj(i), arfjm(i))
         Next
@@ -57,12 +56,6 @@ Public Class 中附件
         调用者控件("Button7").Text = "已添加" & fjzs & "个附件(添加/修改)"
         Close()
     End Sub
-
-    Private _调用者 As Form
-
-    Protected Overrides Function 调用者() As Form
-        Return _调用者
-    End Function
 
     Private Sub 中附件_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         调用者().Show()

@@ -18,22 +18,6 @@ Public Class 小窗口
         Return ValleVan.OTYX
     End Function
 
-    ''' <summary>
-    ''' For the screens that MideBex screens open too (中发人, 中附件): the opener, by the mark it leaves
-    ''' before it shows them (分发邮 附件倒位置; ES邮箱 PromptText "中的附件" or "中的附加名单"; EX邮箱
-    ''' PromptText "EX邮箱"), else the ValleVan screen. The mark is taken, so it leads only once.
-    ''' </summary>
-    Protected Function 标记的调用者() As Form
-        Dim 标记 = SharedState.MailSettings.PromptText
-        Dim 分发邮 = SharedState.MailSettings.附件倒位置 <> ""
-        SharedState.MailSettings.附件倒位置 = ""
-        SharedState.MailSettings.PromptText = ""
-        If 分发邮 Then Return Application.OpenForms.OfType(Of MideBex.分发邮)().FirstOrDefault()
-        If 标记 = "EX邮箱" Then Return Application.OpenForms.OfType(Of MideBex.EX邮箱)().FirstOrDefault()
-        If 标记 = "中的附件" Or 标记 = "中的附加名单" Then Return Application.OpenForms.OfType(Of MideBex.ES邮箱)().FirstOrDefault()
-        Return MyClass.调用者()
-    End Function
-
     Protected Function 调用者控件(名称 As String) As Object
         Return 调用者().Controls.Find(名称, True)(0)
     End Function
