@@ -29,6 +29,7 @@ Public Class OutlookTests
             Dim mail = Outbox().Single()
             Assert.Contains("To: a@example.test, b@example.test", mail)
             Assert.Contains("Subject: 通知", mail)
+            Assert.Contains("From: ""发件人"" <me@example.test>", mail)
             Assert.Contains("您可以直接复制", mail)
         End Using
     End Sub

@@ -77,6 +77,23 @@ Public Class RecipientTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub EditShowsTheSelectedRowAndKeepsTheFieldsNotChanged()
+        Using dialogs As New Dialogs()
+            Dim list = OpenRecipients(OpenMailScreen(Sheet))
+            ImportRange(list, dialogs, "A2:C4")
+            Dim rows = CType(Find(list, "ListView1"), ListView)
+            rows.Items(1).Selected = True
+            Click(list, "Command3")
+            Dim edit = OpenForm("中新添收人")
+            Assert.Equal("修改收件人", edit.Text)
+            Assert.Equal("li@example.test", Find(edit, "Text1").Text)
+            Find(edit, "Text2").Text = "李小四"
+            Click(edit, "Button1")
+            Assert.Equal({"li@example.test", "李小四", "女士"}, rows.Items(1).SubItems.Cast(Of ListViewItem.ListViewSubItem)().Take(3).Select(Function(c) c.Text))
+        End Using
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         CloseAll()
     End Sub

@@ -10,16 +10,20 @@ Public Class 中新添收人
     Friend WithEvents Button1 As Button
 
     Public Sub New()
-        MyBase.New(If(xgsjr = "A", "修改收件人", "增加收件人"), 360, 200)
+        MyBase.New("增加收件人", 360, 200)
         框 = {加行("Text1", "邮箱地址：", "", 0), 加行("Text2", "称呼(+SJR)：", "", 1), 加行("Text3", "性别(+XB)：", "", 2),
              加行("Text4", "自定义(+ZDY)：", "", 3), 加行("Text5", "其他(+QT)：", "", 4)}
         Button1 = 加按钮("Button1", "确 定", 268, 162)
-        If xgsjr = "A" Then
-            Dim 行 = 收人.ListView1.Items(xgdjg)
-            For i = 0 To Math.Min(框.Length, 行.SubItems.Count) - 1
-                框(i).Text = 行.SubItems(i).Text
-            Next
-        End If
+    End Sub
+
+    ''' <summary>The caller sets xgsjr and xgdjg after it makes this screen, so they are read when it shows.</summary>
+    Private Sub 中新添收人_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        If xgsjr <> "A" Then Exit Sub
+        Text = "修改收件人"
+        Dim 行 = 收人.ListView1.Items(xgdjg)
+        For i = 0 To Math.Min(框.Length, 行.SubItems.Count) - 1
+            框(i).Text = 行.SubItems(i).Text
+        Next
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click

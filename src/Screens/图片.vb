@@ -26,6 +26,7 @@ Public Class 链接
 
     Public Sub New()
         Text = "插入链接"
+        Controls.OfType(Of Label)().First().Text = "链接地址："
         Text1.Text = "http://"
         ClientSize = New Drawing.Size(360, 110)
         Text2 = 加行("Text2", "链接文字：", "", 1)

@@ -109,10 +109,21 @@ Partial Public Class 中分发
 
     Private Sub WebBrowser1_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles WebBrowser1.GotFocus
         ' The body that Load and 复原 write only shows where to type: it goes when the editor is
-        ' entered, as the placeholders of Text1 and Text3 do.
+        ' entered, as the placeholders of Text1 and Text3 do, and is kept for LostFocus.
         On Error Resume Next
         If WebBrowser1.Document.Body.InnerHtml Like "*您可以直接复制*网页/邮箱*内容到这里*" Then
+            占位正文 = WebBrowser1.Document.Body.InnerHtml
             WebBrowser1.Document.Body.InnerHtml = ""
+        End If
+    End Sub
+
+    Private 占位正文 As String
+
+    Private Sub WebBrowser1_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles WebBrowser1.LostFocus
+        ' The editor left with an empty body shows the placeholder body again, as Text3 does.
+        On Error Resume Next
+        If WebBrowser1.Document.Body.InnerHtml = "" Then
+            WebBrowser1.Document.Body.InnerHtml = 占位正文
         End If
     End Sub
 End Class

@@ -308,7 +308,7 @@ Partial Public Class OT邮箱
             Try
 
                 ' Outlook sends on behalf of this address, written as name <address>.
-                mailitem.SentOnBehalfOfName = yxt2 & " <" & yxt1 & ">"
+                mailitem.SentOnBehalfOfName = yxt5 & " <" & yxt1 & ">"
                 mailitem.send()
 
                 mailitem = Nothing

@@ -154,8 +154,8 @@ Namespace Microsoft.Office.Interop.Excel
     Public Class PromptDialog
         Inherits Form
         Public ReadOnly Answer As New TextBox With {.Left = 12, .Top = 40, .Width = 360}
-        Public ReadOnly OkButton As New Button With {.Text = "确定", .Left = 216, .Top = 72, .DialogResult = DialogResult.OK}
-        Public ReadOnly CancelButtonControl As New Button With {.Text = "取消", .Left = 297, .Top = 72, .DialogResult = DialogResult.Cancel}
+        Public ReadOnly OkButton As New Button With {.Text = "确定", .Left = 216, .Top = 72, .Height = 28, .DialogResult = DialogResult.OK}
+        Public ReadOnly CancelButtonControl As New Button With {.Text = "取消", .Left = 297, .Top = 72, .Height = 28, .DialogResult = DialogResult.Cancel}
 
         Public Sub New(title As String, prompt As String, value As String)
             Text = title
