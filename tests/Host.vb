@@ -12,6 +12,11 @@ Public Module Host
         Return window
     End Function
 
+    ''' <summary>The Excel of the host last started.</summary>
+    Public Function Excel() As Microsoft.Office.Interop.Excel.Application
+        Return CType(OpenForm("HostWindow"), ExcelHost.HostWindow).Excel
+    End Function
+
     Public Function NewFolder() As String
         Dim folder = IO.Path.Combine(IO.Path.GetTempPath(), "addin-tests-" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(folder)

@@ -69,6 +69,15 @@ Public Module Recipients
         Click(screen, "Text4")
     End Sub
 
+    ''' <summary>A new group made through 新建组 in the open 收件人信息; its name.</summary>
+    Public Function NewGroup(list As Form) As String
+        Click(list, "Command1")
+        Dim group = "客户" & Guid.NewGuid().ToString("N").Substring(0, 6)
+        Find(OpenForm("中新建组"), "Text1").Text = group
+        Click(OpenForm("中新建组"), "Button1")
+        Return group
+    End Function
+
     ''' <summary>The mail screen with the sheet's three recipients imported and handed back (确定).</summary>
     Public Function ScreenWithRecipients(dialogs As Dialogs) As Form
         Dim screen = OpenMailScreen(Sheet)

@@ -54,6 +54,58 @@ Public Class OutlookTests
     End Sub
 
     <Fact>
+    Public Sub FormattedPerRecipientSendTablesOnlyFoundRowsInTheirColoursAndReportsTheRest()
+        Using dialogs As New Dialogs()
+            Dim screen = OpenOutlookScreen(Sheet)
+            SetSender(screen, "me@example.test")
+            Dim list = OpenRecipients(screen)
+            ImportRange(list, dialogs, "A2:C3")
+            Click(list, "Command7")
+            PickContent(screen, dialogs, "A2:D2")
+            dialogs.Prompts.Enqueue("A1:D1")
+            Click(screen, "TextBox1")
+            Excel().ActiveSheet.Cells(2, 2).Interior.Color = 65280
+            Click(screen, "Check4")
+            TypeBody(screen, "+DY【单元格内容】+GS【单元格格式】")
+            Click(screen, "RadioButton2")
+            ' Where the add-in writes its report: the program's folder & "em\".
+            IO.Directory.CreateDirectory(AppDomain.CurrentDomain.BaseDirectory & "em")
+            Dim report = AppDomain.CurrentDomain.BaseDirectory & "em/失败信息汇总.txt"
+            Click(screen, "Button1")
+            Dim mails = Outbox()
+            Assert.Matches("background:#00FF00'[^>]*><font[^>]*>张三<", mails(0))
+            Assert.DoesNotContain("<table", mails(1))
+            Assert.Contains("li@example.test；", IO.File.ReadAllText(report))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PreviewWithNoRecipientKeepsTheBody()
+        Using dialogs As New Dialogs()
+            Dim screen = OpenOutlookScreen(Sheet)
+            Click(screen, "Check2")
+            TypeBody(screen, "<P>各位好</P>+DYG【单元格内容】")
+            Find(screen, "Text3").Text = ""
+            Click(screen, "yl")
+            Assert.Contains("各位好", CType(Find(OpenForm("邮件预览"), "WebBrowser1"), WebBrowser).Document.Body.InnerHtml)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FailedGroupSendTurnsScreenUpdatingBackOnAndClosesTheSendingWindow()
+        Using dialogs As New Dialogs()
+            Dim screen = OpenOutlookScreen("a,b")
+            SetSender(screen, "me@example.test")
+            Click(screen, "RadioButton1")
+            Find(screen, "Text3").Text = "a@example.test;李四"
+            Click(screen, "Button1")
+            Assert.Empty(Outbox())
+            Assert.True(Excel().ScreenUpdating)
+            Assert.Null(OpenForm("中发送中B"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SenderWithoutAtWritesNone()
         Using dialogs As New Dialogs()
             Dim screen = OpenOutlookScreen("a,b")

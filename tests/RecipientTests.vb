@@ -51,9 +51,98 @@ Public Class RecipientTests
             Assert.Equal("A1:D1", Find(screen, "TextBox1").Text)
             Click(screen, "Check4")
             TypeBody(screen, "+DY【单元格内容】+GS【单元格格式】")
+            Excel().ActiveSheet.Cells(2, 2).Interior.Color = 65280
+            Excel().ActiveSheet.Cells(2, 4).Font.Color = 16711680
             Click(screen, "yl")
             Dim body = CType(Find(OpenForm("邮件预览"), "WebBrowser1"), WebBrowser).Document.Body.InnerHtml
             Assert.Matches("^<table style='width:90%;border-collapse:collapse;'><tr>(<TD[^>]*><font[^>]*>(称呼|性别|金额)</font></td>){3}</tr><tr>.*>张三<.*>先生<.*>100<.*</tr></table>$", body)
+            ' Excel's blue-green-red colour numbers come out as HTML's red-green-blue.
+            Assert.Matches("background:#00FF00'[^>]*><font[^>]*>张三<", body)
+            Assert.Matches("color:#0000FF'>100<", body)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FormattedSendGivesNoTableToARecipientOutsideTheContent()
+        Using dialogs As New Dialogs()
+            Dim screen = OpenMailScreen(Sheet)
+            SetSender(screen, "me@example.test")
+            Dim list = OpenRecipients(screen)
+            ImportRange(list, dialogs, "A2:C3")
+            Click(list, "Command7")
+            PickContent(screen, dialogs, "A2:D2")
+            dialogs.Prompts.Enqueue("A1:D1")
+            Click(screen, "TextBox1")
+            Click(screen, "Check4")
+            TypeBody(screen, "+DY【单元格内容】+GS【单元格格式】")
+            Click(screen, "RadioButton2")
+            Click(screen, "Button1")
+            Dim mails = Received()
+            Assert.Contains(">张三<", mails(0))
+            Assert.DoesNotContain("<table", mails(1))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub WholeColumnsAreReadDownToTheLastUsedRow()
+        Using dialogs As New Dialogs()
+            Dim screen = OpenMailScreen({",,,", ",,,"}.Concat(Sheet).ToArray())
+            Dim list = OpenRecipients(screen)
+            ImportRange(list, dialogs, "A6:C6")
+            Click(list, "Command7")
+            PickContent(screen, dialogs, "A:D")
+            Click(screen, "Check4")
+            TypeBody(screen, "+DY【单元格内容】+GS【单元格格式】")
+            Click(screen, "yl")
+            Assert.Contains(">300<", CType(Find(OpenForm("邮件预览"), "WebBrowser1"), WebBrowser).Document.Body.InnerHtml)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ContentWhoseSheetIsGoneIsNotReadFromAnotherSheet()
+        Using dialogs As New Dialogs()
+            Dim folder = NewFolder()
+            IO.File.WriteAllLines(IO.Path.Combine(folder, "一月.csv"), {"邮箱,称呼,金额", "zhang@example.test,张三,100"})
+            IO.File.WriteAllLines(IO.Path.Combine(folder, "二月.csv"), {"邮箱,称呼,金额", "zhang@example.test,张三,200"})
+            Dim host = ExcelHost.Program.Start({IO.Path.Combine(folder, "一月.csv"), IO.Path.Combine(folder, "二月.csv")})
+            host.Show()
+            host.ButtonFor("分发邮件").PerformClick()
+            Dim screen = OpenForm("中分发")
+            Dim list = OpenRecipients(screen)
+            ImportRange(list, dialogs, "A2:B2")
+            Click(list, "Command7")
+            PickContent(screen, dialogs, "二月!A2:C2")
+            Click(screen, "Check2")
+            TypeBody(screen, "+DYG【单元格内容】")
+            host.Excel.Sheets("二月").Name = "二月份"
+            host.Excel.Sheets(1).Activate()
+            Click(screen, "yl")
+            Assert.DoesNotContain("100", CType(Find(OpenForm("邮件预览"), "WebBrowser1"), WebBrowser).Document.Body.InnerHtml)
+            Assert.Contains("未找到第一位收件人的相关信息，可能会影响预览效果!", dialogs.Messages)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ContentPickedFromColumnAWithoutAddressesKeepsItsColumn()
+        Using dialogs As New Dialogs()
+            Dim screen = OpenMailScreen("称呼,邮箱", "张三,zhang@example.test")
+            PickContent(screen, dialogs, "A1:B2")
+            Assert.Equal("A1:B2", Find(screen, "Text4").Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UncheckingCheck2OrCheck4TakesTheirPlaceholderOut()
+        Using dialogs As New Dialogs()
+            Dim screen = OpenMailScreen(Sheet)
+            TypeBody(screen, "<P>您好</P>+DYG【单元格内容】")
+            Click(screen, "Check2")
+            Click(screen, "Check2")
+            Assert.DoesNotContain("【单元格内容】", Body(screen))
+            TypeBody(screen, "<P>您好</P>+DY【单元格内容】+GS【单元格格式】")
+            Click(screen, "Check4")
+            Click(screen, "Check4")
+            Assert.DoesNotContain("【单元格格式】", Body(screen))
         End Using
     End Sub
 
@@ -62,10 +151,7 @@ Public Class RecipientTests
         Using dialogs As New Dialogs()
             Dim screen = OpenMailScreen(Sheet)
             Dim list = OpenRecipients(screen)
-            Click(list, "Command1")
-            Dim group = "客户" & Guid.NewGuid().ToString("N").Substring(0, 6)
-            Find(OpenForm("中新建组"), "Text1").Text = group
-            Click(OpenForm("中新建组"), "Button1")
+            Dim group = NewGroup(list)
             ImportRange(list, dialogs, "A2:C4")
             Click(list, "Command5")
             Dim groups = CType(Find(list, "Combo1"), ComboBox)
@@ -74,6 +160,41 @@ Public Class RecipientTests
             Dim rows = CType(Find(list, "ListView1"), ListView).Items.Cast(Of ListViewItem)().Select(Function(r) r.Text & "/" & r.SubItems(1).Text & "/" & r.SubItems(2).Text)
             Assert.Equal({"zhang@example.test/张三/先生", "li@example.test/李四/女士", "wang@example.test/王五/先生"}, rows)
             Assert.Contains("本组数据___保存成功！", dialogs.Messages)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FourFieldFileSavedAsAGroupKeepsItsRows()
+        Using dialogs As New Dialogs()
+            Dim file = IO.Path.Combine(NewFolder(), "名单.txt")
+            IO.File.WriteAllText(file, "a@example.test +syrinia+ 甲 +syrinia+ 先生 +syrinia+ 一 +syrinia+ b@example.test +syrinia+ 乙 +syrinia+ 女士 +syrinia+ 二 +syrinia+ ")
+            Dim list = OpenRecipients(OpenMailScreen(Sheet))
+            Dim group = NewGroup(list)
+            dialogs.Prompts.Enqueue(file)
+            Click(list, "Command8")
+            Click(list, "Command5")
+            Dim groups = CType(Find(list, "Combo1"), ComboBox)
+            groups.SelectedIndex = 0
+            groups.SelectedItem = group
+            Assert.Equal({"a@example.test", "b@example.test"}, CType(Find(list, "ListView1"), ListView).Items.Cast(Of ListViewItem)().Select(Function(r) r.Text))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SavingTheAllGroupsEntryDoesNotRepeatItsRows()
+        Using dialogs As New Dialogs()
+            Dim list = OpenRecipients(OpenMailScreen(Sheet))
+            Dim group = NewGroup(list)
+            ImportRange(list, dialogs, "A2:C4")
+            Click(list, "Command5")
+            Dim groups = CType(Find(list, "Combo1"), ComboBox)
+            Dim rows = CType(Find(list, "ListView1"), ListView)
+            groups.SelectedIndex = 0
+            Dim all = rows.Items.Count
+            Click(list, "Command5")
+            groups.SelectedItem = group
+            groups.SelectedIndex = 0
+            Assert.Equal(all, rows.Items.Count)
         End Using
     End Sub
 
@@ -115,6 +236,20 @@ Public Class UnregisteredTests
             Click(screen, "Button1")
             Assert.Equal(20, Received().Count)
             Assert.Contains(dialogs.Messages, Function(m) m.StartsWith("普通用户可以发送20封邮件"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AnAddressThatCannotBeSentToCountsAsFailed()
+        Using dialogs As New Dialogs()
+            Dim screen = OpenMailScreen("邮箱,称呼", "zhang@example.test,张三", "王五,王五")
+            SetSender(screen, "me@example.test")
+            Dim list = OpenRecipients(screen)
+            ImportRange(list, dialogs, "A2:B3")
+            Click(list, "Command7")
+            Click(screen, "RadioButton2")
+            Click(screen, "Button1")
+            Assert.Contains(dialogs.Messages, Function(m) m.StartsWith("共完成发送：2个文件,  失败：1个！"))
         End Using
     End Sub
 

@@ -42,5 +42,14 @@ Namespace ValleVan
         ' Registration.
         Public jcy As Boolean
         Public zcm As Object = ""
+
+        ''' <summary>
+        ''' An Excel colour number as Dec2Hex writes it (blue-green-red, no leading zeros) as HTML's
+        ''' six-digit red-green-blue: "FF00" (green) gives "00FF00", "FF" (red) gives "FF0000".
+        ''' </summary>
+        Public Function 网页色(十六进制 As String) As String
+            Dim 蓝绿红 As String = Strings.Right("00000" & 十六进制, 6)
+            Return Strings.Right(蓝绿红, 2) & Mid(蓝绿红, 3, 2) & Strings.Left(蓝绿红, 2)
+        End Function
     End Module
 End Namespace

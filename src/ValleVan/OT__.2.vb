@@ -48,7 +48,11 @@ Partial Public Class OT邮箱
         yall = ""
         dygqx = ""
         If TextBox1.Text <> "" Then 元值()
+        Err.Clear()
         Globals.ThisAddIn.Application.Workbooks(wn).Sheets(sn).Activate()
+        ' Rows come only from the picked range's own sheet: when it can't be activated, the
+        ' recipient is not found.
+        If Err.Number <> 0 Then Exit Sub
         Globals.ThisAddIn.Application.Range(rn).Select()
         Dim ksh, ksl, rk, ck, 最底行, hs, ls As Long
         ksh = Globals.ThisAddIn.Application.Selection.Row
@@ -56,7 +60,7 @@ Partial Public Class OT邮箱
         rk = Globals.ThisAddIn.Application.Selection.Rows.Count
         ck = Globals.ThisAddIn.Application.Selection.Columns.Count
         If rk > 65532 Then
-            最底行 = Globals.ThisAddIn.Application.ActiveSheet.UsedRange.EntireRow.Rows.Count
+            最底行 = Globals.ThisAddIn.Application.ActiveSheet.UsedRange.Row + Globals.ThisAddIn.Application.ActiveSheet.UsedRange.EntireRow.Rows.Count - 1
         Else
             最底行 = ksh + rk - 1
         End If

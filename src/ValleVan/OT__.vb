@@ -538,9 +538,9 @@ ByVal e As System.EventArgs) Handles Check1.Click
         If Check2.Checked = True Then
             hqyxdz = sj1
             If Check4.Checked = True Then
-                ylzw = Replace(rpsss, "+DY【单元格内容】+GS【单元格格式】", dygqx)
+                ylzw = Replace(ylzw, "+DY【单元格内容】+GS【单元格格式】", dygqx)
             Else
-                ylzw = Replace(rpsss, "+DYG【单元格内容】", dygqx)
+                ylzw = Replace(ylzw, "+DYG【单元格内容】", dygqx)
             End If
         End If
         If Text3.Text Like "*@*" Then

@@ -17,6 +17,9 @@ Partial Public Class 中分发
         ' variables already hold.
         On Error Resume Next
         Globals.ThisAddIn.Application.Workbooks(wn).Sheets(sn).Activate()
+        ' Rows come only from the picked range's own sheet: when it can't be activated, the
+        ' recipient is not found.
+        If Err.Number <> 0 Then yall = "" : tjsbx = tjsbx & hqyxdz & "；" : Exit Sub
         Globals.ThisAddIn.Application.Range(rn).Select()
         '确定起始行、列 
         Dim lr As Long '总行数 
@@ -29,7 +32,8 @@ Partial Public Class 中分发
         Dim ksh As Long '开始行 
         Dim ksl As Long '开始列 
         '----- '使用单元格 
-        lr = Globals.ThisAddIn.Application.ActiveSheet.UsedRange.EntireRow.Rows.Count
+        ' The used range's last row: its first row plus its row count, less one.
+        lr = Globals.ThisAddIn.Application.ActiveSheet.UsedRange.Row + Globals.ThisAddIn.Application.ActiveSheet.UsedRange.EntireRow.Rows.Count - 1
         ksh = Globals.ThisAddIn.Application.Selection.Row  '开始行
         ksl = Globals.ThisAddIn.Application.Selection.Column '开始列 
         '选中的行数、列数
@@ -38,7 +42,7 @@ Partial Public Class 中分发
         rk = Globals.ThisAddIn.Application.Selection.Rows.Count  '选中的行数 
         ck = Globals.ThisAddIn.Application.Selection.Columns.Count  '选中的列数 
         ' Selecting whole columns gives a huge row count, so the loop stops at the used range's
-        ' row count instead of scanning to the bottom of the sheet.
+        ' last row instead of scanning to the bottom of the sheet.
         If rk > 65532 Then
             最底行 = lr
         Else
@@ -120,7 +124,7 @@ Partial Public Class 中分发
                             tdht = Globals.ThisAddIn.Application.Selection.Rows.Count '单元格所含行数 tjdk
                             tdwd = Globals.ThisAddIn.Application.Selection.Columns.Count '单元格所含列数 tjdk
                             If tdht > 1 Then
-                                xyzh = "rowSpan=" & CStr(tdht)  '跨行时，设行跨度
+                                xyzh = " rowSpan=" & CStr(tdht)  '跨行时，设行跨度
                             Else
                                 xyzh = ""
                             End If
@@ -150,15 +154,13 @@ Partial Public Class 中分发
                             td2 = Globals.ThisAddIn.Application.Cells(tdrwon, tdlon).Borders.Color
                             ysm = Globals.ThisAddIn.Application.Application.Dec2Hex(td2) '从整数转换为16进制
                             Dim gs As String
-                            ' The hex text is padded at the end and cut to 6 characters. For
-                            ' example, "FF" becomes "FF00000" and then "FF0000".
-                            gs = ysm & CStr("00000") '在末尾补5个零
-                            td3 = Strings.Left(gs, 6)
+                            ' Excel's blue-green-red number as HTML's red-green-blue, e.g. "FF00"
+                            ' (green) gives "00FF00".
+                            td3 = 网页色(ysm)
                             tdbj = "<TD style='border:solid #" & td3 & " 1pt;"
                             td2 = Globals.ThisAddIn.Application.Cells(tdrwon, tdlon).Interior.Color  '取得背景色
                             ysma = Globals.ThisAddIn.Application.Application.Dec2Hex(td2)
-                            gs = ysma & CStr("00000") '在末尾补5个零
-                            td3 = Strings.Left(gs, 6)
+                            td3 = 网页色(ysma)
                             nrdz = "background:#" & td3 & "'"
 
                             TDjq = tdbj & nrdz & xkuan & xyzh & bya & brlx & ">" '写各单元格的首
@@ -202,8 +204,8 @@ Partial Public Class 中分发
                                 ysh1 = Globals.ThisAddIn.Application.Cells(tdrwon, tdlon).Interior.Color
                             End If
                             gs = CStr("color:#")
-                            ysh1 = CStr(Globals.ThisAddIn.Application.Application.Dec2Hex(ysh1)) & CStr("00000")
-                            ysh1 = gs & Strings.Left(ysh1, 6) & CStr("'>")
+                            ysh1 = CStr(Globals.ThisAddIn.Application.Application.Dec2Hex(ysh1))
+                            ysh1 = gs & 网页色(ysh1) & CStr("'>")
                             JCS = zt3 & ysh & ysh1 & bte & ite & yi & tdlk & yi2 & cue & bye & "</font>"  '写单元格的间插数
                             TDhz = TDjq & JCS & "</td>" '组成各单元格 
                         Else
@@ -240,9 +242,8 @@ Partial Public Class 中分发
         If TextBox1.Text Like "*:*" Then
             单元格式D()
             单元格格式D()
-            ' With ":" in TextBox1, whether the table is built depends only on zall, even when no
-            ' row matched.
-            If zall <> "" Then
+            ' With ":" in TextBox1, the table needs the title rows and the recipient's rows.
+            If zall <> "" And yall <> "" Then
                 dygqx = "<table style='width:" & tds & ";border-collapse:collapse;'>" & zall & yall & "</table>"
                 dygqx = Replace(dygqx, "SYRINIA_", " ")
             Else
@@ -320,6 +321,9 @@ Partial Public Class 中分发
             yc = Split(yxt1, "@")
             puay = yc(0)
             smtp0.Credentials = New NetworkCredential(puay, yxt2)
+            ' The login travels inside TLS (STARTTLS); only a server on this machine is spoken to in
+            ' the clear.
+            smtp0.EnableSsl = Not (yxt3 = "127.0.0.1" Or yxt3 = "localhost")
             For i = 0 To hj
                 ' Each attachment entry holds a path after the separator. An empty path adds
                 ' nothing.
@@ -338,6 +342,8 @@ Partial Public Class 中分发
                 End If
                 MsgBox("邮件已发送！")
             Catch st As Exception
+                ' A failed send closes the progress window too.
+                If Check7.Checked = False Then w8.Close()
                 MsgBox(st.Message + vbCr & vbLf & "(如果与服务器连接失败，尝试关闭浏览器的邮箱/重启电脑）")
             Finally
                 ' Disposing the message also releases the attachment files.

@@ -192,6 +192,9 @@ Partial Public Class 中分发
                 nm = temp
 
                 SmtpMail.Credentials = New NetworkCredential(nm, yxt2)
+                ' The login travels inside TLS (STARTTLS); only a server on this machine is spoken to
+                ' in the clear.
+                SmtpMail.EnableSsl = Not (yxt3 = "127.0.0.1" Or yxt3 = "localhost")
 
                 If fjzst > 0 Then
                     For u = 0 To zfjst Step 1
@@ -230,12 +233,13 @@ Partial Public Class 中分发
                                 xpm = Globals.ThisAddIn.Application.ActiveSheet.Name
                                 Globals.ThisAddIn.Application.ActiveSheet.Copy()
                                 ' The copy is saved in the same format family as the source
-                                ' workbook, judged by its extension.
+                                ' workbook, judged by its extension: Excel's file format 56 is .xls,
+                                ' 51 is .xlsx.
                                 If gzbmc Like "*.xls" Then
-                                    Globals.ThisAddIn.Application.ActiveWorkbook.SaveAs(gzbdz & xpm & ".xls", 1)
+                                    Globals.ThisAddIn.Application.ActiveWorkbook.SaveAs(gzbdz & xpm & ".xls", 56)
                                     gzbs = xpm & ".xls"
                                 Else
-                                    Globals.ThisAddIn.Application.ActiveWorkbook.SaveAs(gzbdz & xpm & ".xlsx", 12)
+                                    Globals.ThisAddIn.Application.ActiveWorkbook.SaveAs(gzbdz & xpm & ".xlsx", 51)
                                     gzbs = xpm & ".xlsx"
                                 End If
                                 Globals.ThisAddIn.Application.ActiveWorkbook.Close(True)
@@ -267,9 +271,8 @@ Partial Public Class 中分发
 
                 xxh = Err.Description
 
-                ' A recipient is counted as failed only when the error text contains one of these
-                ' substrings. Other errors are neither counted nor written to the report.
-                If (xxh Like "*服务器*") Or (xxh Like "*邮*") Or (xxh Like "*附件*") Or (xxh Like "*人*") Then
+                ' Any error since Err.Clear counts the recipient as failed, whatever its text.
+                If xxh <> "" Then
                     sjrs = sjrs + 1
                     zx = zx & SJR & "          _" & Err.Description & vbCrLf
                 End If
@@ -384,9 +387,10 @@ Partial Public Class 中分发
 
         Next
 
-        If yhynr0 <> "Y" Then
+        If yhynr0 <> "Y" And COLUMN > 1 Then
 
-            ' The column to the left is tried when the selected column holds no address.
+            ' The column to the left, where there is one, is tried when the selected column holds no
+            ' address.
             For cell1 = ROW0 + 1 To 10 Step 1
 
                 If Globals.ThisAddIn.Application.Cells(cell1, COLUMN - 1).Text Like "*@*" Then

@@ -45,7 +45,7 @@ Public Class 中收人
                 For f = 0 To UBound(Hbshjr) - 1 Step 4
                     If Hbshjr(f) <> "" Then
                         hbgitm = ListView1.Items.Add(Hbshjr(f))
-                        hbgitm.SubItems.AddRange(New String() {Hbshjr(f + 1), Hbshjr(f + 2), Hbshjr(f + 3)})
+                        hbgitm.SubItems.AddRange(New String() {Hbshjr(f + 1), Hbshjr(f + 2), Hbshjr(f + 3), ""})
                     End If
                 Next
             Else
@@ -60,7 +60,9 @@ Public Class 中收人
             Dim Hbshjr() As String
             Dim wbbs As Long
             wbbs = Combo1.Items.Count - 1
-            For f = 0 To wbbs
+            ' Starts at 1, as Command5 does, to skip "全部" itself: a file saved under it holds the
+            ' groups already read.
+            For f = 1 To wbbs
                 fname = System.AppDomain.CurrentDomain.BaseDirectory & "em\" & Combo1.Items(f) & ".ini"
                 ' Group files are joined end to end. This keeps records aligned only because each
                 ' file ends with the separator. The four- or five-field test then applies to all
@@ -76,7 +78,7 @@ Public Class 中收人
                 For f = 0 To UBound(Hbshjr) - 1 Step 4
                     If Hbshjr(f) <> "" Then
                         hbgitm = ListView1.Items.Add(Hbshjr(f))
-                        hbgitm.SubItems.AddRange(New String() {Hbshjr(f + 1), Hbshjr(f + 2), Hbshjr(f + 3)})
+                        hbgitm.SubItems.AddRange(New String() {Hbshjr(f + 1), Hbshjr(f + 2), Hbshjr(f + 3), ""})
                     End If
                 Next
             Else
@@ -190,7 +192,8 @@ Public Class 中收人
         J = ListView1.Items.Count - 1
         For f = 0 To J
             ' This always writes five fields per row, each followed by the separator, so files
-            ' saved here are read back with Step 5.
+            ' saved here are read back with Step 5. Four-field records were read in with an empty
+            ' fifth field.
             zhsj = zhsj & ListView1.Items(f).SubItems(0).Text & " +syrinia+ " & ListView1.Items(f).SubItems(1).Text & " +syrinia+ " & ListView1.Items(f).SubItems(2).Text & " +syrinia+ " & ListView1.Items(f).SubItems(3).Text & " +syrinia+ " & ListView1.Items(f).SubItems(4).Text & " +syrinia+ "
         Next
         If Dir(System.AppDomain.CurrentDomain.BaseDirectory & "em", vbDirectory) = "" Then MkDir(System.AppDomain.CurrentDomain.BaseDirectory & "em")
@@ -226,13 +229,13 @@ Public Class 中收人
         ' therefore be activated first, or the rows would come from the wrong sheet.
         Globals.ThisAddIn.Application.Workbooks(tempWbName).Sheets(sheetName).Activate()
         Globals.ThisAddIn.Application.Range(currentAdd).Select()
-        cs1 = Globals.ThisAddIn.Application.ActiveSheet.UsedRange.EntireRow.rows.Count
+        cs1 = Globals.ThisAddIn.Application.ActiveSheet.UsedRange.Row + Globals.ThisAddIn.Application.ActiveSheet.UsedRange.EntireRow.rows.Count - 1
         xzl = Globals.ThisAddIn.Application.Selection.Row
         col = Globals.ThisAddIn.Application.Selection.Column
         zhh = Globals.ThisAddIn.Application.Selection.rows.Count
         lb = Globals.ThisAddIn.Application.Selection.Columns.Count
         ' A selection this tall is treated as a whole-column selection, so the scan stops at the
-        ' used range's row count instead.
+        ' used range's last row instead.
         If zhh > 65532 Then
             c = cs1
         Else
@@ -362,7 +365,7 @@ Public Class 中收人
                 For hsxu = 0 To UBound(Hbshjr) - 1 Step 4
                     If Hbshjr(hsxu) <> "" Then
                         hbgitm = ListView1.Items.Add(Hbshjr(hsxu))
-                        hbgitm.SubItems.AddRange(New String() {Hbshjr(hsxu + 1), Hbshjr(hsxu + 2), Hbshjr(hsxu + 3)})
+                        hbgitm.SubItems.AddRange(New String() {Hbshjr(hsxu + 1), Hbshjr(hsxu + 2), Hbshjr(hsxu + 3), ""})
                     End If
                 Next
             Else
@@ -459,7 +462,7 @@ Public Class 中收人
             For f0 = 0 To UBound(Hbshjr) - 1 Step 4
                 If Hbshjr(f0) <> "" Then
                     hbgitm = ListView1.Items.Add(Hbshjr(f0))
-                    hbgitm.SubItems.AddRange(New String() {Hbshjr(f0 + 1), Hbshjr(f0 + 2), Hbshjr(f0 + 3)})
+                    hbgitm.SubItems.AddRange(New String() {Hbshjr(f0 + 1), Hbshjr(f0 + 2), Hbshjr(f0 + 3), ""})
                 End If
             Next
         Else

@@ -388,9 +388,8 @@ Partial Public Class 中分发
         mysel = WebBrowser1.Document.DomDocument.Selection.createRange
         Dim mzt As String
         mzt = WebBrowser1.Document.Body.InnerHtml
-        ' Only one content placeholder is inserted; a second click does nothing while one is
-        ' present.
-        If mzt Like "*+DYG【单元格内容】*" Then Exit Sub
+        ' Only one content placeholder is inserted; checking does nothing while one is present.
+        If Check2.Checked = True And mzt Like "*+DYG【单元格内容】*" Then Exit Sub
         If Check2.Checked = True Then
             ' When Check4 is enabled and checked, the combined placeholder already carries the
             ' content part, so nothing is inserted.
@@ -430,7 +429,7 @@ Partial Public Class 中分发
         mysel = WebBrowser1.Document.DomDocument.Selection.createRange
         Dim mzt As String
         mzt = WebBrowser1.Document.Body.InnerHtml
-        If mzt Like "*+GS【单元格格式】*" Then Exit Sub
+        If Check4.Checked = True And mzt Like "*+GS【单元格格式】*" Then Exit Sub
         If Check4.Checked = True Then
             If Check2.Checked = False Then
                 mysel.pasteHTML("+DY【单元格内容】+GS【单元格格式】")
@@ -545,9 +544,9 @@ Partial Public Class 中分发
         If Check2.Checked = True Then
             hqyxdz = yxr
             If Check4.Checked = True Then
-                ylzw = Replace(wszw, "+DY【单元格内容】+GS【单元格格式】", dygqx)
+                ylzw = Replace(ylzw, "+DY【单元格内容】+GS【单元格格式】", dygqx)
             Else
-                ylzw = Replace(wszw, "+DYG【单元格内容】", dygqx)
+                ylzw = Replace(ylzw, "+DYG【单元格内容】", dygqx)
             End If
         End If
         If Not Text3.Text Like "*@*" Then

@@ -15,6 +15,9 @@ Partial Public Class OT邮箱
         ' With errors ignored, any failing COM call is skipped, so an attribute can silently drop
         ' out of the HTML instead of stopping the build.
         Globals.ThisAddIn.Application.Workbooks(wn).Sheets(sn).Activate()
+        ' Rows come only from the picked range's own sheet: when it can't be activated, the
+        ' recipient is not found.
+        If Err.Number <> 0 Then yall = "" : tjsbx &= Module1.hqyxdz & "；" : Exit Sub
         Globals.ThisAddIn.Application.Range(rn).Select()
 
         Dim FstTr, FstTd, FstTdValue, stylestr2, TdStr, TR As String
@@ -40,9 +43,9 @@ Partial Public Class OT邮箱
 
         Dim CurrCol As Long
 
-        ' The used-range row count only applies when the selection exceeds 65532 rows, e.g. a
+        ' The used range's last row only applies when the selection exceeds 65532 rows, e.g. a
         ' whole column. This keeps the loop from scanning to the sheet's end.
-        CurrRow = Globals.ThisAddIn.Application.ActiveSheet.usedrange.entirerow.rows.count
+        CurrRow = Globals.ThisAddIn.Application.ActiveSheet.usedrange.row + Globals.ThisAddIn.Application.ActiveSheet.usedrange.entirerow.rows.count - 1
 
         '表格框内的范围，可以选择的大小
         beginRow = Globals.ThisAddIn.Application.Selection.Row '起始行
@@ -97,7 +100,7 @@ Partial Public Class OT邮箱
                             RowSpan = Globals.ThisAddIn.Application.Selection.Rows.Count
                             ColSpan = Globals.ThisAddIn.Application.Selection.Columns.Count
                             If RowSpan > 1 Then
-                                RowSpan = "rowSpan=" & RowSpan
+                                RowSpan = " rowSpan=" & RowSpan
                             Else
                                 RowSpan = ""
                             End If
@@ -131,16 +134,16 @@ Partial Public Class OT邮箱
                             End If
                             Currr_bordercolor = Globals.ThisAddIn.Application.Cells(td1, td).Borders.Color
                             ' The Excel colour number is turned into hex by the Dec2Hex worksheet
-                            ' function, called late-bound. The result is right-padded to six
-                            ' digits, e.g. 255 gives FF, then FF0000.
+                            ' function, called late-bound, and from blue-green-red into HTML's
+                            ' red-green-blue, e.g. 65280 gives FF00, then 00FF00.
                             Currr_bordercolor1 = CObj(Globals.ThisAddIn.Application.Application).Dec2Hex(Currr_bordercolor)
-                            curr_BackGroundColor = Microsoft.VisualBasic.Left(Currr_bordercolor1 & "00000", 6)
+                            curr_BackGroundColor = 网页色(Currr_bordercolor1)
                             ' The single quote opened here is closed by curr_backc.
                             FstTd = "<TD style='border:solid #" & curr_BackGroundColor & " 1pt;"
                             curr2_BackGroundColor = Globals.ThisAddIn.Application.Cells(td1, td).Interior.Color
 
                             curr2_BackGroundColor1 = CObj(Globals.ThisAddIn.Application.Application).Dec2Hex(curr2_BackGroundColor)
-                            curr_backc = "background:#" & Microsoft.VisualBasic.Left(curr2_BackGroundColor1 & "00000", 6) & "'"
+                            curr_backc = "background:#" & 网页色(curr2_BackGroundColor1) & "'"
                             stylestr2 = FstTd & curr_backc & ColSpan & RowSpan & Curr_HAS & Curr_Vas & ">"
 
                             If Globals.ThisAddIn.Application.Cells(td1, td).Font.Bold = True Then
@@ -187,7 +190,7 @@ Partial Public Class OT邮箱
                             End If
 
                             Currr_bordercolor1 = CObj(Globals.ThisAddIn.Application.Application).Dec2Hex(curr_FontColor)
-                            curr_bor = "color:#" & Microsoft.VisualBasic.Left(Currr_bordercolor1 & "00000", 6) & "'>"
+                            curr_bor = "color:#" & 网页色(Currr_bordercolor1) & "'>"
                             Curr_Color = curr_fontsize & curr_fontname & curr_bor & curr_Bold & curr_Italic & curr_Underline & FstTdValue & curr_Underline1 & curr_Italic1 & curr_Bold1 & "</font>"
                             TdStr = stylestr2 & Curr_Color & "</td>"
                         Else
@@ -204,7 +207,9 @@ Partial Public Class OT邮箱
                 yall = FstTr
                 Exit For
             End If
-            If row = endRow And FstTr = "" Then
+            ' Reached on the selection's last row only when nothing matched, because a match
+            ' leaves the loop early.
+            If row = CurrRow And FstTr = "" Then
                 tjsbx &= Module1.hqyxdz & "；" '添加不成功的邮箱账号地址
             End If
         Next
@@ -216,12 +221,12 @@ Partial Public Class OT邮箱
         On Error Resume Next
         Dim dygwidth As String
         dygwidth = CB1.Text
-        ' A colon in TextBox1 adds zall before yall. The table is then empty whenever zall is
-        ' empty, even if yall has rows.
+        ' A colon in TextBox1 adds zall before yall. The table is then empty whenever zall or yall
+        ' is empty.
         If TextBox1.Text Like "*:*" Then
             单元格式D()
             单元格格式D()
-            If zall <> "" Then
+            If zall <> "" And yall <> "" Then
                 dygqx = "<table style='width:" & dygwidth & ";border-collapse:collapse;'>" & Module1.zall & Module1.yall & "</table>"
                 ' The marker is swapped for a space only after the table is built. This way the
                 ' marker cell counts as non-empty while the cells are collected.
@@ -321,6 +326,9 @@ Partial Public Class OT邮箱
 
                 MsgBox("邮件已发送！")
             Catch ex As Exception
+                ' A failed send also turns screen updating back on and closes the 'sending' window.
+                Globals.ThisAddIn.Application.ScreenUpdating = True
+                If Not Check7.Checked Then 遇置邮箱发送中.Close()
                 MsgBox(ex.Message & vbCrLf & "(如果与服务器连接失败，尝试关闭浏览器的邮箱/重启电脑）")
             Finally
                 ' Releases the mail item on both the success and failure paths.

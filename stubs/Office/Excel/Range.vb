@@ -111,10 +111,12 @@ Namespace Microsoft.Office.Interop.Excel
         ''' <summary>The cells of the range, bounded by the used range for whole rows or columns.</summary>
         Private Iterator Function EachCell() As IEnumerable(Of Cell)
             Dim used = _sheet.UsedRange
-            Dim lastRow = If(Me.LastRow = MaxRows, Math.Max(FirstRow, used.LastRow), Me.LastRow)
-            Dim lastColumn = If(Me.LastColumn = MaxColumns, Math.Max(FirstColumn, used.LastColumn), Me.LastColumn)
-            For r = FirstRow To lastRow
-                For c = FirstColumn To lastColumn
+            Dim firstRow = If(Me.LastRow = MaxRows, Math.Max(Me.FirstRow, used.FirstRow), Me.FirstRow)
+            Dim firstColumn = If(Me.LastColumn = MaxColumns, Math.Max(Me.FirstColumn, used.FirstColumn), Me.FirstColumn)
+            Dim lastRow = If(Me.LastRow = MaxRows, Math.Max(firstRow, used.LastRow), Me.LastRow)
+            Dim lastColumn = If(Me.LastColumn = MaxColumns, Math.Max(firstColumn, used.LastColumn), Me.LastColumn)
+            For r = firstRow To lastRow
+                For c = firstColumn To lastColumn
                     Yield _sheet.Cell(r, c)
                 Next
             Next
@@ -127,11 +129,12 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        ''' <summary>Excel's default member: the cell at RowIndex, ColumnIndex.</summary>
+        ''' <summary>Excel's default member: the cell at RowIndex, ColumnIndex; one off the sheet fails.</summary>
         Public ReadOnly Property Item(RowIndex As Object, Optional ColumnIndex As Object = Nothing) As Object
             Get
                 Dim row = FirstRow + CInt(RowIndex) - 1
                 Dim column = FirstColumn + If(ColumnIndex Is Nothing, 0, CInt(ColumnIndex) - 1)
+                If row < 1 OrElse column < 1 Then Throw New System.Runtime.InteropServices.COMException("应用程序定义或对象定义错误", &H800A03EC)
                 Return New Range(_sheet, row, column, row, column)
             End Get
         End Property

@@ -31,8 +31,12 @@ Namespace Microsoft.Office.Interop.Excel
             Me.Path = path
         End Sub
 
-        ''' <summary>Writes the active sheet as CSV, whatever format is asked for.</summary>
+        ''' <summary>Writes the active sheet as CSV. As in Excel, a .xlsx needs file format 51 and a .xls 56.</summary>
         Public Sub SaveAs(Filename As Object, Optional FileFormat As Object = Nothing)
+            Dim extension = IO.Path.GetExtension(CStr(Filename)).ToLowerInvariant()
+            If FileFormat IsNot Nothing AndAlso (extension = ".xlsx" AndAlso CInt(FileFormat) <> 51 OrElse extension = ".xls" AndAlso CInt(FileFormat) <> 56) Then
+                Throw New System.Runtime.InteropServices.COMException("此扩展名不能用于所选文件类型。", &H800A03EC)
+            End If
             IO.File.WriteAllText(CStr(Filename), ActiveSheet.ToCsv(), Text.Encoding.UTF8)
             Path = IO.Path.GetDirectoryName(CStr(Filename))
             Name = IO.Path.GetFileName(CStr(Filename))
@@ -131,17 +135,19 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        ''' <summary>From A1 to the last row and column that hold a value.</summary>
+        ''' <summary>From the first to the last row and column that hold a value (A1 on an empty sheet).</summary>
         Public ReadOnly Property UsedRange As Range
             Get
-                Dim lastRow = 1, lastColumn = 1
+                Dim firstRow = Integer.MaxValue, firstColumn = Integer.MaxValue, lastRow = 1, lastColumn = 1
                 For Each pair In Cells_
                     If pair.Value.Value IsNot Nothing AndAlso CStr(pair.Value.Value) <> "" Then
+                        firstRow = Math.Min(firstRow, CInt(pair.Key \ 100000))
+                        firstColumn = Math.Min(firstColumn, CInt(pair.Key Mod 100000))
                         lastRow = Math.Max(lastRow, CInt(pair.Key \ 100000))
                         lastColumn = Math.Max(lastColumn, CInt(pair.Key Mod 100000))
                     End If
                 Next
-                Return New Range(Me, 1, 1, lastRow, lastColumn)
+                Return New Range(Me, Math.Min(firstRow, lastRow), Math.Min(firstColumn, lastColumn), lastRow, lastColumn)
             End Get
         End Property
 
