@@ -40,7 +40,7 @@ Namespace MideBex
                 ' The scan starts one column right of the selection, so the first selected column
                 ' is never read; in the example above only columns 3 and 4 are read.
                 For j = C1 + 1 To 列总数
-                    OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(i, j).Activate()
+                    OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(i, j).Select()
                     Dim Cell_value As String
                     Dim 单元格样式 As String
 
@@ -58,9 +58,8 @@ Namespace MideBex
                         Dim FontFlag1 As String   '字体效果
 
 
-                        ' These counts come from the current Selection, not from the single cell,
-                        ' so every cell gets the same row and column markers; a 2-row, 1-column
-                        ' selection gives "行差2" and no column marker.
+                        ' These counts come from the Selection, which selecting the cell made its
+                        ' merge area: a cell merged over 2 rows gives "行差2" and no column marker.
                         R2 = OfficeAddIn.AddInHost.ThisAddIn.Application.Selection.Rows.Count
                         C2 = OfficeAddIn.AddInHost.ThisAddIn.Application.Selection.Columns.Count
                         If R2 > 1 Then
@@ -100,15 +99,15 @@ Namespace MideBex
                         Dim str111 As String
                         '转换8位值到6位RGB
 
-                        str111 = Strings.Left(CObj(OfficeAddIn.AddInHost.ThisAddIn.Application.Application).Dec2Hex(bgColor) & "000000", 6)
+                        str111 = ValleVan.网页色(CObj(OfficeAddIn.AddInHost.ThisAddIn.Application.Application).Dec2Hex(bgColor))
 
                         colorindex1 = "$" & str111 & "$"
 
                         Dim FontColor As String = OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(i, j).Font.Color
 
-                        ' The font colour uses the same six-character padding and is wrapped in
-                        ' "~" marks, as the background colour is in "$" marks.
-                        FontFlag1 = "~" & Strings.Left(CObj(OfficeAddIn.AddInHost.ThisAddIn.Application.Application).Dec2Hex(FontColor) & "000000", 6) & "~"
+                        ' The font colour is turned into six hex digits the same way and is wrapped
+                        ' in "~" marks, as the background colour is in "$" marks.
+                        FontFlag1 = "~" & ValleVan.网页色(CObj(OfficeAddIn.AddInHost.ThisAddIn.Application.Application).Dec2Hex(FontColor)) & "~"
 
                         Dim 样式1 As String
                         样式1 = colorindex1 & FontFlag1 & str44 & str33 & str2 & str6 & ""
@@ -163,7 +162,7 @@ Namespace MideBex
                             字体颜色 = OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(i, j).Interior.Color
                         End If
 
-                        字体颜色样式 = "" & Strings.Left(CObj(OfficeAddIn.AddInHost.ThisAddIn.Application.Application).Dec2Hex(字体颜色) & "", 6) & ""
+                        字体颜色样式 = "" & ValleVan.网页色(CObj(OfficeAddIn.AddInHost.ThisAddIn.Application.Application).Dec2Hex(字体颜色)) & ""
 
                         Dim 样式2 As String
                         样式2 = 字体样式 & 字号样式 & 字体颜色样式 & 空心A & 阴影A & 下划线1 & Cell_value & 下划线2 & 阴影B & 空心B & ""

@@ -184,9 +184,9 @@ Partial Public Class ES邮箱
             ' {m} is filled from Subject only in this Check2 mode.
             SharedState.MailSettings.EmptyValue = Ejsrdz
             If Check4.Checked = True Then
-                SharedState.MailSettings.MailBody = Replace(Efrom, "{m}", SharedState.MailSettings.Subject)
+                SharedState.MailSettings.MailBody = Replace(SharedState.MailSettings.MailBody, "{m}", SharedState.MailSettings.Subject)
             Else
-                SharedState.MailSettings.MailBody = Replace(Efrom, "{m}", SharedState.MailSettings.Subject)
+                SharedState.MailSettings.MailBody = Replace(SharedState.MailSettings.MailBody, "{m}", SharedState.MailSettings.Subject)
             End If
         End If
         ' These checks only warn. The preview window still opens afterwards.

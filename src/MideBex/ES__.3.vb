@@ -68,10 +68,11 @@ Namespace MideBex
                     OfficeIntegration.AddInHost.ThisAddIn.Application.Cells(i, j).Select()
 
                     ' Text is the displayed, formatted value. The non-top-left cells of a merged
-                    ' area read as empty, so they produce no td, and neither do blank cells.
+                    ' area read as empty and produce no td; a blank cell of its own does, so later
+                    ' cells keep their columns.
                     Z替换规则 = OfficeIntegration.AddInHost.ThisAddIn.Application.Cells(i, j).Text
 
-                    If Z替换规则 <> "" Then
+                    If Z替换规则 <> "" Or (OfficeIntegration.AddInHost.ThisAddIn.Application.Selection.Row = i And OfficeIntegration.AddInHost.ThisAddIn.Application.Selection.Column = j) Then
                         sMinSequence = OfficeIntegration.AddInHost.ThisAddIn.Application.Selection.Rows.Count
                         sMaxSequence = OfficeIntegration.AddInHost.ThisAddIn.Application.Selection.Columns.Count
                         If sMinSequence > 1 Then
@@ -102,15 +103,15 @@ Namespace MideBex
                         End If
                         '边框
                         stra3 = OfficeIntegration.AddInHost.ThisAddIn.Application.Cells(i, j).Borders.Color
-                        ' The decimal colour goes through Dec2Hex, is padded on the right with
-                        ' zeros and is cut to six characters. For example, 255 becomes "FF", then
-                        ' "FF00000", then "FF0000".
-                        stra = Strings.Left(OfficeIntegration.AddInHost.ThisAddIn.Application.Application.Dec2Hex(stra3) & "00000", 6)
+                        ' The decimal colour goes through Dec2Hex and from Excel's blue-green-red
+                        ' into HTML's red-green-blue. For example, 65280 becomes "FF00", then
+                        ' "00FF00".
+                        stra = ValleVan.网页色(OfficeIntegration.AddInHost.ThisAddIn.Application.Application.Dec2Hex(stra3))
                         strBorderStyle = "<td style=""border:1px solid #" + stra + ";"
                         strBackColor = OfficeIntegration.AddInHost.ThisAddIn.Application.Cells(i, j).Interior.Color
                         ' The closing quote ends the style attribute here, so the span, align and
                         ' valign attributes that follow stay outside it.
-                        strBackStyle = "background-color:#" + Strings.Left(OfficeIntegration.AddInHost.ThisAddIn.Application.Application.Dec2Hex(strBackColor) & "00000", 6) + """"
+                        strBackStyle = "background-color:#" + ValleVan.网页色(OfficeIntegration.AddInHost.ThisAddIn.Application.Application.Dec2Hex(strBackColor)) + """"
                         ' The result is the opening td tag with its style, spans and alignment,
                         ' ready for the cell content.
                         strTdHead = strBorderStyle + strBackStyle + strcolspan + strrowspan + stra1 + stra2 + ">"
@@ -155,7 +156,7 @@ Namespace MideBex
                         If Z替换规则 = "空白" Then
                             strFontColor = OfficeIntegration.AddInHost.ThisAddIn.Application.Cells(i, j).Interior.Color
                         End If
-                        strColorStyle = "color:#" + Strings.Left(OfficeIntegration.AddInHost.ThisAddIn.Application.Application.Dec2Hex(strFontColor) & "00000", 6) + """>"
+                        strColorStyle = "color:#" + ValleVan.网页色(OfficeIntegration.AddInHost.ThisAddIn.Application.Application.Dec2Hex(strFontColor)) + """>"
                         ' The bold, italic and underline tags open in that order and close in
                         ' reverse, so they nest correctly inside the span.
                         strSpan = strFontSize + strFontFace + strColorStyle + strFontBoldOr + strFontItalicOr + strFontUnderlineOr + Z替换规则 + strFontUnderline + strFontItalic + strFontBold + "</span>"

@@ -18,11 +18,11 @@ Partial Public Class ES邮箱
             起始行 = 1
         End If
         Dim 起始列 As Long = OfficeAddIn.AddInHost.ThisAddIn.Application.Selection.Column
-        Dim 总行数 As Long = OfficeAddIn.AddInHost.ThisAddIn.Application.ActiveSheet.UsedRange.Rows.Count
+        Dim 总行数 As Long = OfficeAddIn.AddInHost.ThisAddIn.Application.ActiveSheet.UsedRange.Row + OfficeAddIn.AddInHost.ThisAddIn.Application.ActiveSheet.UsedRange.Rows.Count - 1
         Dim 选区行数 As Long = OfficeAddIn.AddInHost.ThisAddIn.Application.Selection.Rows.Count
         Dim 总列数 As Long = OfficeAddIn.AddInHost.ThisAddIn.Application.Selection.Columns.Count
         Dim 结束行 As Long
-        ' A selection taller than 65532 rows makes the scan run to the used-range row count;
+        ' A selection taller than 65532 rows makes the scan run to the used range's last row;
         ' otherwise it covers as many rows as the selection has, counted from the start row, so
         ' start 5 with 3 selected rows ends at row 7.
         If 选区行数 > 65532 Then
@@ -155,7 +155,7 @@ Partial Public Class ES邮箱
                             End If
 
                             ' Each non-empty cell adds one description ending in "；" to Result.
-                            myVlue = "格式" + myrange + 内容描述 + U0 & U7 & U9 & 登记可及内容 & UA & "；"
+                            myVlue = "格式" + myrange + 内容描述 + U0 & U7 & U9 & U8 & UA & "；"
 
                             SharedState.MailSettings.Result = SharedState.MailSettings.Result & myVlue
                         End If

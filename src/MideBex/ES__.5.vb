@@ -49,9 +49,9 @@ Partial Public Class ES邮箱
 
             End If
         Next
-        ' The same scan is repeated one column to the left (j - 1) only when the first pass did
-        ' not leave bj equal to the compared lookup value.
-        If bj <> StringResources.StringLookup.wVdcdL3He5(20644) Then
+        ' The same scan is repeated one column to the left (j - 1), where there is one, only when
+        ' the first pass did not leave bj equal to the compared lookup value.
+        If bj <> StringResources.StringLookup.wVdcdL3He5(20644) And j > 1 Then
             For rowIndex = i + 1 To 10
                 If CallByName(OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(rowIndex, j - 1), StringResources.StringLookup.wVdcdL3He5(20650), CallType.Get) Like StringResources.StringLookup.wVdcdL3He5(20662) Then
 

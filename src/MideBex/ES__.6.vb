@@ -79,9 +79,9 @@ Partial Public Class ES邮箱
             Dim bodyHtml, originalHtml As String
             Dim parts() As String
             Dim range As mshtml.IHTMLTxtRange
-            ' The range comes from a late-bound createTextRange call on the DOM document; its
-            ' htmlText and text decide which branch runs and what gets replaced.
-            range = WebBrowser1.Document.DomDocument.createTextRange
+            ' The range is the user's selection; its htmlText and text decide which branch runs
+            ' and what gets replaced.
+            range = selection.createRange
             selectedHtml = range.htmlText
             selectedText = range.text
             ' Saves the body into SavedHtml before any edit, so the swap buttons can restore it,
@@ -91,6 +91,8 @@ Partial Public Class ES邮箱
             originalHtml = bodyHtml
             Dim styleValue As String
             styleValue = SecurityComboBox.Text
+            ' A span without a colour leaves newHtml the selection itself, so no text is lost.
+            newHtml = selectedHtml
 
             ' Like is case-sensitive here and * matches any run of characters, so only HTML that
             ' begins with an upper-case SPAN tag carrying a style or class attribute and ends with
@@ -140,8 +142,8 @@ Partial Public Class ES邮箱
                     End If
                     ' Worked example: for <SPAN style="color:red">hi</SPAN>, parts(0) is <SPAN
                     ' style=" and parts(1) is :red">hi</SPAN>, giving <SPAN
-                    ' style="font-size:9pt;">12</SPAN>:red">hi</SPAN> when the combo text is 12.
-                    newHtml = parts(0) & "font-size:9pt;"">" & styleValue & "</SPAN>" & parts(1)
+                    ' style="font-size:12pt;color:red">hi</SPAN> when the combo text is 12.
+                    newHtml = parts(0) & "font-size:" & styleValue & "pt;color" & parts(1)
                     bodyHtml = Replace(bodyHtml, selectedHtml, newHtml)
                     ' An unchanged body means the fragment was not found verbatim, so the code
                     ' falls back to pasting a wrapped copy over the range instead of rewriting the
@@ -151,9 +153,9 @@ Partial Public Class ES邮箱
                         ' anything else is rebuilt from plain text, so inline formatting is
                         ' dropped.
                         If ((selectedHtml Like "<P*</P>") Or (selectedHtml Like "<p*</p>") Or (selectedHtml Like "<DIV*</DIV>") Or (selectedHtml Like "<div*</div>")) Then
-                            selectedHtml = "<SPAN style=""font-size:9pt;"">" & styleValue & "<SPAN>" & selectedHtml & "</SPAN>"
+                            selectedHtml = "<SPAN style=""font-size:" & styleValue & "pt;"">" & selectedHtml & "</SPAN>"
                         Else
-                            selectedHtml = "<SPAN style=""font-size:9pt;"">" & styleValue & "<SPAN>" & selectedText & "</SPAN>"
+                            selectedHtml = "<SPAN style=""font-size:" & styleValue & "pt;"">" & selectedText & "</SPAN>"
                         End If
                         range.pasteHTML(selectedHtml)
                         range = Nothing
@@ -169,9 +171,9 @@ Partial Public Class ES邮箱
                 ' Plain selections with no SPAN wrapper always go through pasteHTML, which
                 ' replaces the range in place without touching the rest of the body.
                 If ((selectedHtml Like "<P*</P>") Or (selectedHtml Like "<p*</p>") Or (selectedHtml Like "<DIV*</DIV>") Or (selectedHtml Like "<div*</div>")) Then
-                    selectedHtml = "<SPAN style=""font-size:9pt;"">" & styleValue & "<SPAN>" & selectedHtml & "</SPAN>"
+                    selectedHtml = "<SPAN style=""font-size:" & styleValue & "pt;"">" & selectedHtml & "</SPAN>"
                 Else
-                    selectedHtml = "<SPAN style=""font-size:9pt;"">" & styleValue & "<SPAN>" & selectedText & "</SPAN>"
+                    selectedHtml = "<SPAN style=""font-size:" & styleValue & "pt;"">" & selectedText & "</SPAN>"
                 End If
                 range.pasteHTML(selectedHtml)
                 range = Nothing
@@ -199,7 +201,7 @@ Partial Public Class ES邮箱
             Dim bodyHtml, originalHtml As String
             Dim parts(), tailParts() As String
             Dim range As mshtml.IHTMLTxtRange
-            range = WebBrowser1.Document.DomDocument.createTextRange
+            range = selection.createRange
             selectedHtml = range.htmlText
             selectedText = range.text
             AppSession.SessionSettings.SavedHtml = Me.WebBrowser1.Document.Body.InnerHtml
@@ -207,6 +209,8 @@ Partial Public Class ES邮箱
             originalHtml = bodyHtml
             Dim styleValue As String
             styleValue = EncodingComboBox.Text
+            ' A span without the property leaves newHtml the selection itself, so no text is lost.
+            newHtml = selectedHtml
             If ((((selectedHtml Like "<SPAN style=""*</SPAN>") Or (selectedHtml Like "<SPAN class=*</SPAN>")))) Then
                 If ((((selectedHtml Like "<SPAN style=""font:*</SPAN>") Or (selectedHtml Like "<SPAN style=""FONT-FAMILY*</SPAN>")))) Then
                     ' Same flow as the size handler, but it edits the line-height property. Both
@@ -235,9 +239,8 @@ Partial Public Class ES邮箱
                     If (UBound(parts) < 1) Then
                         parts = Split(selectedHtml, "Line-height:")
                     End If
-                    ' Unlike the branch above, parts(1) is appended whole, without cutting at the
-                    ' semicolon.
-                    newHtml = parts(0) & "line-height:" & styleValue & ";""" & parts(1)
+                    ' The old value is cut off up to its semicolon, as the branch above does.
+                    newHtml = parts(0) & "line-height:" & styleValue & Mid(parts(1), InStr(parts(1), ";"))
                     bodyHtml = Replace(bodyHtml, selectedHtml, newHtml)
                     ' When no verbatim match was replaced, the selection is wrapped in a new
                     ' line-height span and pasted over the range.
@@ -277,9 +280,8 @@ Partial Public Class ES邮箱
         StatusTimer.Interval = 50
         Dim bodyHtml As String
         bodyHtml = WebBrowser1.Document.Body.InnerHtml
-        ' Any body whose HTML begins with a styled paragraph tag and ends with its closing tag is
-        ' emptied, whatever lies between, because * in Like spans everything.
-        If ((bodyHtml Like "<P style=""*</P>") Or (bodyHtml Like "<p style=""*</p>")) Then
+        ' Only the note that 复原 writes is emptied; a body the user wrote is kept.
+        If bodyHtml Like "*如要加入背景图片请放到桌面的images文件夹中并命名为test.gif*" Then
             WebBrowser1.Document.Body.InnerHtml = ""
         End If
 
@@ -315,9 +317,8 @@ Partial Public Class ES邮箱
     End Sub
     Public Sub ExecuteDocumentCommand()     '创建换行回车
         With WebBrowser1.Document.DomDocument
-            ' Creates a BR element through the late-bound DOM document and calls
-            ' insertAdjacentElement on that new element with the position beforeend.
-            .CreateElement("BR").insertAdjacentElement("beforeend")
+            ' Puts a BR at the caret through the late-bound DOM document's selection.
+            .selection.createRange.pasteHTML("<BR>")
         End With
     End Sub
 

@@ -51,7 +51,7 @@ Partial Public Class ES邮箱
 
 
     ''' <summary>
-    ''' Runs the same Insert call on each of two ranges whose addresses come from TextBox1 and
+    ''' Runs the same Replace call on each of two ranges whose addresses come from TextBox1 and
     ''' Text4; an empty box skips its range.
     ''' </summary>
     Public Sub 填充()

@@ -58,9 +58,9 @@ Partial Public Class EX邮箱
                 AddInHost.ThisAddIn.Application.Cells(R, C).Select()
                 Dim RText, RBText As String
                 RText = AddInHost.ThisAddIn.Application.Cells(R, C).Text
-                ' Cells with no displayed text write no td at all, including the hidden cells of a
-                ' merged area, so later cells in the row shift left.
-                If (RText <> "") Then
+                ' The hidden cells of a merged area write no td; a blank cell of its own does, so
+                ' later cells in the row keep their columns.
+                If RText <> "" Or (AddInHost.ThisAddIn.Application.Selection.Row = R And AddInHost.ThisAddIn.Application.Selection.Column = C) Then
                     Dim cw, cc As Long
                     Dim cwText, ccText, cwText1, ccText1, weizhi, BackColor, FColor, FontSize, FontName, FontFace, TextColor, ColorStyle, AllFontStyle, ClearSBroder, ReplaceString, BackStyle, NewReplace, NewReplaceTo, UnderL, UnderR As String
                     cw = AddInHost.ThisAddIn.Application.Selection.Rows.Count

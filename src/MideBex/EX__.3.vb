@@ -32,9 +32,9 @@ Partial Public Class EX邮箱
         Dim b4b As Long, b5b As String
         Dim underOn, underOff, cellHtml, fontHead, fontHtml, sizeAttr, colorAttr, fontSize, fontColor As String
         Dim b1, b2, b3, b4, b5, b6, b7, b8, b9, b10, b11, b12, b13, b14, b15 As Long
-        ' This is the used range's row count. It bounds the search only when the whole column is
+        ' This is the used range's last row. It bounds the search only when the whole column is
         ' selected.
-        b14 = OfficeAddIn.AddInHost.ThisAddIn.Application.ActiveSheet.UsedRange.EntireRow.Rows.Count
+        b14 = OfficeAddIn.AddInHost.ThisAddIn.Application.ActiveSheet.UsedRange.Row + OfficeAddIn.AddInHost.ThisAddIn.Application.ActiveSheet.UsedRange.EntireRow.Rows.Count - 1
         b1 = SharedState.MailSettings.CurrentRow
         ' A CurrentRow below 1 starts the search at row 1.
         If SharedState.MailSettings.CurrentRow < 1 Then b1 = 1
@@ -61,9 +61,9 @@ Partial Public Class EX邮箱
             If SharedState.MailSettings.EmptyValue <> "" And OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(b3, b13).Text = SharedState.MailSettings.EmptyValue Then
                 ' In ContinueMode "1", the next search starts below the matched row.
                 If SharedState.MailSettings.ContinueMode = "1" Then SharedState.MailSettings.CurrentRow = b3 + 1
-                ' Activating the one matched cell makes Selection a single cell. b4 and b5 become
-                ' 1, so only that row is rendered.
-                OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(b3, b13).Activate()
+                ' Selecting the one matched cell makes Selection that cell's merge area, so only its
+                ' rows are rendered.
+                OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(b3, b13).Select()
                 b8 = OfficeAddIn.AddInHost.ThisAddIn.Application.Selection.Row
                 b11 = OfficeAddIn.AddInHost.ThisAddIn.Application.Selection.Column
                 b4 = OfficeAddIn.AddInHost.ThisAddIn.Application.Selection.Rows.Count
@@ -81,27 +81,27 @@ Partial Public Class EX邮箱
                     ' The key column is never output. With columns 2 to 6 selected, columns 3 to 6
                     ' are rendered, or 4 to 6 when Check8 is checked.
                     For b15 = b13 + 1 + b2b To b12
-                        OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(b4b, b15).Activate()
+                        OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(b4b, b15).Select()
                         txt = OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(b4b, b15).Text
-                        ' Cells with empty text add no <td>, so later cells shift left in the HTML
-                        ' row.
-                        If txt <> "" Then
+                        ' The covered cells of a merged area add no <td>; a blank cell of its own
+                        ' does, so later cells keep their columns in the HTML row.
+                        If txt <> "" Or (OfficeAddIn.AddInHost.ThisAddIn.Application.Selection.Row = b4b And OfficeAddIn.AddInHost.ThisAddIn.Application.Selection.Column = b15) Then
                             brd1 = OfficeAddIn.AddInHost.ThisAddIn.Application.Selection.Borders.Weight
                             brd2 = OfficeAddIn.AddInHost.ThisAddIn.Application.Selection.Borders.ThemeColor
                             ' Border weight and theme colour become style text only when they are
                             ' above 1.
                             If brd1 > 1 Then
-                                b1b = "width:" & CStr(brd1)
+                                b1b = "border-width:" & CStr(brd1) & "px;"
                             Else
                                 b1b = ""
                             End If
                             If brd2 > 1 Then
-                                b3b = "color:" & CStr(brd2)
+                                b3b = "border-color:" & CStr(brd2) & ";"
                             Else
                                 b3b = ""
                             End If
                             ' Alignment codes -4131 and -4152 map to left and right, and anything
-                            ' else maps to center. Vertically, -4160 maps to top, -4108 to center,
+                            ' else maps to center. Vertically, -4160 maps to top, -4108 to middle,
                             ' and anything else to bottom.
                             If OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(b4b, b15).HorizontalAlignment = -4131 Then
                                 brd3 = "left"
@@ -113,18 +113,18 @@ Partial Public Class EX邮箱
                             If OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(b4b, b15).VerticalAlignment = -4160 Then
                                 b5b = "top"
                             ElseIf OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(b4b, b15).VerticalAlignment = -4108 Then
-                                b5b = "center"
+                                b5b = "middle"
                             Else
                                 b5b = "bottom"
                             End If
                             bgcolor = OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(b4b, b15).Interior.Color
-                            ' Excel's Dec2Hex gives the colour in hex. It is padded with zeros and
-                            ' cut to six characters, so 255 gives "FF" and then "FF0000".
-                            w = Strings.Left(CObj(OfficeAddIn.AddInHost.ThisAddIn.Application.Application).Dec2Hex(bgcolor) & "000000", 6)
+                            ' Excel's Dec2Hex gives the colour in hex, blue-green-red; it becomes
+                            ' HTML's red-green-blue, so 65280 gives "FF00" and then "00FF00".
+                            w = ValleVan.网页色(CObj(OfficeAddIn.AddInHost.ThisAddIn.Application.Application).Dec2Hex(bgcolor))
                             i = "<td style=" & Chr(34) & "background:#" & w & ";"
                             h = OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(b4b, b15).Font.Color
-                            g = "color:#" & Strings.Left(CObj(OfficeAddIn.AddInHost.ThisAddIn.Application.Application).Dec2Hex(h) & "000000", 6) & ";"
-                            tdHead = i & g & b3b & b1b & brd3 & b5b & Chr(34) & ">"
+                            g = "color:#" & ValleVan.网页色(CObj(OfficeAddIn.AddInHost.ThisAddIn.Application.Application).Dec2Hex(h)) & ";"
+                            tdHead = i & g & b3b & b1b & "text-align:" & brd3 & ";vertical-align:" & b5b & Chr(34) & ">"
                             If OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(b4b, b15).Font.Bold = True Then
                                 boldOn = "<b>"
                                 boldOff = "</b>"
@@ -159,7 +159,7 @@ Partial Public Class EX邮箱
                             ' colour is taken from the fill. The space is then drawn in the
                             ' background colour.
                             If txt = "　" Then fontColor = OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(b4b, b15).Interior.Color
-                            colorAttr = " color=" & Chr(34) & "#" & Strings.Left(CObj(OfficeAddIn.AddInHost.ThisAddIn.Application.Application).Dec2Hex(fontColor) & "000000", 6) & Chr(34) & ">"
+                            colorAttr = " color=" & Chr(34) & "#" & ValleVan.网页色(CObj(OfficeAddIn.AddInHost.ThisAddIn.Application.Application).Dec2Hex(fontColor)) & Chr(34) & ">"
                             fontHtml = fontHead & sizeAttr & colorAttr & boldOn & italicOn & underOn & txt & underOff & italicOff & boldOff & "</font>"
                             cellHtml = tdHead & fontHtml & "</td>"
                         Else

@@ -7,8 +7,8 @@ Partial Public Class EX邮箱
     ''' <summary>
     ''' Asks the user for a cell, then searches the rows below it for a cell whose text contains the
     ''' sender label, first in the same column and then one column to the left. If the label is
-    ''' found, the first letter of the chosen address is replaced with the first character of that
-    ''' label cell's text.
+    ''' found, the first letter of the chosen address is replaced with the column letter of that
+    ''' label cell's address.
     ''' </summary>
     Sub 单元格B()
         On Error Resume Next
@@ -48,8 +48,9 @@ Partial Public Class EX邮箱
                 对齐 = "发件人"
             End If
         Next
-        ' The column to the left is searched only when the chosen column gave no match.
-        If 对齐 <> "发件人" Then
+        ' The column to the left, where there is one, is searched only when the chosen column gave
+        ' no match.
+        If 对齐 <> "发件人" And 列 > 1 Then
             For y = 行 + 1 To 10 '这里定位范围可以自定义修改！
                 If OfficeIntegration.AddInHost.ThisAddIn.Application.Cells(y, 列 - 1).Value Like "*发件人*" Then
                     c2 = OfficeIntegration.AddInHost.ThisAddIn.Application.Cells(y, 列 - 1).Address(0, 0)
@@ -67,8 +68,8 @@ Partial Public Class EX邮箱
             首 = Microsoft.VisualBasic.Left(c2, 1)
             行首 = Microsoft.VisualBasic.Left(_cellAddress, 1)
             ' Only the first character of each string is compared. For example, with "C5" and a
-            ' label cell whose text starts with "B", 首 is "B" and 行首 is "C", so the address
-            ' becomes "B5" and a correction notice is posted.
+            ' label cell at "B7", 首 is "B" and 行首 is "C", so the address becomes "B5" and a
+            ' correction notice is posted.
             If 首 <> 行首 Then
                 列首 = Microsoft.VisualBasic.Right(_cellAddress, Microsoft.VisualBasic.Len(_cellAddress) - 1)
                 _cellAddress = 首 & 列首
@@ -121,10 +122,9 @@ Partial Public Class EX邮箱
                 Me.CB1.Text = cc + ";"
             End If
         End If
-        ' Everything before the last character is multiplied by 1 to force a numeric conversion.
-        ' For example, "120;" becomes 120, which is over 99, so the box is cleared. Text that does
-        ' not convert raises an error, and On Error Resume Next takes over.
-        If Microsoft.VisualBasic.Left(Me.CB1.Text, Microsoft.VisualBasic.Len(Me.CB1.Text) - 1) * 1 > 99 Then
+        ' Each copy address ends with ";", so the number of ";" is the number of addresses; over 99
+        ' clears the box.
+        If UBound(Split(Me.CB1.Text, ";")) > 99 Then
             MsgBox("抄送账号过多（超过99个），将导致未知错误！请更改抄送人设置，只在主送里设置！", vbInformation, "发送系统提醒您")
             Me.CB1.Text = ""
 
@@ -281,13 +281,12 @@ Partial Public Class EX邮箱
         ' copied.
         S1 = Me.WebBrowser1.Document.Body.InnerHtml
         ' Replace$ compares case-sensitively by default, so only these exact spellings are
-        ' removed. Only the opening fragment of a tag is removed: "<P class=x>" becomes "
-        ' class=x>".
-        S2 = Replace$(S1, "<FORM", "")
+        ' removed. Only bare opening tags go: "<P class=x>" or "<PRE>" stay whole.
+        S2 = Replace$(S1, "<FORM>", "")
         S2 = Replace$(S2, "</FORM>", "")
         S2 = Replace$(S2, "< FORM", "")
         S2 = Replace$(S2, "< /FORM>", "")
-        S2 = Replace$(S2, "<P", "")
+        S2 = Replace$(S2, "<P>", "")
         S2 = Replace$(S2, "</BODY>", "")
         S2 = Replace$(S2, "<BODY>", "")
         S2 = Replace$(S2, "</div>", "")

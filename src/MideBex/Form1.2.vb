@@ -31,13 +31,13 @@ Partial Public Class 中分发
         ' Application.Range resolves against the active sheet. Selecting the range lets the next
         ' lines read its first row, first column and size from Selection.
         OfficeAddIn.AddInHost.ThisAddIn.Application.Range(_rangeAddress).Select()
-        UsedColCount = OfficeAddIn.AddInHost.ThisAddIn.Application.ActiveSheet.UsedRange.Cells.Columns.Count
+        UsedColCount = OfficeAddIn.AddInHost.ThisAddIn.Application.ActiveSheet.UsedRange.Column + OfficeAddIn.AddInHost.ThisAddIn.Application.ActiveSheet.UsedRange.Cells.Columns.Count - 1
         SelStartCol = OfficeAddIn.AddInHost.ThisAddIn.Application.Selection.Column
         SelStartRow = OfficeAddIn.AddInHost.ThisAddIn.Application.Selection.Row
         SelColCount = OfficeAddIn.AddInHost.ThisAddIn.Application.Selection.Columns.Count
         SelRowCount = OfficeAddIn.AddInHost.ThisAddIn.Application.Selection.Rows.Count
         ' A whole-row selection reports more columns than any sheet uses, so the end is cut to the
-        ' used-range column count: a start of 1 with 10 used columns gives an end of 10.
+        ' used range's last column: used columns 1 to 10 give an end of 10.
         If (SelColCount > 65532) Then
             SelEndCol = UsedColCount
         Else
@@ -51,14 +51,13 @@ Partial Public Class 中分发
         ' Cleared first so an unmatched key leaves an empty result rather than the previous run's
         ' text.
         SharedState.MailSettings.Result = ""
-        ' The index runs over the selection's column numbers but is passed as the row argument of
-        ' Cells, with SelStartRow as the column argument.
-        For SelRngRow = SelStartCol To SelEndCol
+        ' The index runs over the selection's rows; the key is in its first column.
+        For SelRngRow = SelStartRow To SelRngColumn
             ' Runs only when a key is set and this cell's value equals it.
-            If Not SharedState.MailSettings.EmptyValue = "" And OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(SelRngRow, SelStartRow).Value = SharedState.MailSettings.EmptyValue Then
+            If Not SharedState.MailSettings.EmptyValue = "" And OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(SelRngRow, SelStartCol).Value = SharedState.MailSettings.EmptyValue Then
                 ' Selecting a cell in a merged area selects the whole area, so the counts below
                 ' give the key's merged span, and Q walks every row of it.
-                OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(SelRngRow, SelStartRow).Select()
+                OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(SelRngRow, SelStartCol).Select()
                 SelRow1 = OfficeAddIn.AddInHost.ThisAddIn.Application.Selection.Row
                 SelColumn1 = OfficeAddIn.AddInHost.ThisAddIn.Application.Selection.Column
                 SelRowCount1 = OfficeAddIn.AddInHost.ThisAddIn.Application.Selection.Rows.Count
@@ -70,9 +69,9 @@ Partial Public Class 中分发
                 SharedState.MailSettings.Result = ""
 
                 For Q = SelRow1 To SelRngColumn1
-                    ' Starts one past SelStartRow, which skips the key's own position, and ends at
-                    ' SelRngColumn. The index is passed as the column argument of Cells.
-                    For Column = SelStartRow + 1 To SelRngColumn
+                    ' Starts one past the key's column, which skips the key itself, and ends at the
+                    ' selection's last column.
+                    For Column = SelStartCol + 1 To SelEndCol
                         ' Selected again so that Selection reports this cell's merged area, which
                         ' gives the spans below.
                         OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(Q, Column).Select()
@@ -211,7 +210,7 @@ Partial Public Class 中分发
             ' Reached only when no match has exited the loop earlier. At the last index the key is
             ' appended to the log with "没有找到!" and a carriage return, so repeated calls build one
             ' line per missing key.
-            If SelRngRow = SelEndCol And rgAutoAddress = "" Then
+            If SelRngRow = SelRngColumn And rgAutoAddress = "" Then
                 SharedState.MailSettings.ErrorLog = SharedState.MailSettings.ErrorLog & SharedState.MailSettings.EmptyValue & "没有找到!" + Chr(13)
             End If
 

@@ -26,9 +26,8 @@ Partial Public Class EX邮箱
             单元格式D()
             单元格格式D()
             If SharedState.MailSettings.PrimaryText <> "" Then
-                ' Chr(34), Chr(43) and Chr(39) are a double quote, a plus sign and an apostrophe,
-                ' so the font-family reads "+'Verdana'+".
-                SharedState.MailSettings.dp_ba = "<div style=" & Chr(34) & "MARGIN: 0px;FONT-SIZE: 10.5pt; FONT-FAMILY: " & Chr(34) & Chr(43) & Chr(39) & "Verdana" & Chr(39) & Chr(43) & Chr(34) & ";" & Chr(34) & ">" & ba11111 & "<br>" & SharedState.MailSettings.PrimaryText & SharedState.MailSettings.Result & "</div>"
+                ' Chr(39) is an apostrophe, so the font-family reads 'Verdana'.
+                SharedState.MailSettings.dp_ba = "<div style=" & Chr(34) & "MARGIN: 0px;FONT-SIZE: 10.5pt; FONT-FAMILY: " & Chr(39) & "Verdana" & Chr(39) & ";" & Chr(34) & ">" & ba11111 & "<br>" & SharedState.MailSettings.PrimaryText & SharedState.MailSettings.Result & "</div>"
 
                 ' vbBinaryCompare is case-sensitive, so only the exact "ARIAL, sans-serif" is
                 ' replaced.
@@ -39,7 +38,7 @@ Partial Public Class EX邮箱
         Else
             单元格格式D()
             If SharedState.MailSettings.Result <> "" Then
-                SharedState.MailSettings.dp_ba = "<div style=" & Chr(34) & "MARGIN: 0px;FONT-SIZE: 10.5pt; FONT-FAMILY: " & Chr(34) & Chr(43) & Chr(39) & "仿宋" & Chr(39) & Chr(43) & Chr(34) & ";" & Chr(34) & ">" & ba11111 & "<br>" & SharedState.MailSettings.Result & "</div>"
+                SharedState.MailSettings.dp_ba = "<div style=" & Chr(34) & "MARGIN: 0px;FONT-SIZE: 10.5pt; FONT-FAMILY: " & Chr(39) & "仿宋" & Chr(39) & ";" & Chr(34) & ">" & ba11111 & "<br>" & SharedState.MailSettings.Result & "</div>"
                 SharedState.MailSettings.dp_ba = Replace(SharedState.MailSettings.dp_ba, "Verdana", "仿宋", 1, , vbBinaryCompare)
             Else
                 SharedState.MailSettings.dp_ba = ""

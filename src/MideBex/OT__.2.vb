@@ -60,9 +60,9 @@ Namespace MideBex
                     ' Selection counts below give the merge size.
                     OfficeIntegration.AddInHost.ThisAddIn.Application.Cells(m, n).Select()
                     BBB = OfficeIntegration.AddInHost.ThisAddIn.Application.Cells(m, n).Text
-                    ' Cells with empty text, including the covered parts of a merge, emit nothing,
-                    ' so spanned cells are not written twice.
-                    If BBB <> "" Then
+                    ' The covered parts of a merge emit nothing, so spanned cells are not written
+                    ' twice; a blank cell of its own is written, so later cells keep their columns.
+                    If BBB <> "" Or (OfficeIntegration.AddInHost.ThisAddIn.Application.Selection.Row = m And OfficeIntegration.AddInHost.ThisAddIn.Application.Selection.Column = n) Then
                         合并列数 = OfficeIntegration.AddInHost.ThisAddIn.Application.Selection.Columns.Count
                         合并行数 = OfficeIntegration.AddInHost.ThisAddIn.Application.Selection.Rows.Count
                         ' A merge three columns wide gives " colspan=3"; a single cell adds no
@@ -100,13 +100,13 @@ Namespace MideBex
 
                         '背景颜色
                         格式 = OfficeIntegration.AddInHost.ThisAddIn.Application.Cells(m, n).Interior.Color
-                        ' Appending "000000" and keeping six characters pads a short result on the
-                        ' right; "FF" becomes "FF0000".
-                        DJ = Strings.Left(OfficeIntegration.AddInHost.ThisAddIn.Application.Application.RGB(格式) & "000000", 6)
+                        ' Dec2Hex gives Excel's blue-green-red number in hex, which becomes HTML's
+                        ' red-green-blue: 65280 gives "FF00", then "00FF00".
+                        DJ = ValleVan.网页色(OfficeIntegration.AddInHost.ThisAddIn.Application.Application.Dec2Hex(格式))
                         BB = "<TD BGCOLOR='#" & DJ & "'"
                         '字体颜色
                         cc = OfficeIntegration.AddInHost.ThisAddIn.Application.Cells(m, n).Font.Color
-                        SJ = " style='color:#" & Strings.Left(OfficeIntegration.AddInHost.ThisAddIn.Application.Application.RGB(cc) & "000000", 6) & "'"
+                        SJ = " style='color:#" & ValleVan.网页色(OfficeIntegration.AddInHost.ThisAddIn.Application.Application.Dec2Hex(cc)) & "'"
                         ' Opening tag order: background, font colour style, rowspan, colspan,
                         ' horizontal then vertical alignment.
                         AAA = BB & SJ & SS & LBT & B & 对齐方式 & ">"
@@ -149,7 +149,7 @@ Namespace MideBex
                         If BBB = " " Then
                             字色 = OfficeIntegration.AddInHost.ThisAddIn.Application.Cells(m, n).Interior.Color
                         End If
-                        字色格式 = "' color=" & Strings.Left(OfficeIntegration.AddInHost.ThisAddIn.Application.Application.RGB(字色) & "000000", 6) & ">"
+                        字色格式 = "' color=" & ValleVan.网页色(OfficeIntegration.AddInHost.ThisAddIn.Application.Application.Dec2Hex(字色)) & ">"
                         单元格 = 字号 & 字体名 & 字色格式 & 加深边框 & 斜体开 & 下划线开 & BBB & 下划线关 & 斜体关 & 加浅边框 & "</font>"
                         ' Tags nest as font, bold, italic, underline around the text, closed in
                         ' reverse order.

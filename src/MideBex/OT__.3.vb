@@ -106,8 +106,8 @@ Partial Public Class OT邮箱
                                     verticalTag = "/FX文字色"
                                 End If
                             End If
-                            fontValue = AddInHost.ThisAddIn.Application.Cells(cellRow, cellColumn).Font.Bold
-                            ' The Bold value's text is passed to Evaluate and suffixed with
+                            fontValue = AddInHost.ThisAddIn.Application.Cells(cellRow, cellColumn).Font.Color
+                            ' The font colour's text is passed to Evaluate and suffixed with
                             ' "!Color". Only the first six characters are kept.
                             fontColorText = Strings.Left(AddInHost.ThisAddIn.Application.Application.Evaluate(fontValue) & "!Color", 6)
                             fontColorTag = "/FC" & fontColorText & "字体颜色"
@@ -181,9 +181,9 @@ Partial Public Class OT邮箱
                 MailSettings.Result = tableHtml
                 Exit For
             End If
-            ' Appends the sought value and a newline to ErrorLog, so repeated runs build up one
-            ' line per logged value.
-            If rowIndex = blockEndRow And tableHtml = "" Then
+            ' On the selection's last row with nothing matched, appends the sought value and a
+            ' newline to ErrorLog, so repeated runs build up one line per logged value.
+            If rowIndex = endRow And tableHtml = "" Then
                 MailSettings.ErrorLog = MailSettings.ErrorLog & MailSettings.EmptyValue & vbNewLine
             End If
         Next rowIndex

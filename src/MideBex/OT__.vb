@@ -87,7 +87,7 @@ Partial Public Class OT邮箱
             SharedState.MailSettings.html内容 = xg
             SharedState.MailSettings.预览内容 = mm3_preview
         End If
-        If Not Text3.Text Like "*%a%*" Then MsgBox("[%A%]是不需要变量的,应删除", 48, "完成")
+        If Text3.Text Like "*%a%*" Then MsgBox("[%A%]是不需要变量的,应删除", 48, "完成")
         ' This check runs before OLE_IMG is cleared below, so it sees the image state produced by
         ' the loop.
         If Check2.Checked = True And SharedState.MailSettings.OLE_IMG = "" Then MsgBox("未在单元格插入图片,操作无效", 48, "完成")
@@ -251,7 +251,7 @@ Partial Public Class OT邮箱
                 t1 = "收件人"
             End If
         Next
-        If t1 <> "收件人" Then
+        If t1 <> "收件人" And N2 > 1 Then
             For F = N1 + 1 To 10
                 If OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(F, N2 - 1).Value Like "收件人*:" Then
                     a11 = OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(F, N2 - 1).Address(0, 0)

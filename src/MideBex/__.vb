@@ -456,8 +456,7 @@ Partial Public Class OT邮箱
     Private Sub PickForeColor(ByVal e As Object, ByVal k As System.EventArgs) Handles ToolStripButton4.Click
         On Error Resume Next
         _colorTarget = StringResources.StringLookup.GetString(68304)
-        ' 颜色转换 runs after this block whether or not OK was pressed. If the dialog is dismissed,
-        ' the digit fields keep their values from the previous pick.
+        ' 颜色转换 applies the colour only when OK was pressed; a dismissed dialog changes nothing.
         If GetColorDialog.ShowDialog = DialogResult.OK Then
             With GetColorDialog.Color
                 Dim red As Integer
@@ -477,8 +476,8 @@ Partial Public Class OT邮箱
                 _greenLow = green Mod 16
                 _blueLow = blue Mod 16
             End With
+            颜色转换()
         End If
-        颜色转换()
 
     End Sub
 
@@ -539,8 +538,8 @@ Partial Public Class OT邮箱
                 _greenLow = green Mod 16
                 _blueLow = blue Mod 16
             End With
+            颜色转换()
         End If
-        颜色转换()
     End Sub
 
 End Class

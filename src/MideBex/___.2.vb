@@ -157,9 +157,9 @@ Partial Public Class 中分发
         If Check2.Checked = True Then    '中格式中的变量采用固定值
             EmptyValue = t
             If Check4.Checked = True Then
-                PidNewTitle = Replace(zh, "——", PidStrX, 1)
+                PidNewTitle = Replace(PidNewTitle, "——", PidStrX, 1)
             Else
-                PidNewTitle = Replace(zh, "<P/> ——", PidStrX, 1)
+                PidNewTitle = Replace(PidNewTitle, "<P/> ——", PidStrX, 1)
             End If
         End If
 

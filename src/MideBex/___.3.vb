@@ -178,6 +178,7 @@ Namespace MideBex
             StatusLabel2.Enabled = True
             Label3.Enabled = True
             Label4.Enabled = True
+            Label5.Enabled = True
 
             Text4.Enabled = True
             Picture2.Visible = False
@@ -284,9 +285,9 @@ Namespace MideBex
                 End If
             Next
 
-            ' If nothing was found in the picked column, the same rows in the column to its left
-            ' are checked.
-            If 表格单元格 <> "Makeg+1" Then
+            ' If nothing was found in the picked column, the same rows in the column to its left,
+            ' where there is one, are checked.
+            If 表格单元格 <> "Makeg+1" And lj > 1 Then
                 For hs As Integer = xj + 1 To 10
                     If OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(hs, lj - 1) Like "*@*" Then
                         ch = OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(hs, lj - 1).Address(0, 0)

@@ -48,16 +48,16 @@ Partial Public Class 中分发
         ' one wins.
         For rrr = SelectedRowIndex + 1 To 10
             If OfficeIntegration.AddInHost.ThisAddIn.Application.Cells(rrr, SelectedColumnIndex).Value Like "*FIRST*" Then
-                SUBLIST = OfficeIntegration.AddInHost.ThisAddIn.Application.Cells(rrr, SelectedColumnIndex).Value(0, 0)
+                SUBLIST = OfficeIntegration.AddInHost.ThisAddIn.Application.Cells(rrr, SelectedColumnIndex).Address(0, 0)
                 JUDGE = "FIRST"
             End If
         Next
         ' Only when the picked column has no marker are the same rows searched one column to the
-        ' left.
-        If JUDGE <> "FIRST" Then
+        ' left, where there is one.
+        If JUDGE <> "FIRST" And SelectedColumnIndex > 1 Then
             For rrr = SelectedRowIndex + 1 To 10
                 If OfficeIntegration.AddInHost.ThisAddIn.Application.Cells(rrr, SelectedColumnIndex - 1).Value Like "*FIRST*" Then
-                    SUBLIST = OfficeIntegration.AddInHost.ThisAddIn.Application.Cells(rrr, SelectedColumnIndex - 1).Value(0, 0)
+                    SUBLIST = OfficeIntegration.AddInHost.ThisAddIn.Application.Cells(rrr, SelectedColumnIndex - 1).Address(0, 0)
                     JUDGE = "FIRST"
                 End If
             Next
@@ -388,8 +388,8 @@ Partial Public Class 中分发
                     doc = WebBrowser1.Document.Body.InnerHtml
                     doc = Replace(doc, "Box1", "")
                     doc = Replace(doc, "Box2", "")
-                    doc = Replace(doc, "style=""""", "style=""PADDING-RIGHT: 0.19cm; PADDING-LEFT: 0.19cm; FONT-SIZE: 10pt; PADDING-BOTTOM: 0.19cm; WORD-SPACING: 0pt; MARGIN: 0px; LINE-HEIGHT: 130%; PADDING-TOP: 0.19cm; TEXT-ALIGN: justify; TEXT-JUSTIFY: inter-ideograph; FONT-FAMILY: 宋体; text-indent:0.74cm;"">")
-                    doc = Replace(doc, "style="" """, "style=""PADDING-RIGHT: 0.19cm; PADDING-LEFT: 0.19cm; FONT-SIZE: 10pt; PADDING-BOTTOM: 0.19cm; WORD-SPACING: 0pt; MARGIN: 0px; LINE-HEIGHT: 130%; PADDING-TOP: 0.19cm; TEXT-ALIGN: justify; TEXT-JUSTIFY: inter-ideograph; FONT-FAMILY: 宋体; text-indent:0.74cm;"">")
+                    doc = Replace(doc, "style=""""", "style=""PADDING-RIGHT: 0.19cm; PADDING-LEFT: 0.19cm; FONT-SIZE: 10pt; PADDING-BOTTOM: 0.19cm; WORD-SPACING: 0pt; MARGIN: 0px; LINE-HEIGHT: 130%; PADDING-TOP: 0.19cm; TEXT-ALIGN: justify; TEXT-JUSTIFY: inter-ideograph; FONT-FAMILY: 宋体; text-indent:0.74cm;""")
+                    doc = Replace(doc, "style="" """, "style=""PADDING-RIGHT: 0.19cm; PADDING-LEFT: 0.19cm; FONT-SIZE: 10pt; PADDING-BOTTOM: 0.19cm; WORD-SPACING: 0pt; MARGIN: 0px; LINE-HEIGHT: 130%; PADDING-TOP: 0.19cm; TEXT-ALIGN: justify; TEXT-JUSTIFY: inter-ideograph; FONT-FAMILY: 宋体; text-indent:0.74cm;""")
                     WebBrowser1.Document.Body.InnerHtml = doc
                     out.findText(ext)
                     out.select()

@@ -140,9 +140,9 @@ Partial Public Class 分发邮
 
             If Check2.Checked = True Then
                 单元格内容yl()
-                ' x is carried across iterations, so each pass can only replace markers still left
-                ' after earlier passes.
-                x = Replace(x, ">_<a", CellContentHtml)
+                ' Only the recipient that is found fills the markers; its fields are the ones the
+                ' loop stops with.
+                If Result <> "" Then x = Replace(x, ">_<a", CellContentHtml)
             End If
 
             ' A non-empty Result stops the loop, leaving A, C, D and p from that recipient.
@@ -408,8 +408,8 @@ Partial Public Class 分发邮
 
         Next c
 
-        ' If the picked column has no match, the column to its left is tried.
-        If d <> "Y" Then
+        ' If the picked column has no match, the column to its left, where there is one, is tried.
+        If d <> "Y" And k > 1 Then
             For c = L + 1 To 10
 
                 If ThisAddIn.Application.Cells(c, k - 1) Like "*@*" Then

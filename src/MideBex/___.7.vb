@@ -66,9 +66,9 @@ Partial Public Class 分发邮
                 ' cell.
                 OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(c1, c2).Select()
                 l = OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(c1, c2).Text '单元格内容
-                ' Cells whose displayed Text is empty add nothing, and that includes the
-                ' non-top-left cells of a merged area.
-                If l <> "" Then
+                ' The non-top-left cells of a merged area add nothing; a blank cell of its own
+                ' does, so later cells keep their columns.
+                If l <> "" Or (OfficeAddIn.AddInHost.ThisAddIn.Application.Selection.Row = c1 And OfficeAddIn.AddInHost.ThisAddIn.Application.Selection.Column = c2) Then
                     r2 = OfficeAddIn.AddInHost.ThisAddIn.Application.Selection.Rows.Count
                     r1 = OfficeAddIn.AddInHost.ThisAddIn.Application.Selection.Columns.Count
                     ' Span text is added only when the selection covers more than one row or
@@ -155,7 +155,7 @@ Partial Public Class 分发邮
                 Else
                     cellHtml = ""
                 End If
-                ' cellHtml is empty for blank cells, so sWeb grows only with cells that have text.
+                ' cellHtml is empty for covered cells, so sWeb grows only with cells of their own.
                 sWeb = sWeb + cellHtml '单元格属性修饰完毕
             Next
             ' A row with no non-empty cells is left out completely rather than written as an empty

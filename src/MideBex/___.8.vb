@@ -197,7 +197,7 @@ Namespace MideBex
                 End If
                 ' ErrorLog is appended to, never replaced, so messages from repeated calls
                 ' accumulate. Each message is the key followed by a fixed looked-up suffix.
-                If rowIndex = areaLastRow And blockText = "" Then
+                If rowIndex = lastRow And blockText = "" Then
                     SharedState.MailSettings.ErrorLog = SharedState.MailSettings.ErrorLog & SharedState.MailSettings.EmptyValue & StringLookup.wVdcdL3He5(146502)
                 End If
             Next

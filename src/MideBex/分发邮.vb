@@ -32,9 +32,9 @@ Partial Public Class 分发邮
         With OfficeAddIn.AddInHost.ThisAddIn.Application
             .Workbooks(_workbookName).Sheets(_sheetName).Select()
             Dim 列 As Long = .Range(_cellAddress).Column
-            For 行 As Long = .Range(_cellAddress).Row To .ActiveSheet.UsedRange.Rows.Count
+            For 行 As Long = .Range(_cellAddress).Row To .ActiveSheet.UsedRange.Row + .ActiveSheet.UsedRange.Rows.Count - 1
                 If .Cells(行, 列).Text = SharedState.MailSettings.EmptyValue Then
-                    For 右 As Long = 列 + 1 To .ActiveSheet.UsedRange.Columns.Count
+                    For 右 As Long = 列 + 1 To .ActiveSheet.UsedRange.Column + .ActiveSheet.UsedRange.Columns.Count - 1
                         SharedState.MailSettings.CellContentHtml &= "<td>" & .Cells(行, 右).Text & "</td>"
                     Next
                     SharedState.MailSettings.Result = "<tr>" & SharedState.MailSettings.CellContentHtml & "</tr>"

@@ -6,6 +6,7 @@ Namespace mshtml
     End Interface
 
     Public Interface IHTMLSelectionObject
+        Function createRange() As Object
     End Interface
 
     Public Interface IHTMLTxtRange
