@@ -21,6 +21,20 @@ Public Class GroupSendTests
     End Sub
 
     <Fact>
+    Public Sub AServerNotNamedAsThisMachineGetsTheLoginOnlyInsideTls()
+        Using dialogs As New Dialogs()
+            Dim screen = OpenMailScreen("a,b")
+            ' 127.0.0.2 reaches the test server, which speaks no TLS, under another name than 127.0.0.1.
+            SetSender(screen, "me@example.test", "127.0.0.2")
+            Click(screen, "RadioButton1")
+            Find(screen, "Text3").Text = "a@example.test"
+            Click(screen, "Button1")
+            Assert.Empty(Received())
+            Assert.DoesNotContain("邮件已发送！", dialogs.Messages)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SenderWithoutAtSendsNothingAndSaysSo()
         Using dialogs As New Dialogs()
             Dim screen = OpenMailScreen("a,b")

@@ -13,12 +13,12 @@ Public Module Mail
     End Function
 
     ''' <summary>Sets the sender through 设置发件人信息 (Button5), pointing at the local server.</summary>
-    Public Sub SetSender(screen As Form, address As String)
+    Public Sub SetSender(screen As Form, address As String, Optional server As String = "127.0.0.1")
         Click(screen, "Button5")
         Dim sender = OpenForm("中发人")
         Find(sender, "Text1").Text = address
         Find(sender, "Text2").Text = "secret"
-        Find(sender, "Text3").Text = "127.0.0.1"
+        Find(sender, "Text3").Text = server
         Find(sender, "Text4").Text = CStr(Sink.Port)
         Find(sender, "Text5").Text = "发件人"
         Click(sender, "Button1")

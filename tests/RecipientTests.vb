@@ -240,6 +240,21 @@ Public Class UnregisteredTests
     End Sub
 
     <Fact>
+    Public Sub AServerNotNamedAsThisMachineGetsTheLoginOnlyInsideTls()
+        Using dialogs As New Dialogs()
+            Dim screen = OpenMailScreen(Sheet)
+            SetSender(screen, "me@example.test", "127.0.0.2")
+            Dim list = OpenRecipients(screen)
+            ImportRange(list, dialogs, "A2:C2")
+            Click(list, "Command7")
+            Click(screen, "RadioButton2")
+            Click(screen, "Button1")
+            Assert.Empty(Received())
+            Assert.Contains(dialogs.Messages, Function(m) m.StartsWith("共完成发送：1个文件,  失败：1个！"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AnAddressThatCannotBeSentToCountsAsFailed()
         Using dialogs As New Dialogs()
             Dim screen = OpenMailScreen("邮箱,称呼", "zhang@example.test,张三", "王五,王五")

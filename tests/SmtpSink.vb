@@ -1,10 +1,11 @@
-' A small SMTP server on 127.0.0.1 for the tests: it takes every message and keeps it as text.
+' A small SMTP server for the tests, on every address of this machine (127.0.0.1 and 127.0.0.2 among
+' them): it takes every message and keeps it as text, and speaks no TLS.
 Imports System.Net
 Imports System.Net.Sockets
 
 Public Class SmtpSink
     Implements IDisposable
-    Private ReadOnly _listener As New TcpListener(IPAddress.Loopback, 0)
+    Private ReadOnly _listener As New TcpListener(IPAddress.Any, 0)
     Public ReadOnly Messages As New Concurrent.ConcurrentQueue(Of String)
 
     Public Sub New()
@@ -43,6 +44,8 @@ Public Class SmtpSink
                             Messages.Enqueue(data.ToString())
                             envelope.Clear()
                             writer.WriteLine("250 kept")
+                        ElseIf verb = "STARTTLS" Then
+                            writer.WriteLine("454 no TLS here")
                         ElseIf verb = "QUIT" Then
                             writer.WriteLine("221 bye")
                             Exit Do
