@@ -110,23 +110,22 @@ Partial Public Class OT邮箱
                                 ColSpan = ""
                             End If
 
-                            ' -4131 is xlLeft and -4152 is xlRight. Any other alignment, including
-                            ' General, becomes center.
-                            If Globals.ThisAddIn.Application.Cells(td1, td).HorizontalAlignment = -4131 Then
+                            ' Any alignment other than left or right, including General, becomes
+                            ' center.
+                            If Globals.ThisAddIn.Application.Cells(td1, td).HorizontalAlignment = Excel.Constants.xlLeft Then
                                 Curr_HAS = " align=Left "
                             Else
-                                If Globals.ThisAddIn.Application.Cells(td1, td).HorizontalAlignment = -4152 Then
+                                If Globals.ThisAddIn.Application.Cells(td1, td).HorizontalAlignment = Excel.Constants.xlRight Then
                                     Curr_HAS = " align=Right "
                                 Else
                                     Curr_HAS = " align=center "
                                 End If
                             End If
-                            ' -4160 is xlTop and -4108 is xlCenter. Everything else is written as
-                            ' bottom.
-                            If Globals.ThisAddIn.Application.Cells(td1, td).VerticalAlignment = -4160 Then   '上方
+                            ' Any vertical alignment other than top or center is written as bottom.
+                            If Globals.ThisAddIn.Application.Cells(td1, td).VerticalAlignment = Excel.Constants.xlTop Then   '上方
                                 Curr_Vas = " Valign=top "
                             Else
-                                If Globals.ThisAddIn.Application.Cells(td1, td).VerticalAlignment = -4108 Then
+                                If Globals.ThisAddIn.Application.Cells(td1, td).VerticalAlignment = Excel.Constants.xlCenter Then
                                     Curr_Vas = " Valign=center "
                                 Else
                                     Curr_Vas = " Valign=BOTTOM " '下方

@@ -1,3 +1,5 @@
+Imports Microsoft.Office.Interop
+
 Namespace ValleVan
 Partial Public Class OT邮箱
     Inherits System.Windows.Forms.Form
@@ -22,13 +24,13 @@ Partial Public Class OT邮箱
             Globals.ThisAddIn.Application.Range(yx1).Select()
             ' An empty What fills the blank cells of the range with SYRINIA_. 恢复 strips it again,
             ' so the two must always run as a pair.
-            Globals.ThisAddIn.Application.Selection.Replace(What:="", Replacement:="SYRINIA_", LookAt:=2,
-            SearchOrder:=1, MatchCase:=False, SearchFormat:=False, ReplaceFormat:=False)
+            Globals.ThisAddIn.Application.Selection.Replace(What:="", Replacement:="SYRINIA_", LookAt:=Excel.XlLookAt.xlPart,
+            SearchOrder:=Excel.XlSearchOrder.xlByRows, MatchCase:=False, SearchFormat:=False, ReplaceFormat:=False)
         End If
         If yx2 <> "" Then
             Globals.ThisAddIn.Application.Range(yx2).Select()
-            Globals.ThisAddIn.Application.Selection.Replace(What:="", Replacement:="SYRINIA_", LookAt:=2,
-            SearchOrder:=1, MatchCase:=False, SearchFormat:=False, ReplaceFormat:=False)
+            Globals.ThisAddIn.Application.Selection.Replace(What:="", Replacement:="SYRINIA_", LookAt:=Excel.XlLookAt.xlPart,
+            SearchOrder:=Excel.XlSearchOrder.xlByRows, MatchCase:=False, SearchFormat:=False, ReplaceFormat:=False)
         End If
         Globals.ThisAddIn.Application.DisplayAlerts = True
 
@@ -44,8 +46,8 @@ Partial Public Class OT邮箱
         If yx1 <> "" Or yx2 <> "" Then
             ' This replaces across all cells of the active sheet, not only the two ranges. Any
             ' SYRINIA_ text elsewhere on the sheet is removed too.
-            Globals.ThisAddIn.Application.Cells.Replace(What:="SYRINIA_", Replacement:="", LookAt:=2,
-SearchOrder:=1, MatchCase:=False, SearchFormat:=False, ReplaceFormat:=False)
+            Globals.ThisAddIn.Application.Cells.Replace(What:="SYRINIA_", Replacement:="", LookAt:=Excel.XlLookAt.xlPart,
+SearchOrder:=Excel.XlSearchOrder.xlByRows, MatchCase:=False, SearchFormat:=False, ReplaceFormat:=False)
         End If
         Globals.ThisAddIn.Application.DisplayAlerts = True
     End Sub
@@ -545,11 +547,11 @@ ByVal e As System.EventArgs) Handles Check1.Click
         End If
         If Text3.Text Like "*@*" Then
         Else
-            MsgBox("收件人信息为空( +SJR+XB+ZDY将替换为空值 )!", 48, "提示：")
+            MsgBox("收件人信息为空( +SJR+XB+ZDY将替换为空值 )!", MsgBoxStyle.Exclamation, "提示：")
         End If
         If Check2.Checked = True Then
             If dygqx = "" Then
-                MsgBox("未找到第一位收件人的相关信息，可能会影响预览效果!", 48, "提示：")
+                MsgBox("未找到第一位收件人的相关信息，可能会影响预览效果!", MsgBoxStyle.Exclamation, "提示：")
             End If
         End If
         yl1.Show()

@@ -133,20 +133,19 @@ Partial Public Class 中分发
                             Else
                                 xkuan = ""
                             End If
-                            ' -4131 and -4152 are Excel's left and right alignment. Any other
-                            ' alignment is sent as center.
-                            If Globals.ThisAddIn.Application.Cells(tdrwon, tdlon).HorizontalAlignment = -4131 Then '水平对齐
+                            ' Any alignment other than left or right is sent as center.
+                            If Globals.ThisAddIn.Application.Cells(tdrwon, tdlon).HorizontalAlignment = Excel.Constants.xlLeft Then '水平对齐
                                 bya = " align=Left "
-                            ElseIf Globals.ThisAddIn.Application.Cells(tdrwon, tdlon).HorizontalAlignment = -4152 Then
+                            ElseIf Globals.ThisAddIn.Application.Cells(tdrwon, tdlon).HorizontalAlignment = Excel.Constants.xlRight Then
                                 bya = " align=Right "
                             Else
                                 bya = " align=center "
 
                             End If
-                            ' -4160 is top and -4108 is center. Everything else becomes bottom.
-                            If Globals.ThisAddIn.Application.Cells(tdrwon, tdlon).VerticalAlignment = -4160 Then '垂直对齐
+                            ' Any vertical alignment other than top or center becomes bottom.
+                            If Globals.ThisAddIn.Application.Cells(tdrwon, tdlon).VerticalAlignment = Excel.Constants.xlTop Then '垂直对齐
                                 brlx = " Valign=top "
-                            ElseIf Globals.ThisAddIn.Application.Cells(tdrwon, tdlon).VerticalAlignment = -4108 Then
+                            ElseIf Globals.ThisAddIn.Application.Cells(tdrwon, tdlon).VerticalAlignment = Excel.Constants.xlCenter Then
                                 brlx = " Valign=center "
                             Else
                                 brlx = " Valign=BOTTOM "   '可添加格式

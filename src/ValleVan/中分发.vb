@@ -27,11 +27,11 @@ Partial Public Class 中分发
             Globals.ThisAddIn.Application.Range(fwcx).Select()
             ' Replacing an empty What fills the blank cells of the range with SYRINIA_, so blank
             ' cells read as non-empty; 恢复 removes the marker again.
-            Globals.ThisAddIn.Application.Selection.Replace(What:="", Replacement:="SYRINIA_", LookAt:=2, SearchOrder:=1, MatchCase:=False, SearchFormat:=False, ReplaceFormat:=False)
+            Globals.ThisAddIn.Application.Selection.Replace(What:="", Replacement:="SYRINIA_", LookAt:=Excel.XlLookAt.xlPart, SearchOrder:=Excel.XlSearchOrder.xlByRows, MatchCase:=False, SearchFormat:=False, ReplaceFormat:=False)
         End If
         If fwcxc <> "" Then
             Globals.ThisAddIn.Application.Range(fwcxc).Select()
-            Globals.ThisAddIn.Application.Selection.Replace(What:="", Replacement:="SYRINIA_", LookAt:=2, SearchOrder:=1, MatchCase:=False, SearchFormat:=False, ReplaceFormat:=False)
+            Globals.ThisAddIn.Application.Selection.Replace(What:="", Replacement:="SYRINIA_", LookAt:=Excel.XlLookAt.xlPart, SearchOrder:=Excel.XlSearchOrder.xlByRows, MatchCase:=False, SearchFormat:=False, ReplaceFormat:=False)
         End If
         Globals.ThisAddIn.Application.DisplayAlerts = True
     End Sub
@@ -45,7 +45,7 @@ Partial Public Class 中分发
         If fwcx <> "" Or fwcxc <> "" Then
             ' This clears SYRINIA_ from every cell of the active sheet, not only the two ranges
             ' filled by 填充.
-            Globals.ThisAddIn.Application.Cells.Replace(What:="SYRINIA_", Replacement:="", LookAt:=2, SearchOrder:=1, MatchCase:=False, SearchFormat:=False, ReplaceFormat:=False)
+            Globals.ThisAddIn.Application.Cells.Replace(What:="SYRINIA_", Replacement:="", LookAt:=Excel.XlLookAt.xlPart, SearchOrder:=Excel.XlSearchOrder.xlByRows, MatchCase:=False, SearchFormat:=False, ReplaceFormat:=False)
         End If
         Globals.ThisAddIn.Application.DisplayAlerts = True
     End Sub
