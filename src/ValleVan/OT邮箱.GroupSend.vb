@@ -53,9 +53,7 @@ Partial Public Class OT邮箱
         rowCount = Globals.ThisAddIn.Application.Selection.Rows.Count '行数
         colCount = Globals.ThisAddIn.Application.Selection.Columns.Count '列数
 
-        If rowCount > 65532 Then
-            CurrRow = CurrRow
-        Else
+        If rowCount <= 65532 Then
             ' Last row of the selection, e.g. a start at row 2 with 10 rows gives row 11.
             CurrRow = beginRow + rowCount - 1
         End If
@@ -253,7 +251,6 @@ Partial Public Class OT邮箱
         Dim ntfsmail As Long
         Dim i As Long
         Dim retu As String
-        Dim outlookpath As String
         Dim 遇置邮箱发送中 As 中发送中B '发送中
         Dim currfsdrs As String
         Dim zw As String
@@ -273,8 +270,6 @@ Partial Public Class OT邮箱
         zw = Replace(zw, "<META name=GENERATOR content=""MSHTML 9.00.8112.16708"">", "")
         zw = Replace(zw, "<BODY>", "")
         zw = Replace(zw, "</BODY>", "")
-
-        outlookpath = zw
 
         slcfkr = Text3.Text
 
@@ -299,7 +294,7 @@ Partial Public Class OT邮箱
             mailitem = outlookapp.CreateItem(0) '建立新邮件
             mailitem.To = slcfkr  '收件人
             mailitem.Subject = currfsdrs '主题
-            mailitem.HTMLBody = outlookpath  '正文
+            mailitem.HTMLBody = zw  '正文
             For i = 0 To ntfsmail
                 ' Each entry holds text, the separator, then a file path. An empty path is
                 ' skipped.

@@ -200,9 +200,7 @@ Partial Public Class 中分发
         sj.Visible = False
         WebBrowser1.Visible = True
         Text2.Visible = False
-        Dim s As String
-        s = Text2.Text
-        WebBrowser1.Document.Body.InnerHtml = s
+        WebBrowser1.Document.Body.InnerHtml = Text2.Text
     End Sub
 
     ''' <summary>
@@ -216,8 +214,6 @@ Partial Public Class 中分发
 
     Private Sub ct_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ct.Click
         On Error Resume Next
-        Dim szxr As mshtml.IHTMLDocument2 = CType(WebBrowser1.Document.DomDocument, mshtml.IHTMLDocument2)
-        Dim szxd As mshtml.IHTMLSelectionObject = szxr.selection
         Dim szxt As mshtml.IHTMLTxtRange = WebBrowser1.Document.DomDocument.Selection.createRange
         Dim s, s2, s3 As String
         s = szxt.htmlText
@@ -304,8 +300,6 @@ Partial Public Class 中分发
     ''' </summary>
     Private Sub xt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles xt.Click
         On Error Resume Next
-        Dim szxr As mshtml.IHTMLDocument2 = CType(WebBrowser1.Document.DomDocument, mshtml.IHTMLDocument2)
-        Dim szxd As mshtml.IHTMLSelectionObject = szxr.selection
         Dim szxt As mshtml.IHTMLTxtRange = WebBrowser1.Document.DomDocument.Selection.createRange
         Dim s, s2, s3 As String
         s = szxt.htmlText
@@ -373,8 +367,6 @@ Partial Public Class 中分发
     ''' </summary>
     Private Sub xhx_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles xhx.Click
         On Error Resume Next
-        Dim szxr As mshtml.IHTMLDocument2 = CType(WebBrowser1.Document.DomDocument, mshtml.IHTMLDocument2)
-        Dim szxd As mshtml.IHTMLSelectionObject = szxr.selection
         Dim szxt As mshtml.IHTMLTxtRange = WebBrowser1.Document.DomDocument.Selection.createRange
         Dim s, s2, s3 As String
         s = szxt.htmlText

@@ -152,7 +152,6 @@ Partial Public Class 中分发
                             End If
                             td2 = Globals.ThisAddIn.Application.Cells(tdrwon, tdlon).Borders.Color
                             ysm = Globals.ThisAddIn.Application.Application.Dec2Hex(td2) '从整数转换为16进制
-                            Dim gs As String
                             ' Excel's blue-green-red number as HTML's red-green-blue, e.g. "FF00"
                             ' (green) gives "00FF00".
                             td3 = 网页色(ysm)
@@ -202,9 +201,8 @@ Partial Public Class 中分发
                             If tdlk = "SYRINIA_" Then
                                 ysh1 = Globals.ThisAddIn.Application.Cells(tdrwon, tdlon).Interior.Color
                             End If
-                            gs = CStr("color:#")
-                            ysh1 = CStr(Globals.ThisAddIn.Application.Application.Dec2Hex(ysh1))
-                            ysh1 = gs & 网页色(ysh1) & CStr("'>")
+                            ysh1 = Globals.ThisAddIn.Application.Application.Dec2Hex(ysh1)
+                            ysh1 = "color:#" & 网页色(ysh1) & "'>"
                             JCS = zt3 & ysh & ysh1 & bte & ite & yi & tdlk & yi2 & cue & bye & "</font>"  '写单元格的间插数
                             TDhz = TDjq & JCS & "</td>" '组成各单元格 
                         Else
@@ -263,18 +261,13 @@ Partial Public Class 中分发
         '群发
         Dim w8 As 中发送中B
         w8 = New 中发送中B
-        Dim FilName As String
-
-        Dim wb As Integer '附件循环数
         Dim hj As Long
         Dim zt As String '主题
-        Dim datesj As String '邮件中的HTML文本
         Dim fjf1 As Attachment
         Dim puay As String
         Dim ssh As String
         Dim cd As String
-        Dim hj1, zt1 As String
-        Dim fjaz As String()
+        Dim hj1 As String
         Dim mail0 As MailMessage '在这里设定经过SmtpClient类实例发送的MailMessage的只读属性 MailMessage 
         Dim smtp0 As SmtpClient
         '先写对象，初始化，设定属性 
@@ -288,7 +281,6 @@ Partial Public Class 中分发
         hj1 = Replace(hj1, "<META name=GENERATOR content=" & Chr(34) & "MSHTML 9.00.8112.16708" & Chr(34) & ">", "")
         hj1 = Replace(hj1, "<BODY>", "")
         hj1 = Replace(hj1, "</BODY>", "")
-        datesj = hj1
         ssh = Text3.Text
         ' Port 25 is used when none is set.
         If yxt4 = "" Then yxt4 = 25
@@ -310,15 +302,13 @@ Partial Public Class 中分发
                 mail0.From = New MailAddress(yxt1)
             End If
             mail0.Subject = zt
-            mail0.Body = datesj
+            mail0.Body = hj1
             mail0.IsBodyHtml = True '邮件主体为HTML格式 
             mail0.SubjectEncoding = System.Text.Encoding.UTF8
             mail0.BodyEncoding = System.Text.Encoding.UTF8
             mail0.Priority = MailPriority.Normal
             smtp0 = New SmtpClient(yxt3, CInt(yxt4))
-            Dim yc As String()
-            yc = Split(yxt1, "@")
-            puay = yc(0)
+            puay = Split(yxt1, "@")(0)
             smtp0.Credentials = New NetworkCredential(puay, yxt2)
             ' The login travels inside TLS (STARTTLS); only a server on this machine is spoken to in
             ' the clear.
@@ -326,8 +316,7 @@ Partial Public Class 中分发
             For i = 0 To hj
                 ' Each attachment entry holds a path after the separator. An empty path adds
                 ' nothing.
-                fjaz = Split(arfjx(i), "+                                 +")
-                cd = fjaz(1)
+                cd = Split(arfjx(i), "+                                 +")(1)
                 If cd <> "" Then
                     fjf1 = New Attachment(cd)
                     mail0.Attachments.Add(fjf1)

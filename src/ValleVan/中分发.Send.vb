@@ -186,10 +186,7 @@ Partial Public Class 中分发
 
                 Dim SmtpMail As New SmtpClient(yxt3, yxt4) '定义Server信息
 
-                Dim temp As String
-
-                temp = Split(yxt1, "@")(0)
-                nm = temp
+                nm = Split(yxt1, "@")(0)
 
                 SmtpMail.Credentials = New NetworkCredential(nm, yxt2)
                 ' The login travels inside TLS (STARTTLS); only a server on this machine is spoken to
