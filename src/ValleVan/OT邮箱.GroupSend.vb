@@ -8,7 +8,7 @@ Partial Public Class OT邮箱
     Dim wn, sn, rn As String
 
 
-#Region " 6.1.单元格格式分析 "
+#Region " 单元格格式分析 "
     Public Sub 单元格格式D()
 
         On Error Resume Next
@@ -213,7 +213,7 @@ Partial Public Class OT邮箱
 
     End Sub
 #End Region
-#Region " 6.2.设置格式 "
+#Region " 设置格式 "
     Public Sub 格式()
         On Error Resume Next
         Dim dygwidth As String
@@ -243,7 +243,7 @@ Partial Public Class OT邮箱
 
     End Sub
 #End Region
-#Region " 遇置邮箱群发 "
+#Region " Outlook群发 "
     Public Sub 群发()
         Dim outlookapp As Object
         Dim mailitem As Object
@@ -251,11 +251,11 @@ Partial Public Class OT邮箱
         Dim ntfsmail As Long
         Dim i As Long
         Dim retu As String
-        Dim 遇置邮箱发送中 As 中发送中B '发送中
+        Dim 发送中窗 As 中发送中B '发送中
         Dim currfsdrs As String
         Dim zw As String
 
-        遇置邮箱发送中 = New 中发送中B
+        发送中窗 = New 中发送中B
 
         ' Attachments are indexed from 0 to fjzs - 1. When fjzs is 0, nothing is attached.
         ntfsmail = fjzs - 1
@@ -285,7 +285,7 @@ Partial Public Class OT邮箱
             MsgBox("收件人信息不正确，请重新选择收件人!", vbCritical + vbOKOnly, "提示：") '收件人不正确时，不发送
         Else
             If Not Check7.Checked Then
-                遇置邮箱发送中.Show()
+                发送中窗.Show()
             End If
 
             Globals.ThisAddIn.Application.ScreenUpdating = False '关闭 屏幕更新
@@ -315,14 +315,14 @@ Partial Public Class OT邮箱
                 Globals.ThisAddIn.Application.ScreenUpdating = True '开启 屏幕更新
 
                 If Not Check7.Checked Then
-                    遇置邮箱发送中.Close() '发送中的窗体关闭
+                    发送中窗.Close() '发送中的窗体关闭
                 End If
 
                 MsgBox("邮件已发送！")
             Catch ex As Exception
                 ' A failed send also turns screen updating back on and closes the 'sending' window.
                 Globals.ThisAddIn.Application.ScreenUpdating = True
-                If Not Check7.Checked Then 遇置邮箱发送中.Close()
+                If Not Check7.Checked Then 发送中窗.Close()
                 MsgBox(ex.Message & vbCrLf & "(如果与服务器连接失败，尝试关闭浏览器的邮箱/重启电脑）")
             Finally
                 ' Releases the mail item on both the success and failure paths.

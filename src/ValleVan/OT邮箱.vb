@@ -469,43 +469,43 @@ ByVal e As System.EventArgs) Handles Check1.Click
 
     Sub 预览D()
         On Error Resume Next
-        Dim sj1, sj2 As String
-        Dim yik As String
-        Dim yxdz1 As Long
-        Dim yl1 As New 邮件预览
-        Dim bbbb, dddd, qqtys, ygn, cffw, rtyl, rkl, rpsss, tyl, rvl, rpl As String
+        Dim yxr, xb As String
+        Dim yxdz_b As String
+        Dim yxhs As Long
+        Dim ylwj As New 邮件预览
+        Dim wszt, wsbt2, yxdz_bt, sj, wsbt1, wszw, yxrsj, zdy, qt As String
         填充()
-        bbbb = WebBrowser1.Document.Body.InnerHtml 
-        bbbb = Replace(bbbb, "<HTML>", "")
-        bbbb = Replace(bbbb, "</HTML>", "")
-        bbbb = Replace(bbbb, "<HEAD>", "")
-        bbbb = Replace(bbbb, "</HEAD>", "")
-        bbbb = Replace(bbbb, "<META name=GENERATOR content=""MSHTML 9.00.8112.16708"">", "")
-        bbbb = Replace(bbbb, "<BODY>", "")
-        bbbb = Replace(bbbb, "</BODY>", "")
-        Dim safssss As String = bbbb
+        wszt = WebBrowser1.Document.Body.InnerHtml 
+        wszt = Replace(wszt, "<HTML>", "")
+        wszt = Replace(wszt, "</HTML>", "")
+        wszt = Replace(wszt, "<HEAD>", "")
+        wszt = Replace(wszt, "</HEAD>", "")
+        wszt = Replace(wszt, "<META name=GENERATOR content=""MSHTML 9.00.8112.16708"">", "")
+        wszt = Replace(wszt, "<BODY>", "")
+        wszt = Replace(wszt, "</BODY>", "")
+        Dim wsbt As String = wszt
         bglk = CB1.SelectedIndex
         cbbf = CB1.Text
         cbbfg = CB1.Text
         pdyxyl = "Y"
-        rpsss = ""
-        tyl = ""
-        sj1 = ""
-        sj2 = ""
-        rvl = ""
-        rpl = ""
+        wszw = ""
+        yxrsj = ""
+        yxr = ""
+        xb = ""
+        zdy = ""
+        qt = ""
         yall = ""
         yxdz = Nothing
-        cffw = Text3.Text
-        yxdz = Split(cffw, ",")
+        sj = Text3.Text
+        yxdz = Split(sj, ",")
         yxzgs = UBound(yxdz) + 1
-        For yxdz1 = 1 To yxzgs Step 1
-            tyl = arsjr1(yxdz1)
-            sj1 = arsjr2(yxdz1)
-            sj2 = arsjr3(yxdz1)
-            rvl = arsjr4(yxdz1)
-            rpl = arsjr5(yxdz1)
-            hqyxdz = tyl
+        For yxhs = 1 To yxzgs Step 1
+            yxrsj = arsjr1(yxhs)
+            yxr = arsjr2(yxhs)
+            xb = arsjr3(yxhs)
+            zdy = arsjr4(yxhs)
+            qt = arsjr5(yxhs)
+            hqyxdz = yxrsj
             If Check2.Checked = True Then
                 If Check4.Checked = True Then
                     格式()
@@ -516,37 +516,36 @@ ByVal e As System.EventArgs) Handles Check1.Click
             If yall <> "" Then
                 Exit For
             End If
-        Next yxdz1
+        Next yxhs
         
-        yik = Text1.Text
+        yxdz_b = Text1.Text
         ' Carriage returns become line breaks in the HTML body.
-        dddd = Replace(safssss, vbCr, "</br>")
+        wsbt2 = Replace(wsbt, vbCr, "</br>")
         ' Recipient placeholders are substituted in subject and body only when a recipient list
         ' exists. Otherwise both are shown as typed.
         If Text3.Text <> "" Then
-            qqtys = Replace(yik, "+SJR", sj1)
-            ygn = Replace(qqtys, "+XB", sj2)
-            ylbt = Replace(ygn, "+ZDY", rvl)
-            ylbt = Replace(ylbt, "+QT", rpl)
-            rtyl = Replace(dddd, "+SJR", sj1)
-            rkl = Replace(rtyl, "+XB", sj2)
-            rpsss = Replace(rkl, "+ZDY", rvl)
-            rpsss = Replace(rpsss, "+QT", rpl)
-            ylzw = rpsss
+            yxdz_bt = Replace(yxdz_b, "+SJR", yxr)
+            yxdz_bt = Replace(yxdz_bt, "+XB", xb)
+            ylbt = Replace(yxdz_bt, "+ZDY", zdy)
+            ylbt = Replace(ylbt, "+QT", qt)
+            wsbt1 = Replace(wsbt2, "+SJR", yxr)
+            wsbt1 = Replace(wsbt1, "+XB", xb)
+            wszw = Replace(wsbt1, "+ZDY", zdy)
+            wszw = Replace(wszw, "+QT", qt)
+            ylzw = wszw
         Else
-            ylbt = yik
-            ylzw = dddd
+            ylbt = yxdz_b
+            ylzw = wsbt2
         End If
         If Check2.Checked = True Then
-            hqyxdz = sj1
+            hqyxdz = yxr
             If Check4.Checked = True Then
                 ylzw = Replace(ylzw, "+DY【单元格内容】+GS【单元格格式】", dygqx)
             Else
                 ylzw = Replace(ylzw, "+DYG【单元格内容】", dygqx)
             End If
         End If
-        If Text3.Text Like "*@*" Then
-        Else
+        If Not Text3.Text Like "*@*" Then
             MsgBox("收件人信息为空( +SJR+XB+ZDY将替换为空值 )!", MsgBoxStyle.Exclamation, "提示：")
         End If
         If Check2.Checked = True Then
@@ -554,18 +553,18 @@ ByVal e As System.EventArgs) Handles Check1.Click
                 MsgBox("未找到第一位收件人的相关信息，可能会影响预览效果!", MsgBoxStyle.Exclamation, "提示：")
             End If
         End If
-        yl1.Show()
-        yl1.TopMost = True
+        ylwj.Show()
+        ylwj.TopMost = True
         ' Cleared after showing so the next preview does not reuse this recipient's cell content.
         dygqx = ""
         恢复()
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        Dim rt1 As New 中帮助
+        Dim 帮助窗 As New 中帮助
         ' The help window is shown without blocking this form.
-        rt1.Show()
-        rt1.TopMost = True
+        帮助窗.Show()
+        帮助窗.TopMost = True
 
     End Sub
 

@@ -259,8 +259,8 @@ Partial Public Class 中分发
 
     Sub 群发()
         '群发
-        Dim w8 As 中发送中B
-        w8 = New 中发送中B
+        Dim 发送中窗 As 中发送中B
+        发送中窗 = New 中发送中B
         Dim hj As Long
         Dim zt As String '主题
         Dim fjf1 As Attachment
@@ -293,7 +293,7 @@ Partial Public Class 中分发
             mail0 = New MailMessage
             If Check7.Checked = False Then
                 ' The progress window is shown unless Check7 is ticked.
-                w8.Show()
+                发送中窗.Show()
             End If
             mail0.To.Add(ssh) '加收件人
             If Len(yxt5) > 0 Then '加发件人
@@ -326,12 +326,12 @@ Partial Public Class 中分发
             Try
                 smtp0.Send(mail0)
                 If Check7.Checked = False Then
-                    w8.Close()
+                    发送中窗.Close()
                 End If
                 MsgBox("邮件已发送！")
             Catch st As Exception
                 ' A failed send closes the progress window too.
-                If Check7.Checked = False Then w8.Close()
+                If Check7.Checked = False Then 发送中窗.Close()
                 MsgBox(st.Message + vbCr & vbLf & "(如果与服务器连接失败，尝试关闭浏览器的邮箱/重启电脑）")
             Finally
                 ' Disposing the message also releases the attachment files.

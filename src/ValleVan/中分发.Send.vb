@@ -356,14 +356,14 @@ Partial Public Class 中分发
 
         ' Alerts stay off while the range is picked and are restored at the end.
         Globals.ThisAddIn.Application.DisplayAlerts = False
-        Dim xxx As Excel.Range
+        Dim 选区 As Excel.Range
 
-        xxx = Globals.ThisAddIn.Application.InputBox("选择单元格区域", "选择单元格区域", Globals.ThisAddIn.Application.Selection.Address, , , , , 8)
+        选区 = Globals.ThisAddIn.Application.InputBox("选择单元格区域", "选择单元格区域", Globals.ThisAddIn.Application.Selection.Address, , , , , 8)
         nwn = Globals.ThisAddIn.Application.ActiveWorkbook.Name '单元格内容
 
-        nsn = xxx.Parent.Name
+        nsn = 选区.Parent.Name
 
-        nrn = xxx.Address(0, 0)   'Address
+        nrn = 选区.Address(0, 0)   'Address
 
         Globals.ThisAddIn.Application.Range(nrn).Select()
 
@@ -431,10 +431,10 @@ Partial Public Class 中分发
         单元格B()
         Me.Show()
         If txx <> "" Then
-            Dim TJI As New 提示
-            TJI.Show()
+            Dim 提示窗 As New 提示
+            提示窗.Show()
 
-            TJI.TopMost = True
+            提示窗.TopMost = True
         End If
 
     End Sub

@@ -565,23 +565,23 @@ Partial Public Class 中分发
         恢复()
     End Sub
     Private Sub Button3_Click(sender As System.Object, e As System.EventArgs) Handles Button3.Click
-        Dim myfcf As 中帮助
-        myfcf = New 中帮助
-        myfcf.Show()
-        myfcf.TopMost = True
+        Dim 帮助窗 As 中帮助
+        帮助窗 = New 中帮助
+        帮助窗.Show()
+        帮助窗.TopMost = True
     End Sub
 
     Private Sub Button7_Click(sender As System.Object, e As System.EventArgs) Handles Button7.Click
-        Dim myfjfj34 As 中附件
-        myfjfj34 = New 中附件
+        Dim 附件窗 As 中附件
+        附件窗 = New 中附件
         On Error Resume Next
         If fjzs > 0 Then
             Me.Hide()
-            myfjfj34.Show()
+            附件窗.Show()
             Exit Sub
         Else
             Me.Hide()
-            Dim ss243 As Long
+            Dim 附件数 As Long
             tjfj = Globals.ThisAddIn.Application.GetOpenFilename("任意文件,*.*", , "选择要添加的附加", , True)
             ' GetOpenFilename returns False, a Boolean, when the dialog is cancelled; the user
             ' gets one retry.
@@ -593,18 +593,18 @@ Partial Public Class 中分发
                     Exit Sub
                 End If
             End If
-            ss243 = 0
-            For Each myf34 As Object In tjfj
-                arfj(ss243) = myf34
+            附件数 = 0
+            For Each 文件 As Object In tjfj
+                arfj(附件数) = 文件
                 ' fjzs is the separator count of the last path, not the file count: "C:\a\b.txt"
                 ' gives 2 and the name "b.txt"; any value above 0 sends the next click to the
                 ' attachment window.
-                fjzs = UBound(Split(myf34, "\"))
-                arfjm(ss243) = Split(myf34, "\")(fjzs)
-                ss243 = ss243 + 1
+                fjzs = UBound(Split(文件, "\"))
+                arfjm(附件数) = Split(文件, "\")(fjzs)
+                附件数 = 附件数 + 1
             Next
-            Button7.Text = "已添加" & ss243 & "个附件(增加/修改)"
-            myfjfj34.Show()
+            Button7.Text = "已添加" & 附件数 & "个附件(增加/修改)"
+            附件窗.Show()
         End If
     End Sub
 

@@ -208,14 +208,14 @@ Public Class 中收人
 
     Private Sub Command6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Command6.Click
         Dim guokb As Excel.Range
-        Dim gbserrfrom_name, ys3, ys4, ys5, ys6 As String
+        Dim 邮箱地址, ys3, ys4, ys5, ys6 As String
         Dim r, c, xzl, zhh, cs1, col, lb As Long
         Dim sheetName, tempWbName, currentAdd As String
 
 
         On Error Resume Next
         Me.Hide()
-        gbserrfrom_name = ""
+        邮箱地址 = ""
         ys3 = ""
         ys4 = ""
         ys5 = ""
@@ -245,7 +245,7 @@ Public Class 中收人
             ' Only rows with a non-empty first cell are added. Columns beyond the selected width
             ' are filled with "".
             If Globals.ThisAddIn.Application.Cells(r, col).Value <> "" Then
-                gbserrfrom_name = Globals.ThisAddIn.Application.Cells(r, col).Value
+                邮箱地址 = Globals.ThisAddIn.Application.Cells(r, col).Value
                 If lb > 1 Then
                     ys3 = Globals.ThisAddIn.Application.Cells(r, col + 1).Value
                 Else
@@ -266,7 +266,7 @@ Public Class 中收人
                 Else
                     ys6 = ""
                 End If
-                hbgitm = ListView1.Items.Add(gbserrfrom_name)
+                hbgitm = ListView1.Items.Add(邮箱地址)
                 hbgitm.SubItems.AddRange(New String() {ys3, ys4, ys5, ys6})
             End If
         Next r
