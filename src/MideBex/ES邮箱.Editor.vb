@@ -121,157 +121,157 @@ Partial Public Class ES邮箱
     ''' Runs on LostFocus. Empty text, and text that already matches the lookup pattern, skip the
     ''' suffix step and go straight to the range check at label 1.
     ''' </summary>
-    Private Sub OnPercentTextChanged(sender As Object, e As EventArgs) Handles AccountComboBox.LostFocus
+    Private Sub OnPercentTextChanged(sender As Object, e As EventArgs) Handles CB1.LostFocus
         On Error Resume Next
         Dim fdfrvr As String
-        fdfrvr = AccountComboBox.Text
+        fdfrvr = CB1.Text
         If fdfrvr = "" Then GoTo 1
         If fdfrvr Like StringResources.StringLookup.wVdcdL3He5(20708) Then GoTo 1
-        AccountComboBox.Text = fdfrvr + StringResources.StringLookup.wVdcdL3He5(20718)
+        CB1.Text = fdfrvr + StringResources.StringLookup.wVdcdL3He5(20718)
 1:
         ' The number is taken from all but the final character of the text, and * 1 does not
         ' change it. The test is strict: 99 passes and 99.5 is rejected.
-        If CDbl(Strings.Left(AccountComboBox.Text, Len(AccountComboBox.Text) - 1)) * 1 > 99 Then
+        If CDbl(Strings.Left(CB1.Text, Len(CB1.Text) - 1)) * 1 > 99 Then
             MsgBox(StringResources.StringLookup.wVdcdL3He5(20724), vbInformation + vbOKOnly, StringResources.StringLookup.wVdcdL3He5(20740))
-            AccountComboBox.Text = StringResources.StringLookup.wVdcdL3He5(20748)
+            CB1.Text = StringResources.StringLookup.wVdcdL3He5(20748)
             Exit Sub
 
         End If
     End Sub
 
     ''' <summary>
-    ''' Each of the nine hover handlers gives the hovered picture SpacerPicture's back colour and
-    ''' sets the other eight to ErrorLabel's, so only one icon appears highlighted. A new toolbar
+    ''' Each of the nine hover handlers gives the hovered picture dm's back colour and
+    ''' sets the other eight to bjds's, so only one icon appears highlighted. A new toolbar
     ''' picture must be added to every handler.
     ''' </summary>
-    Private Sub HighlightCtOnMouseMove(sender As Object, e As MouseEventArgs) Handles LogoPictureBox.MouseMove
+    Private Sub HighlightCtOnMouseMove(sender As Object, e As MouseEventArgs) Handles ct.MouseMove
         On Error Resume Next
-        LogoPictureBox.BackColor = SpacerPicture.BackColor
-        PreviewPicture.BackColor = ErrorLabel.BackColor
-        BannerPicture.BackColor = ErrorLabel.BackColor
-        MinimizePicture.BackColor = ErrorLabel.BackColor
-        ThumbnailPicture.BackColor = ErrorLabel.BackColor
-        MaximizePicture.BackColor = ErrorLabel.BackColor
-        RefreshPicture.BackColor = ErrorLabel.BackColor
-        CloseIconPicture.BackColor = ErrorLabel.BackColor
-        ToolbarPicture.BackColor = ErrorLabel.BackColor
+        ct.BackColor = dm.BackColor
+        xt.BackColor = bjds.BackColor
+        xhx.BackColor = bjds.BackColor
+        zts.BackColor = bjds.BackColor
+        bjs.BackColor = bjds.BackColor
+        tp.BackColor = bjds.BackColor
+        lj.BackColor = bjds.BackColor
+        cx.BackColor = bjds.BackColor
+        hf.BackColor = bjds.BackColor
     End Sub
 
     ''' <summary>
-    ''' Highlights CloseIconPicture.
+    ''' Highlights cx.
     ''' </summary>
-    Private Sub HighlightCxOnMouseMove(sender As Object, e As MouseEventArgs) Handles CloseIconPicture.MouseMove
+    Private Sub HighlightCxOnMouseMove(sender As Object, e As MouseEventArgs) Handles cx.MouseMove
         On Error Resume Next
-        CloseIconPicture.BackColor = SpacerPicture.BackColor
-        PreviewPicture.BackColor = ErrorLabel.BackColor
-        BannerPicture.BackColor = ErrorLabel.BackColor
-        MinimizePicture.BackColor = ErrorLabel.BackColor
-        ThumbnailPicture.BackColor = ErrorLabel.BackColor
-        MaximizePicture.BackColor = ErrorLabel.BackColor
-        RefreshPicture.BackColor = ErrorLabel.BackColor
-        LogoPictureBox.BackColor = ErrorLabel.BackColor
-        ToolbarPicture.BackColor = ErrorLabel.BackColor
+        cx.BackColor = dm.BackColor
+        xt.BackColor = bjds.BackColor
+        xhx.BackColor = bjds.BackColor
+        zts.BackColor = bjds.BackColor
+        bjs.BackColor = bjds.BackColor
+        tp.BackColor = bjds.BackColor
+        lj.BackColor = bjds.BackColor
+        ct.BackColor = bjds.BackColor
+        hf.BackColor = bjds.BackColor
     End Sub
 
     ''' <summary>
-    ''' Highlights ToolbarPicture.
+    ''' Highlights hf.
     ''' </summary>
-    Private Sub HighlightHfOnMouseMove(sender As Object, e As MouseEventArgs) Handles ToolbarPicture.MouseMove
+    Private Sub HighlightHfOnMouseMove(sender As Object, e As MouseEventArgs) Handles hf.MouseMove
         On Error Resume Next
-        ToolbarPicture.BackColor = SpacerPicture.BackColor
-        PreviewPicture.BackColor = ErrorLabel.BackColor
-        BannerPicture.BackColor = ErrorLabel.BackColor
-        MinimizePicture.BackColor = ErrorLabel.BackColor
-        ThumbnailPicture.BackColor = ErrorLabel.BackColor
-        MaximizePicture.BackColor = ErrorLabel.BackColor
-        RefreshPicture.BackColor = ErrorLabel.BackColor
-        CloseIconPicture.BackColor = ErrorLabel.BackColor
-        LogoPictureBox.BackColor = ErrorLabel.BackColor
+        hf.BackColor = dm.BackColor
+        xt.BackColor = bjds.BackColor
+        xhx.BackColor = bjds.BackColor
+        zts.BackColor = bjds.BackColor
+        bjs.BackColor = bjds.BackColor
+        tp.BackColor = bjds.BackColor
+        lj.BackColor = bjds.BackColor
+        cx.BackColor = bjds.BackColor
+        ct.BackColor = bjds.BackColor
     End Sub
 
     ''' <summary>
-    ''' Highlights RefreshPicture.
+    ''' Highlights lj.
     ''' </summary>
-    Private Sub HighlightLjOnMouseMove(sender As Object, e As MouseEventArgs) Handles RefreshPicture.MouseMove
+    Private Sub HighlightLjOnMouseMove(sender As Object, e As MouseEventArgs) Handles lj.MouseMove
         On Error Resume Next
-        RefreshPicture.BackColor = SpacerPicture.BackColor
-        PreviewPicture.BackColor = ErrorLabel.BackColor
-        BannerPicture.BackColor = ErrorLabel.BackColor
-        MinimizePicture.BackColor = ErrorLabel.BackColor
-        ThumbnailPicture.BackColor = ErrorLabel.BackColor
-        MaximizePicture.BackColor = ErrorLabel.BackColor
-        LogoPictureBox.BackColor = ErrorLabel.BackColor
-        CloseIconPicture.BackColor = ErrorLabel.BackColor
-        ToolbarPicture.BackColor = ErrorLabel.BackColor
+        lj.BackColor = dm.BackColor
+        xt.BackColor = bjds.BackColor
+        xhx.BackColor = bjds.BackColor
+        zts.BackColor = bjds.BackColor
+        bjs.BackColor = bjds.BackColor
+        tp.BackColor = bjds.BackColor
+        ct.BackColor = bjds.BackColor
+        cx.BackColor = bjds.BackColor
+        hf.BackColor = bjds.BackColor
     End Sub
 
     ''' <summary>
-    ''' Highlights MaximizePicture; the same picture also has a click handler at the end of the
+    ''' Highlights tp; the same picture also has a click handler at the end of the
     ''' class.
     ''' </summary>
-    Private Sub HighlightTpOnMouseMove(sender As Object, e As MouseEventArgs) Handles MaximizePicture.MouseMove
+    Private Sub HighlightTpOnMouseMove(sender As Object, e As MouseEventArgs) Handles tp.MouseMove
         On Error Resume Next
-        MaximizePicture.BackColor = SpacerPicture.BackColor
-        PreviewPicture.BackColor = ErrorLabel.BackColor
-        BannerPicture.BackColor = ErrorLabel.BackColor
-        MinimizePicture.BackColor = ErrorLabel.BackColor
-        ThumbnailPicture.BackColor = ErrorLabel.BackColor
-        LogoPictureBox.BackColor = ErrorLabel.BackColor
-        RefreshPicture.BackColor = ErrorLabel.BackColor
-        CloseIconPicture.BackColor = ErrorLabel.BackColor
-        ToolbarPicture.BackColor = ErrorLabel.BackColor
+        tp.BackColor = dm.BackColor
+        xt.BackColor = bjds.BackColor
+        xhx.BackColor = bjds.BackColor
+        zts.BackColor = bjds.BackColor
+        bjs.BackColor = bjds.BackColor
+        ct.BackColor = bjds.BackColor
+        lj.BackColor = bjds.BackColor
+        cx.BackColor = bjds.BackColor
+        hf.BackColor = bjds.BackColor
     End Sub
 
-    Private Sub HighlightXhxOnMouseMove(sender As Object, e As MouseEventArgs) Handles BannerPicture.MouseMove
+    Private Sub HighlightXhxOnMouseMove(sender As Object, e As MouseEventArgs) Handles xhx.MouseMove
         On Error Resume Next
-        BannerPicture.BackColor = SpacerPicture.BackColor
-        PreviewPicture.BackColor = ErrorLabel.BackColor
-        LogoPictureBox.BackColor = ErrorLabel.BackColor
-        MinimizePicture.BackColor = ErrorLabel.BackColor
-        ThumbnailPicture.BackColor = ErrorLabel.BackColor
-        MaximizePicture.BackColor = ErrorLabel.BackColor
-        RefreshPicture.BackColor = ErrorLabel.BackColor
-        CloseIconPicture.BackColor = ErrorLabel.BackColor
-        ToolbarPicture.BackColor = ErrorLabel.BackColor
+        xhx.BackColor = dm.BackColor
+        xt.BackColor = bjds.BackColor
+        ct.BackColor = bjds.BackColor
+        zts.BackColor = bjds.BackColor
+        bjs.BackColor = bjds.BackColor
+        tp.BackColor = bjds.BackColor
+        lj.BackColor = bjds.BackColor
+        cx.BackColor = bjds.BackColor
+        hf.BackColor = bjds.BackColor
     End Sub
 
-    Private Sub HighlightXtOnMouseMove(sender As Object, e As MouseEventArgs) Handles PreviewPicture.MouseMove
+    Private Sub HighlightXtOnMouseMove(sender As Object, e As MouseEventArgs) Handles xt.MouseMove
         On Error Resume Next
-        PreviewPicture.BackColor = SpacerPicture.BackColor
-        LogoPictureBox.BackColor = ErrorLabel.BackColor
-        BannerPicture.BackColor = ErrorLabel.BackColor
-        MinimizePicture.BackColor = ErrorLabel.BackColor
-        ThumbnailPicture.BackColor = ErrorLabel.BackColor
-        MaximizePicture.BackColor = ErrorLabel.BackColor
-        RefreshPicture.BackColor = ErrorLabel.BackColor
-        CloseIconPicture.BackColor = ErrorLabel.BackColor
-        ToolbarPicture.BackColor = ErrorLabel.BackColor
+        xt.BackColor = dm.BackColor
+        ct.BackColor = bjds.BackColor
+        xhx.BackColor = bjds.BackColor
+        zts.BackColor = bjds.BackColor
+        bjs.BackColor = bjds.BackColor
+        tp.BackColor = bjds.BackColor
+        lj.BackColor = bjds.BackColor
+        cx.BackColor = bjds.BackColor
+        hf.BackColor = bjds.BackColor
     End Sub
 
-    Private Sub HighlightZtsOnMouseMove(sender As Object, e As MouseEventArgs) Handles MinimizePicture.MouseMove
+    Private Sub HighlightZtsOnMouseMove(sender As Object, e As MouseEventArgs) Handles zts.MouseMove
         On Error Resume Next
-        MinimizePicture.BackColor = SpacerPicture.BackColor
-        PreviewPicture.BackColor = ErrorLabel.BackColor
-        BannerPicture.BackColor = ErrorLabel.BackColor
-        LogoPictureBox.BackColor = ErrorLabel.BackColor
-        ThumbnailPicture.BackColor = ErrorLabel.BackColor
-        MaximizePicture.BackColor = ErrorLabel.BackColor
-        RefreshPicture.BackColor = ErrorLabel.BackColor
-        CloseIconPicture.BackColor = ErrorLabel.BackColor
-        ToolbarPicture.BackColor = ErrorLabel.BackColor
+        zts.BackColor = dm.BackColor
+        xt.BackColor = bjds.BackColor
+        xhx.BackColor = bjds.BackColor
+        ct.BackColor = bjds.BackColor
+        bjs.BackColor = bjds.BackColor
+        tp.BackColor = bjds.BackColor
+        lj.BackColor = bjds.BackColor
+        cx.BackColor = bjds.BackColor
+        hf.BackColor = bjds.BackColor
     End Sub
 
-    Private Sub HighlightBjsOnMouseMove(sender As Object, e As MouseEventArgs) Handles ThumbnailPicture.MouseMove
+    Private Sub HighlightBjsOnMouseMove(sender As Object, e As MouseEventArgs) Handles bjs.MouseMove
         On Error Resume Next
-        ThumbnailPicture.BackColor = SpacerPicture.BackColor
-        PreviewPicture.BackColor = ErrorLabel.BackColor
-        BannerPicture.BackColor = ErrorLabel.BackColor
-        MinimizePicture.BackColor = ErrorLabel.BackColor
-        LogoPictureBox.BackColor = ErrorLabel.BackColor
-        MaximizePicture.BackColor = ErrorLabel.BackColor
-        RefreshPicture.BackColor = ErrorLabel.BackColor
-        CloseIconPicture.BackColor = ErrorLabel.BackColor
-        ToolbarPicture.BackColor = ErrorLabel.BackColor
+        bjs.BackColor = dm.BackColor
+        xt.BackColor = bjds.BackColor
+        xhx.BackColor = bjds.BackColor
+        zts.BackColor = bjds.BackColor
+        ct.BackColor = bjds.BackColor
+        tp.BackColor = bjds.BackColor
+        lj.BackColor = bjds.BackColor
+        cx.BackColor = bjds.BackColor
+        hf.BackColor = bjds.BackColor
     End Sub
 
     ''' <summary>
@@ -279,10 +279,10 @@ Partial Public Class ES邮箱
     ''' and the body's inner HTML passes through nine Replace calls that each delete a lookup string
     ''' before it goes into Text2.
     ''' </summary>
-    Private Sub ShowStrippedHtmlText(sender As Object, e As EventArgs) Handles SpacerPicture.Click
+    Private Sub ShowStrippedHtmlText(sender As Object, e As EventArgs) Handles dm.Click
         On Error Resume Next
-        SpacerPicture.Visible = False
-        AvatarPicture.Visible = True
+        dm.Visible = False
+        sj.Visible = True
         WebBrowser1.Visible = False
         Text2.Visible = True
         Dim tbt As String
@@ -311,10 +311,10 @@ Partial Public Class ES邮箱
     ''' Reverses the toggle and writes Text2's text back as the body's inner HTML, so edits made in
     ''' Text2 reach the browser. Text deleted by the other handler is not put back.
     ''' </summary>
-    Private Sub ShowWebBrowserView(sender As Object, e As EventArgs) Handles AvatarPicture.Click
+    Private Sub ShowWebBrowserView(sender As Object, e As EventArgs) Handles sj.Click
         On Error Resume Next
-        SpacerPicture.Visible = True
-        AvatarPicture.Visible = False
+        dm.Visible = True
+        sj.Visible = False
         WebBrowser1.Visible = True
         Text2.Visible = False
         Dim ddd As String
@@ -325,7 +325,7 @@ Partial Public Class ES邮箱
     ''' <summary>
     ''' Each click creates and shows a new non-modal 图片3 window; earlier windows are not reused.
     ''' </summary>
-    Private Sub OnShowImageFormClick(sender As Object, e As EventArgs) Handles MaximizePicture.Click
+    Private Sub OnShowImageFormClick(sender As Object, e As EventArgs) Handles tp.Click
         On Error Resume Next
         Dim xx As New 图片3
         xx.Show()

@@ -9,7 +9,7 @@ Partial Public Class ES邮箱
     ''' write the current body into SavedHtml before editing, so after one of them this swap brings
     ''' back the body as it was before that edit.
     ''' </summary>
-    Private Sub SwapBodyWithClipboard(ByVal sender As Object, ByVal e As System.EventArgs) Handles CloseIconPicture.Click
+    Private Sub SwapBodyWithClipboard(ByVal sender As Object, ByVal e As System.EventArgs) Handles cx.Click
         On Error Resume Next
         Dim storedHtml As String
         storedHtml = AppSession.SessionSettings.SavedHtml
@@ -21,7 +21,7 @@ Partial Public Class ES邮箱
     ''' Does exactly the same exchange as the cx handler, so either button swaps the body with the
     ''' same stored copy.
     ''' </summary>
-    Private Sub SwapHtmlWithClipboard(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolbarPicture.Click
+    Private Sub SwapHtmlWithClipboard(ByVal sender As Object, ByVal e As System.EventArgs) Handles hf.Click
         On Error Resume Next
         Dim storedHtml As String
         storedHtml = AppSession.SessionSettings.SavedHtml
@@ -29,7 +29,7 @@ Partial Public Class ES邮箱
         Me.WebBrowser1.Document.Body.InnerHtml = storedHtml
     End Sub
 
-    Private Sub OpenLinkDialog(ByVal sender As Object, ByVal e As System.EventArgs) Handles RefreshPicture.Click
+    Private Sub OpenLinkDialog(ByVal sender As Object, ByVal e As System.EventArgs) Handles lj.Click
         On Error Resume Next
 
         ' Shown modelessly, so this editor stays usable while the link window is open.
@@ -42,7 +42,7 @@ Partial Public Class ES邮箱
         预览D()
     End Sub
 
-    Private Sub ApplyFontColorOne(ByVal sender As Object, ByVal e As System.EventArgs) Handles MinimizePicture.Click
+    Private Sub ApplyFontColorOne(ByVal sender As Object, ByVal e As System.EventArgs) Handles zts.Click
         On Error Resume Next
         Dim colorForm As New 颜色3
         ' The shared session setting is written before the colour window is shown; the two colour
@@ -51,25 +51,25 @@ Partial Public Class ES邮箱
         colorForm.Show()
     End Sub
 
-    Private Sub ApplyFontColorTwo(ByVal sender As Object, ByVal e As System.EventArgs) Handles ThumbnailPicture.Click
+    Private Sub ApplyFontColorTwo(ByVal sender As Object, ByVal e As System.EventArgs) Handles bjs.Click
         On Error Resume Next
         Dim colorForm As New 颜色3
         AppSession.SessionSettings.ColorTarget = "254"
         colorForm.Show()
     End Sub
 
-    Private Sub UpdateColorLabelOne(ByVal sender As Object, ByVal e As System.EventArgs) Handles SecurityComboBox.LostFocus
+    Private Sub UpdateColorLabelOne(ByVal sender As Object, ByVal e As System.EventArgs) Handles CBZH.LostFocus
         On Error Resume Next
         ' Whenever the combo box loses focus its text is reset. The SelectedIndexChanged handler
         ' skips its work only when the text equals the placeholder "选择字号".
-        Me.SecurityComboBox.Text = "12"
+        Me.CBZH.Text = "12"
     End Sub
 
-    Private Sub ApplyColorOneToSelection(ByVal sender As Object, ByVal e As System.EventArgs) Handles SecurityComboBox.SelectedIndexChanged
+    Private Sub ApplyColorOneToSelection(ByVal sender As Object, ByVal e As System.EventArgs) Handles CBZH.SelectedIndexChanged
         On Error Resume Next
         ' The empty Then branch skips the whole edit while the combo box still shows its
         ' placeholder text; every other value is used as the new size.
-        If SecurityComboBox.Text = "选择字号" Then : Else
+        If CBZH.Text = "选择字号" Then : Else
 
             Dim selectedHtml, newHtml, selectedText As String
             Dim selection As mshtml.IHTMLSelectionObject
@@ -90,7 +90,7 @@ Partial Public Class ES邮箱
             bodyHtml = AppSession.SessionSettings.SavedHtml
             originalHtml = bodyHtml
             Dim styleValue As String
-            styleValue = SecurityComboBox.Text
+            styleValue = CBZH.Text
             ' A span without a colour leaves newHtml the selection itself, so no text is lost.
             newHtml = selectedHtml
 
@@ -181,17 +181,17 @@ Partial Public Class ES邮箱
         End If
     End Sub
 
-    Private Sub UpdateColorLabelTwo(ByVal sender As Object, ByVal e As System.EventArgs) Handles EncodingComboBox.LostFocus
+    Private Sub UpdateColorLabelTwo(ByVal sender As Object, ByVal e As System.EventArgs) Handles CBHJ.LostFocus
         On Error Resume Next
         ' Resetting to the placeholder makes the next SelectedIndexChanged a no-op, because the
         ' handler below ignores this exact text.
-        Me.EncodingComboBox.Text = "选择行距"
+        Me.CBHJ.Text = "选择行距"
     End Sub
 
-    Private Sub ApplyColorTwoToSelection(ByVal sender As Object, ByVal e As System.EventArgs) Handles EncodingComboBox.SelectedIndexChanged
+    Private Sub ApplyColorTwoToSelection(ByVal sender As Object, ByVal e As System.EventArgs) Handles CBHJ.SelectedIndexChanged
 
         On Error Resume Next
-        If EncodingComboBox.Text = "选择行距" Then : Else
+        If CBHJ.Text = "选择行距" Then : Else
 
             Dim selectedHtml, newHtml, selectedText As String
             Dim selection As mshtml.IHTMLSelectionObject
@@ -208,7 +208,7 @@ Partial Public Class ES邮箱
             bodyHtml = AppSession.SessionSettings.SavedHtml
             originalHtml = bodyHtml
             Dim styleValue As String
-            styleValue = EncodingComboBox.Text
+            styleValue = CBHJ.Text
             ' A span without the property leaves newHtml the selection itself, so no text is lost.
             newHtml = selectedHtml
             If ((((selectedHtml Like "<SPAN style=""*</SPAN>") Or (selectedHtml Like "<SPAN class=*</SPAN>")))) Then

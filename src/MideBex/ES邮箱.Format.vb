@@ -8,7 +8,7 @@ Partial Public Class ES邮箱
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Builds the HTML invitation body in TextBox3, using AccountComboBox text as the sender name;
+    ''' Builds the HTML invitation body in TextBox3, using CB1 text as the sender name;
     ''' the TextBox1 value picks the housewarming or the wedding wording.
     ''' </summary>
     Sub 格式()
@@ -17,7 +17,7 @@ Partial Public Class ES邮箱
         ' Errors are skipped, so a failing helper call does not stop the body from being built.
         On Error Resume Next
 
-        MailT = AccountComboBox.Text
+        MailT = CB1.Text
         ' Like matches any text containing ":\", such as "C:\a.xlsx".
         If TextBox1.Text Like "*:\*" = True Then
             单元格式D()

@@ -8,7 +8,7 @@ Partial Public Class ES邮箱
 #Region " Windows 窗体设计器生成的代码 "
     Friend WithEvents Text2 As System.Windows.Forms.TextBox
     Friend WithEvents Label2 As System.Windows.Forms.Label
-    Friend WithEvents LogoPictureBox As System.Windows.Forms.PictureBox
+    Friend WithEvents ct As System.Windows.Forms.PictureBox
     Friend WithEvents Button4 As System.Windows.Forms.Button
     Friend WithEvents Button5 As System.Windows.Forms.Button
     Friend WithEvents Button7 As System.Windows.Forms.Button
@@ -23,9 +23,9 @@ Partial Public Class ES邮箱
     Friend WithEvents Check1 As System.Windows.Forms.CheckBox
     Friend WithEvents Check3 As System.Windows.Forms.CheckBox
     Friend WithEvents Check7 As System.Windows.Forms.CheckBox
-    Friend WithEvents StatusLabelThree As System.Windows.Forms.Label
-    Friend WithEvents StatusLabelTwo As System.Windows.Forms.Label
-    Friend WithEvents StatusLabelOne As System.Windows.Forms.Label
+    Friend WithEvents y3 As System.Windows.Forms.Label
+    Friend WithEvents y2 As System.Windows.Forms.Label
+    Friend WithEvents y1 As System.Windows.Forms.Label
     Friend WithEvents ProgressBar1 As System.Windows.Forms.ProgressBar
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     ''' <summary>
@@ -33,7 +33,7 @@ Partial Public Class ES邮箱
     ''' from the WebBrowser1 body.
     ''' </summary>
     Friend WithEvents Check2 As System.Windows.Forms.CheckBox
-    Friend WithEvents BrowserStatusLabel As System.Windows.Forms.Label
+    Friend WithEvents L8 As System.Windows.Forms.Label
     ''' <summary>
     ''' Holds the body editor; ProcessBrowserPage reads and rewrites its body InnerHtml directly.
     ''' </summary>

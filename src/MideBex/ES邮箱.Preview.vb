@@ -114,9 +114,9 @@ Partial Public Class ES邮箱
 
         ' Edate carries the cleaned body, which serves as the body template below.
         Edate = Tstring
-        SharedState.MailSettings.AccountIndex = AccountComboBox.SelectedIndex
-        SharedState.MailSettings.AccountName = AccountComboBox.Text
-        SharedState.MailSettings.AccountText = AccountComboBox.Text
+        SharedState.MailSettings.AccountIndex = CB1.SelectedIndex
+        SharedState.MailSettings.AccountName = CB1.Text
+        SharedState.MailSettings.AccountText = CB1.Text
         SharedState.MailSettings.DatabasePath = "\HELP\EmailRes.mdb"
         Efrom = ""
         Ejsrm = ""
@@ -230,9 +230,9 @@ Partial Public Class ES邮箱
         SharedState.MailSettings.PromptText = "中的邮件正文"
         Hide()
         ' Reopens the form stored in RecipientsForm and gives Text3 the colour of
-        ' StatusLabelThree.
+        ' y3.
         SharedState.MailSettings.RecipientsForm.Show()
-        Text3.ForeColor = StatusLabelThree.ForeColor
+        Text3.ForeColor = y3.ForeColor
     End Sub
 
     Private Sub OpenRecipientsForm(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
@@ -271,11 +271,11 @@ Partial Public Class ES邮箱
         ' ;.
         Text3.Text = "姓名#地点#E-mail#手机;"
         Text1.Text = "业代办的邮件最好是纯文本内容，以免出错"
-        Text3.ForeColor = StatusLabelOne.ForeColor
-        Text1.ForeColor = StatusLabelOne.ForeColor
+        Text3.ForeColor = y1.ForeColor
+        Text1.ForeColor = y1.ForeColor
         TextBox1.Text = ""
         Text4.Text = ""
-        BrowserStatusLabel.Text = ""
+        L8.Text = ""
         Check1.Checked = False
         Check2.Checked = False
         Check3.Checked = False
@@ -300,7 +300,7 @@ Partial Public Class ES邮箱
         ProgressBar1.Visible = True
         RecipientLabel.Visible = True
         FooterLabel.Visible = True
-        BrowserStatusLabel.Visible = False
+        L8.Visible = False
         Button3.Visible = False
         Button4.Visible = False
         Button5.Visible = False
@@ -328,7 +328,7 @@ Partial Public Class ES邮箱
         Text3.Visible = True
         RecipientLabel.Visible = False
         FooterLabel.Visible = False
-        BrowserStatusLabel.Visible = True
+        L8.Visible = True
         FirstLabel.Text = "当前邮箱帐号："
     End Sub
 

@@ -5,10 +5,10 @@ Partial Public Class ES邮箱
     ' Controls that the code of this version uses and its field list leaves out.
     Friend WithEvents Check4 As System.Windows.Forms.CheckBox
     Friend WithEvents TextBox1, Text4, TextBox3, TextBox4, TextBox5, TextBox6, TextBox7 As System.Windows.Forms.TextBox
-    Friend WithEvents PictureBox1, SpacerPicture, AvatarPicture, CloseIconPicture, ToolbarPicture, RefreshPicture, MaximizePicture,
-        BannerPicture, PreviewPicture, MinimizePicture, ThumbnailPicture, yl As System.Windows.Forms.PictureBox
-    Friend WithEvents AccountComboBox, SecurityComboBox, EncodingComboBox As System.Windows.Forms.ComboBox
-    Friend WithEvents RecipientLabel, FooterLabel, ErrorLabel As System.Windows.Forms.Label
+    Friend WithEvents PictureBox1, dm, sj, cx, hf, lj, tp,
+        xhx, xt, zts, bjs, yl As System.Windows.Forms.PictureBox
+    Friend WithEvents CB1, CBZH, CBHJ As System.Windows.Forms.ComboBox
+    Friend WithEvents RecipientLabel, FooterLabel, bjds As System.Windows.Forms.Label
     Friend WithEvents StatusTimer, AutoSaveTimer, RefreshTimer As System.Windows.Forms.Timer
 
     Private Declare Function GetForegroundWindow Lib "user32" () As Integer
@@ -28,17 +28,17 @@ Partial Public Class ES邮箱
         WebBrowser1.Document.Write("")
         WebBrowser1.Document.ExecCommand("EditMode", False, DBNull.Value)
         For Each 宽 In {"20%", "30%", "40%", "50%", "60%", "70%", "80%", "90%", "99%"}
-            AccountComboBox.Items.Add(宽)
+            CB1.Items.Add(宽)
         Next
-        AccountComboBox.SelectedIndex = 7
+        CB1.SelectedIndex = 7
         For Each 字号 In {"9", "10", "12", "14", "16", "18", "20", "24"}
-            SecurityComboBox.Items.Add(字号)
+            CBZH.Items.Add(字号)
         Next
-        SecurityComboBox.Text = "选择字号"
+        CBZH.Text = "选择字号"
         For Each 行距 In {"1", "1.5", "2", "2.5", "3"}
-            EncodingComboBox.Items.Add(行距)
+            CBHJ.Items.Add(行距)
         Next
-        EncodingComboBox.Text = "选择行距"
+        CBHJ.Text = "选择行距"
         复原()
     End Sub
 
@@ -69,14 +69,14 @@ Partial Public Class ES邮箱
 
     Private Sub Text1_GotFocus(sender As Object, e As EventArgs) Handles Text1.GotFocus
         On Error Resume Next
-        If Text1.Text = "业代办的邮件最好是纯文本内容，以免出错" Then Text1.ForeColor = StatusLabelTwo.ForeColor
+        If Text1.Text = "业代办的邮件最好是纯文本内容，以免出错" Then Text1.ForeColor = y2.ForeColor
     End Sub
 
     Private Sub Text1_LostFocus(sender As Object, e As EventArgs) Handles Text1.LostFocus
         On Error Resume Next
         If Text1.Text = "" Then
             Text1.Text = "业代办的邮件最好是纯文本内容，以免出错"
-            Text1.ForeColor = StatusLabelOne.ForeColor
+            Text1.ForeColor = y1.ForeColor
         End If
     End Sub
 
@@ -84,14 +84,14 @@ Partial Public Class ES邮箱
         On Error Resume Next
         Me.Hide()
         SharedState.MailSettings.RecipientsForm.Show()
-        Text3.ForeColor = StatusLabelTwo.ForeColor
+        Text3.ForeColor = y2.ForeColor
     End Sub
 
     Private Sub Text3_GotFocus(sender As Object, e As EventArgs) Handles Text3.GotFocus
         On Error Resume Next
         If Text3.Text = "姓名#地点#E-mail#手机;" Then
             Text3.Text = ""
-            Text3.ForeColor = StatusLabelTwo.ForeColor
+            Text3.ForeColor = y2.ForeColor
         End If
     End Sub
 
@@ -99,7 +99,7 @@ Partial Public Class ES邮箱
         On Error Resume Next
         If Text3.Text = "" Then
             Text3.Text = "姓名#地点#E-mail#手机;"
-            Text3.ForeColor = StatusLabelOne.ForeColor
+            Text3.ForeColor = y1.ForeColor
         End If
     End Sub
 
@@ -109,7 +109,7 @@ Partial Public Class ES邮箱
     ''' </summary>
     Private Sub Text3_TextChanged(sender As Object, e As EventArgs) Handles Text3.TextChanged
         On Error Resume Next
-        If Text3.Text <> "姓名#地点#E-mail#手机;" Then Text3.ForeColor = StatusLabelTwo.ForeColor
+        If Text3.Text <> "姓名#地点#E-mail#手机;" Then Text3.ForeColor = y2.ForeColor
         Dim entries = Split(Text3.Text, ";")
         For i = 0 To UBound(entries)
             Dim fields = Split(entries(i) & "####", "#")

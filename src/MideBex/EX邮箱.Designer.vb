@@ -17,25 +17,25 @@ Partial Class EX邮箱
     Friend WithEvents Label11 As System.Windows.Forms.Label
     Friend WithEvents StatusLabel2 As System.Windows.Forms.Label
     Friend WithEvents Label3 As System.Windows.Forms.Label
-    Friend WithEvents PreviewPicture As System.Windows.Forms.PictureBox
-    Friend WithEvents ThumbnailPicture As System.Windows.Forms.PictureBox
+    Friend WithEvents hf As System.Windows.Forms.PictureBox
+    Friend WithEvents cx As System.Windows.Forms.PictureBox
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
     Friend WithEvents CB1 As System.Windows.Forms.ComboBox
-    Friend WithEvents AttachmentPicture As System.Windows.Forms.PictureBox
+    Friend WithEvents lj As System.Windows.Forms.PictureBox
     Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
     Friend WithEvents Label10 As System.Windows.Forms.Label
     Friend WithEvents SubjectLabel As System.Windows.Forms.Label
-    Friend WithEvents SignaturePicture As System.Windows.Forms.PictureBox
-    Friend WithEvents LogoPicture As System.Windows.Forms.PictureBox
-    Friend WithEvents BannerPicture As System.Windows.Forms.PictureBox
+    Friend WithEvents ct As System.Windows.Forms.PictureBox
+    Friend WithEvents xt As System.Windows.Forms.PictureBox
+    Friend WithEvents xhx As System.Windows.Forms.PictureBox
     Friend WithEvents RecipientLabel As System.Windows.Forms.Label
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents AccountComboBox As System.Windows.Forms.ComboBox
     Friend WithEvents FolderComboBox As System.Windows.Forms.ComboBox
-    Friend WithEvents IconPicture As System.Windows.Forms.PictureBox
-    Friend WithEvents AvatarPicture As System.Windows.Forms.PictureBox
-    Friend WithEvents HelpPicture As System.Windows.Forms.PictureBox
-    Friend WithEvents CloseIconPicture As System.Windows.Forms.PictureBox
+    Friend WithEvents bjs As System.Windows.Forms.PictureBox
+    Friend WithEvents zts As System.Windows.Forms.PictureBox
+    Friend WithEvents dm As System.Windows.Forms.PictureBox
+    Friend WithEvents sj As System.Windows.Forms.PictureBox
     Friend WithEvents RefreshPicture As System.Windows.Forms.PictureBox
 End Class
 End Namespace

@@ -133,146 +133,146 @@ Partial Public Class EX邮箱
 
     ''' <summary>
     ''' Each of the nine hover handlers works the same way. The icon under the mouse takes
-    ''' HelpPicture's back color, and the other eight are reset to StatusLabel's color, so at most
+    ''' dm's back color, and the other eight are reset to bjds's color, so at most
     ''' one icon is highlighted at a time.
     ''' </summary>
-    Private Sub OnCtHover(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles SignaturePicture.MouseMove
+    Private Sub OnCtHover(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ct.MouseMove
         On Error Resume Next
-        SignaturePicture.BackColor = Me.HelpPicture.BackColor
-        LogoPicture.BackColor = Me.StatusLabel.BackColor
-        BannerPicture.BackColor = Me.StatusLabel.BackColor
-        AvatarPicture.BackColor = Me.StatusLabel.BackColor
-        IconPicture.BackColor = Me.StatusLabel.BackColor
-        PreviewPictureBox.BackColor = Me.StatusLabel.BackColor
-        AttachmentPicture.BackColor = Me.StatusLabel.BackColor
-        ThumbnailPicture.BackColor = Me.StatusLabel.BackColor
-        PreviewPicture.BackColor = Me.StatusLabel.BackColor
+        ct.BackColor = Me.dm.BackColor
+        xt.BackColor = Me.bjds.BackColor
+        xhx.BackColor = Me.bjds.BackColor
+        zts.BackColor = Me.bjds.BackColor
+        bjs.BackColor = Me.bjds.BackColor
+        tp.BackColor = Me.bjds.BackColor
+        lj.BackColor = Me.bjds.BackColor
+        cx.BackColor = Me.bjds.BackColor
+        hf.BackColor = Me.bjds.BackColor
     End Sub
 
     ''' <summary>
-    ''' Same pattern as the other hover handlers, with ThumbnailPicture highlighted.
+    ''' Same pattern as the other hover handlers, with cx highlighted.
     ''' </summary>
-    Private Sub OnCxHover(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ThumbnailPicture.MouseMove
+    Private Sub OnCxHover(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cx.MouseMove
         On Error Resume Next
-        ThumbnailPicture.BackColor = Me.HelpPicture.BackColor
-        LogoPicture.BackColor = Me.StatusLabel.BackColor
-        BannerPicture.BackColor = Me.StatusLabel.BackColor
-        AvatarPicture.BackColor = Me.StatusLabel.BackColor
-        IconPicture.BackColor = Me.StatusLabel.BackColor
-        PreviewPictureBox.BackColor = Me.StatusLabel.BackColor
-        AttachmentPicture.BackColor = Me.StatusLabel.BackColor
-        SignaturePicture.BackColor = Me.StatusLabel.BackColor
-        PreviewPicture.BackColor = Me.StatusLabel.BackColor
+        cx.BackColor = Me.dm.BackColor
+        xt.BackColor = Me.bjds.BackColor
+        xhx.BackColor = Me.bjds.BackColor
+        zts.BackColor = Me.bjds.BackColor
+        bjs.BackColor = Me.bjds.BackColor
+        tp.BackColor = Me.bjds.BackColor
+        lj.BackColor = Me.bjds.BackColor
+        ct.BackColor = Me.bjds.BackColor
+        hf.BackColor = Me.bjds.BackColor
     End Sub
 
-    Private Sub OnHfHover(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PreviewPicture.MouseMove
+    Private Sub OnHfHover(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles hf.MouseMove
         On Error Resume Next
-        PreviewPicture.BackColor = Me.HelpPicture.BackColor
-        LogoPicture.BackColor = Me.StatusLabel.BackColor
-        BannerPicture.BackColor = Me.StatusLabel.BackColor
-        AvatarPicture.BackColor = Me.StatusLabel.BackColor
-        IconPicture.BackColor = Me.StatusLabel.BackColor
-        PreviewPictureBox.BackColor = Me.StatusLabel.BackColor
-        AttachmentPicture.BackColor = Me.StatusLabel.BackColor
-        ThumbnailPicture.BackColor = Me.StatusLabel.BackColor
-        SignaturePicture.BackColor = Me.StatusLabel.BackColor
+        hf.BackColor = Me.dm.BackColor
+        xt.BackColor = Me.bjds.BackColor
+        xhx.BackColor = Me.bjds.BackColor
+        zts.BackColor = Me.bjds.BackColor
+        bjs.BackColor = Me.bjds.BackColor
+        tp.BackColor = Me.bjds.BackColor
+        lj.BackColor = Me.bjds.BackColor
+        cx.BackColor = Me.bjds.BackColor
+        ct.BackColor = Me.bjds.BackColor
     End Sub
 
-    Private Sub OnLjHover(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles AttachmentPicture.MouseMove
+    Private Sub OnLjHover(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lj.MouseMove
         On Error Resume Next
-        AttachmentPicture.BackColor = Me.HelpPicture.BackColor
-        LogoPicture.BackColor = Me.StatusLabel.BackColor
-        BannerPicture.BackColor = Me.StatusLabel.BackColor
-        AvatarPicture.BackColor = Me.StatusLabel.BackColor
-        IconPicture.BackColor = Me.StatusLabel.BackColor
-        PreviewPictureBox.BackColor = Me.StatusLabel.BackColor
-        SignaturePicture.BackColor = Me.StatusLabel.BackColor
-        ThumbnailPicture.BackColor = Me.StatusLabel.BackColor
-        PreviewPicture.BackColor = Me.StatusLabel.BackColor
+        lj.BackColor = Me.dm.BackColor
+        xt.BackColor = Me.bjds.BackColor
+        xhx.BackColor = Me.bjds.BackColor
+        zts.BackColor = Me.bjds.BackColor
+        bjs.BackColor = Me.bjds.BackColor
+        tp.BackColor = Me.bjds.BackColor
+        ct.BackColor = Me.bjds.BackColor
+        cx.BackColor = Me.bjds.BackColor
+        hf.BackColor = Me.bjds.BackColor
     End Sub
 
     ''' <summary>
-    ''' PreviewPictureBox takes the highlight here; it also opens 图片2 when clicked.
+    ''' tp takes the highlight here; it also opens 图片2 when clicked.
     ''' </summary>
-    Private Sub OnTpHover(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PreviewPictureBox.MouseMove
+    Private Sub OnTpHover(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles tp.MouseMove
         On Error Resume Next
-        PreviewPictureBox.BackColor = Me.HelpPicture.BackColor
-        LogoPicture.BackColor = Me.StatusLabel.BackColor
-        BannerPicture.BackColor = Me.StatusLabel.BackColor
-        AvatarPicture.BackColor = Me.StatusLabel.BackColor
-        IconPicture.BackColor = Me.StatusLabel.BackColor
-        SignaturePicture.BackColor = Me.StatusLabel.BackColor
-        AttachmentPicture.BackColor = Me.StatusLabel.BackColor
-        ThumbnailPicture.BackColor = Me.StatusLabel.BackColor
-        PreviewPicture.BackColor = Me.StatusLabel.BackColor
+        tp.BackColor = Me.dm.BackColor
+        xt.BackColor = Me.bjds.BackColor
+        xhx.BackColor = Me.bjds.BackColor
+        zts.BackColor = Me.bjds.BackColor
+        bjs.BackColor = Me.bjds.BackColor
+        ct.BackColor = Me.bjds.BackColor
+        lj.BackColor = Me.bjds.BackColor
+        cx.BackColor = Me.bjds.BackColor
+        hf.BackColor = Me.bjds.BackColor
     End Sub
 
-    Private Sub OnXhxHover(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles BannerPicture.MouseMove
+    Private Sub OnXhxHover(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles xhx.MouseMove
         On Error Resume Next
-        BannerPicture.BackColor = Me.HelpPicture.BackColor
-        LogoPicture.BackColor = Me.StatusLabel.BackColor
-        SignaturePicture.BackColor = Me.StatusLabel.BackColor
-        AvatarPicture.BackColor = Me.StatusLabel.BackColor
-        IconPicture.BackColor = Me.StatusLabel.BackColor
-        PreviewPictureBox.BackColor = Me.StatusLabel.BackColor
-        AttachmentPicture.BackColor = Me.StatusLabel.BackColor
-        ThumbnailPicture.BackColor = Me.StatusLabel.BackColor
-        PreviewPicture.BackColor = Me.StatusLabel.BackColor
+        xhx.BackColor = Me.dm.BackColor
+        xt.BackColor = Me.bjds.BackColor
+        ct.BackColor = Me.bjds.BackColor
+        zts.BackColor = Me.bjds.BackColor
+        bjs.BackColor = Me.bjds.BackColor
+        tp.BackColor = Me.bjds.BackColor
+        lj.BackColor = Me.bjds.BackColor
+        cx.BackColor = Me.bjds.BackColor
+        hf.BackColor = Me.bjds.BackColor
     End Sub
 
     ''' <summary>
-    ''' LogoPicture is highlighted; the other eight icons are reset.
+    ''' xt is highlighted; the other eight icons are reset.
     ''' </summary>
-    Private Sub OnXtHover(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles LogoPicture.MouseMove
+    Private Sub OnXtHover(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles xt.MouseMove
         On Error Resume Next
-        LogoPicture.BackColor = Me.HelpPicture.BackColor
-        SignaturePicture.BackColor = Me.StatusLabel.BackColor
-        BannerPicture.BackColor = Me.StatusLabel.BackColor
-        AvatarPicture.BackColor = Me.StatusLabel.BackColor
-        IconPicture.BackColor = Me.StatusLabel.BackColor
-        PreviewPictureBox.BackColor = Me.StatusLabel.BackColor
-        AttachmentPicture.BackColor = Me.StatusLabel.BackColor
-        ThumbnailPicture.BackColor = Me.StatusLabel.BackColor
-        PreviewPicture.BackColor = Me.StatusLabel.BackColor
+        xt.BackColor = Me.dm.BackColor
+        ct.BackColor = Me.bjds.BackColor
+        xhx.BackColor = Me.bjds.BackColor
+        zts.BackColor = Me.bjds.BackColor
+        bjs.BackColor = Me.bjds.BackColor
+        tp.BackColor = Me.bjds.BackColor
+        lj.BackColor = Me.bjds.BackColor
+        cx.BackColor = Me.bjds.BackColor
+        hf.BackColor = Me.bjds.BackColor
     End Sub
 
-    Private Sub OnZtsHover(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles AvatarPicture.MouseMove
+    Private Sub OnZtsHover(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles zts.MouseMove
         On Error Resume Next
-        AvatarPicture.BackColor = Me.HelpPicture.BackColor
-        LogoPicture.BackColor = Me.StatusLabel.BackColor
-        BannerPicture.BackColor = Me.StatusLabel.BackColor
-        SignaturePicture.BackColor = Me.StatusLabel.BackColor
-        IconPicture.BackColor = Me.StatusLabel.BackColor
-        PreviewPictureBox.BackColor = Me.StatusLabel.BackColor
-        AttachmentPicture.BackColor = Me.StatusLabel.BackColor
-        ThumbnailPicture.BackColor = Me.StatusLabel.BackColor
-        PreviewPicture.BackColor = Me.StatusLabel.BackColor
-    End Sub
-
-    ''' <summary>
-    ''' IconPicture is the highlighted icon in this handler.
-    ''' </summary>
-    Private Sub OnBjsHover(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles IconPicture.MouseMove
-        On Error Resume Next
-        IconPicture.BackColor = Me.HelpPicture.BackColor
-        LogoPicture.BackColor = Me.StatusLabel.BackColor
-        BannerPicture.BackColor = Me.StatusLabel.BackColor
-        AvatarPicture.BackColor = Me.StatusLabel.BackColor
-        SignaturePicture.BackColor = Me.StatusLabel.BackColor
-        PreviewPictureBox.BackColor = Me.StatusLabel.BackColor
-        AttachmentPicture.BackColor = Me.StatusLabel.BackColor
-        ThumbnailPicture.BackColor = Me.StatusLabel.BackColor
-        PreviewPicture.BackColor = Me.StatusLabel.BackColor
+        zts.BackColor = Me.dm.BackColor
+        xt.BackColor = Me.bjds.BackColor
+        xhx.BackColor = Me.bjds.BackColor
+        ct.BackColor = Me.bjds.BackColor
+        bjs.BackColor = Me.bjds.BackColor
+        tp.BackColor = Me.bjds.BackColor
+        lj.BackColor = Me.bjds.BackColor
+        cx.BackColor = Me.bjds.BackColor
+        hf.BackColor = Me.bjds.BackColor
     End Sub
 
     ''' <summary>
-    ''' Switches from the rendered browser to the editable Text2 box. HelpPicture is swapped for
-    ''' CloseIconPicture so the reverse action can be reached.
+    ''' bjs is the highlighted icon in this handler.
     ''' </summary>
-    Private Sub ShowPlainTextView(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HelpPicture.Click
+    Private Sub OnBjsHover(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles bjs.MouseMove
         On Error Resume Next
-        Me.HelpPicture.Visible = False
-        Me.CloseIconPicture.Visible = True
+        bjs.BackColor = Me.dm.BackColor
+        xt.BackColor = Me.bjds.BackColor
+        xhx.BackColor = Me.bjds.BackColor
+        zts.BackColor = Me.bjds.BackColor
+        ct.BackColor = Me.bjds.BackColor
+        tp.BackColor = Me.bjds.BackColor
+        lj.BackColor = Me.bjds.BackColor
+        cx.BackColor = Me.bjds.BackColor
+        hf.BackColor = Me.bjds.BackColor
+    End Sub
+
+    ''' <summary>
+    ''' Switches from the rendered browser to the editable Text2 box. dm is swapped for
+    ''' sj so the reverse action can be reached.
+    ''' </summary>
+    Private Sub ShowPlainTextView(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dm.Click
+        On Error Resume Next
+        Me.dm.Visible = False
+        Me.sj.Visible = True
         Me.WebBrowser1.Visible = False
         Me.Text2.Visible = True
         Dim S1 As String
@@ -307,10 +307,10 @@ Partial Public Class EX邮箱
     ''' Reverses ShowPlainTextView. Whatever is in Text2, including the user's edits and the removed
     ''' tag fragments, is written back as the body HTML and rendered.
     ''' </summary>
-    Private Sub ShowHtmlView(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseIconPicture.Click
+    Private Sub ShowHtmlView(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sj.Click
         On Error Resume Next
-        Me.HelpPicture.Visible = True
-        Me.CloseIconPicture.Visible = False
+        Me.dm.Visible = True
+        Me.sj.Visible = False
         Me.WebBrowser1.Visible = True
         Me.Text2.Visible = False
         Dim S0 As String
@@ -321,7 +321,7 @@ Partial Public Class EX邮箱
     ''' <summary>
     ''' Each click creates and shows a new, non-modal 图片2 window.
     ''' </summary>
-    Private Sub OpenPictureForm(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PreviewPictureBox.Click
+    Private Sub OpenPictureForm(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tp.Click
         On Error Resume Next
         Dim 说明 As New 图片2
         说明.Show()

@@ -7,7 +7,7 @@ Partial Class EX邮箱
     ''' </summary>
     Friend WithEvents Text4 As System.Windows.Forms.TextBox
     Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
-    Friend WithEvents PreviewPictureBox As System.Windows.Forms.PictureBox
+    Friend WithEvents tp As System.Windows.Forms.PictureBox
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents Button4 As System.Windows.Forms.Button
     Friend WithEvents Button5 As System.Windows.Forms.Button
@@ -31,7 +31,7 @@ Partial Class EX邮箱
     Friend WithEvents WebBrowser1 As System.Windows.Forms.WebBrowser
     Friend WithEvents Button9 As System.Windows.Forms.Button
     Friend WithEvents Button3 As System.Windows.Forms.Button
-    Friend WithEvents StatusLabel As System.Windows.Forms.Label
+    Friend WithEvents bjds As System.Windows.Forms.Label
     Friend WithEvents Text2 As System.Windows.Forms.TextBox
     Friend WithEvents Check8 As System.Windows.Forms.CheckBox
     Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox

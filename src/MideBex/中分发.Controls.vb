@@ -7,7 +7,7 @@ Partial Class 中分发
     Friend WithEvents Button3, Button4, Button5, Button7 As System.Windows.Forms.Button
     Friend WithEvents Check1, Check2, Check3, Check4 As System.Windows.Forms.CheckBox
     Friend WithEvents Text1, Text3, Text4, TextBox1 As System.Windows.Forms.TextBox
-    Friend WithEvents Picture1, PictureBox1, HoverPicture, SecondaryHoverPicture, MoveTrackPicture, TrackingPicture As System.Windows.Forms.PictureBox
+    Friend WithEvents Picture1, PictureBox1, ct, xhx, xt, bjs As System.Windows.Forms.PictureBox
     Friend WithEvents Check7 As System.Windows.Forms.CheckBox
     Friend WithEvents RadioButton1, RadioButton2 As System.Windows.Forms.RadioButton
     Friend WithEvents Button9 As System.Windows.Forms.Button
@@ -15,7 +15,7 @@ Partial Class 中分发
     Friend WithEvents WebBrowser1 As System.Windows.Forms.WebBrowser
     Friend WithEvents ProgressBar1 As System.Windows.Forms.ProgressBar
     Friend WithEvents Picture2, PictureBox2 As System.Windows.Forms.PictureBox
-    Friend WithEvents Label1, Label3, Label4, Label5, Label9, Label10, Label11, StatusLabel, SubtitleLabel, TitleLabel2, NoteLabel2 As System.Windows.Forms.Label
+    Friend WithEvents Label1, Label3, Label4, Label5, Label9, Label10, Label11, bjds, y2, y1, y3 As System.Windows.Forms.Label
 
     ''' <summary>The screen's tooltips.</summary>
     Private Function GetToolTip() As ToolTip

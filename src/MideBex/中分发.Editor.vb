@@ -116,176 +116,176 @@ Partial Public Class 中分发
     ''' by 1 to force a numeric comparison. Example: "150" becomes "150%", then 150 &gt; 99, so the
     ''' user is warned and the text is set to "99%". "50" becomes "50%" and is kept.
     ''' </summary>
-    Private Sub ValidatePercentText(ByVal sender As Object, ByVal e As System.EventArgs) Handles ThirdComboBox.LostFocus
+    Private Sub ValidatePercentText(ByVal sender As Object, ByVal e As System.EventArgs) Handles CB1.LostFocus
         On Error Resume Next
-        Dim x As String = ThirdComboBox.Text
+        Dim x As String = CB1.Text
         If x <> "" Then
             If x Like "*%" = False Then
-                ThirdComboBox.Text = x & "%"
+                CB1.Text = x & "%"
             End If
         End If
-        If Strings.Left(ThirdComboBox.Text, Len(ThirdComboBox.Text) - 1) * 1 > 99 Then
+        If Strings.Left(CB1.Text, Len(CB1.Text) - 1) * 1 > 99 Then
             MsgBox("比例不能超过99%")
-            ThirdComboBox.Text = "99%"
+            CB1.Text = "99%"
         End If
     End Sub
 
     ''' <summary>
-    ''' Hover highlighting for the toolbar icons. The icon under the pointer takes ThumbPicture's
-    ''' BackColor and every other icon is reset to StatusLabel's BackColor, so at most one stays
+    ''' Hover highlighting for the toolbar icons. The icon under the pointer takes dm's
+    ''' BackColor and every other icon is reset to bjds's BackColor, so at most one stays
     ''' highlighted. MouseMove fires repeatedly, so this runs many times per hover. Adding an icon
     ''' means adding it to every handler in this group.
     ''' </summary>
-    Private Sub MouseEnterCt(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles HoverPicture.MouseMove
+    Private Sub MouseEnterCt(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ct.MouseMove
         On Error Resume Next
-        HoverPicture.BackColor = ThumbPicture.BackColor
-        MoveTrackPicture.BackColor = StatusLabel.BackColor
-        SecondaryHoverPicture.BackColor = StatusLabel.BackColor
-        MainPicture.BackColor = StatusLabel.BackColor
-        TrackingPicture.BackColor = StatusLabel.BackColor
-        TipPicture.BackColor = StatusLabel.BackColor
-        LogoPicture.BackColor = StatusLabel.BackColor
-        ClosePicture.BackColor = StatusLabel.BackColor
-        HelpPicture.BackColor = StatusLabel.BackColor
+        ct.BackColor = dm.BackColor
+        xt.BackColor = bjds.BackColor
+        xhx.BackColor = bjds.BackColor
+        zts.BackColor = bjds.BackColor
+        bjs.BackColor = bjds.BackColor
+        tp.BackColor = bjds.BackColor
+        lj.BackColor = bjds.BackColor
+        cx.BackColor = bjds.BackColor
+        hf.BackColor = bjds.BackColor
     End Sub
 
     ''' <summary>
-    ''' Highlights ClosePicture and resets the others, as in the HoverPicture handler.
+    ''' Highlights cx and resets the others, as in the ct handler.
     ''' </summary>
-    Private Sub MouseEnterCx(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ClosePicture.MouseMove
+    Private Sub MouseEnterCx(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cx.MouseMove
         On Error Resume Next
-        ClosePicture.BackColor = ThumbPicture.BackColor
-        MoveTrackPicture.BackColor = StatusLabel.BackColor
-        SecondaryHoverPicture.BackColor = StatusLabel.BackColor
-        MainPicture.BackColor = StatusLabel.BackColor
-        TrackingPicture.BackColor = StatusLabel.BackColor
-        TipPicture.BackColor = StatusLabel.BackColor
-        LogoPicture.BackColor = StatusLabel.BackColor
-        HoverPicture.BackColor = StatusLabel.BackColor
-        HelpPicture.BackColor = StatusLabel.BackColor
+        cx.BackColor = dm.BackColor
+        xt.BackColor = bjds.BackColor
+        xhx.BackColor = bjds.BackColor
+        zts.BackColor = bjds.BackColor
+        bjs.BackColor = bjds.BackColor
+        tp.BackColor = bjds.BackColor
+        lj.BackColor = bjds.BackColor
+        ct.BackColor = bjds.BackColor
+        hf.BackColor = bjds.BackColor
     End Sub
 
     ''' <summary>
-    ''' Highlights HelpPicture and resets the other icons.
+    ''' Highlights hf and resets the other icons.
     ''' </summary>
-    Private Sub MouseEnterHf(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles HelpPicture.MouseMove
+    Private Sub MouseEnterHf(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles hf.MouseMove
         On Error Resume Next
-        HelpPicture.BackColor = ThumbPicture.BackColor
-        MoveTrackPicture.BackColor = StatusLabel.BackColor
-        SecondaryHoverPicture.BackColor = StatusLabel.BackColor
-        MainPicture.BackColor = StatusLabel.BackColor
-        TrackingPicture.BackColor = StatusLabel.BackColor
-        TipPicture.BackColor = StatusLabel.BackColor
-        LogoPicture.BackColor = StatusLabel.BackColor
-        ClosePicture.BackColor = StatusLabel.BackColor
-        HoverPicture.BackColor = StatusLabel.BackColor
+        hf.BackColor = dm.BackColor
+        xt.BackColor = bjds.BackColor
+        xhx.BackColor = bjds.BackColor
+        zts.BackColor = bjds.BackColor
+        bjs.BackColor = bjds.BackColor
+        tp.BackColor = bjds.BackColor
+        lj.BackColor = bjds.BackColor
+        cx.BackColor = bjds.BackColor
+        ct.BackColor = bjds.BackColor
     End Sub
 
     ''' <summary>
-    ''' Highlights LogoPicture and resets the other icons.
+    ''' Highlights lj and resets the other icons.
     ''' </summary>
-    Private Sub MouseEnterLj(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles LogoPicture.MouseMove
+    Private Sub MouseEnterLj(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lj.MouseMove
         On Error Resume Next
-        LogoPicture.BackColor = ThumbPicture.BackColor
-        MoveTrackPicture.BackColor = StatusLabel.BackColor
-        SecondaryHoverPicture.BackColor = StatusLabel.BackColor
-        MainPicture.BackColor = StatusLabel.BackColor
-        TrackingPicture.BackColor = StatusLabel.BackColor
-        TipPicture.BackColor = StatusLabel.BackColor
-        HoverPicture.BackColor = StatusLabel.BackColor
-        ClosePicture.BackColor = StatusLabel.BackColor
-        HelpPicture.BackColor = StatusLabel.BackColor
+        lj.BackColor = dm.BackColor
+        xt.BackColor = bjds.BackColor
+        xhx.BackColor = bjds.BackColor
+        zts.BackColor = bjds.BackColor
+        bjs.BackColor = bjds.BackColor
+        tp.BackColor = bjds.BackColor
+        ct.BackColor = bjds.BackColor
+        cx.BackColor = bjds.BackColor
+        hf.BackColor = bjds.BackColor
     End Sub
 
     ''' <summary>
-    ''' Highlights TipPicture and resets the other icons.
+    ''' Highlights tp and resets the other icons.
     ''' </summary>
-    Private Sub MouseEnterTp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TipPicture.MouseMove
+    Private Sub MouseEnterTp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles tp.MouseMove
         On Error Resume Next
-        TipPicture.BackColor = ThumbPicture.BackColor
-        MoveTrackPicture.BackColor = StatusLabel.BackColor
-        SecondaryHoverPicture.BackColor = StatusLabel.BackColor
-        MainPicture.BackColor = StatusLabel.BackColor
-        TrackingPicture.BackColor = StatusLabel.BackColor
-        HoverPicture.BackColor = StatusLabel.BackColor
-        LogoPicture.BackColor = StatusLabel.BackColor
-        ClosePicture.BackColor = StatusLabel.BackColor
-        HelpPicture.BackColor = StatusLabel.BackColor
+        tp.BackColor = dm.BackColor
+        xt.BackColor = bjds.BackColor
+        xhx.BackColor = bjds.BackColor
+        zts.BackColor = bjds.BackColor
+        bjs.BackColor = bjds.BackColor
+        ct.BackColor = bjds.BackColor
+        lj.BackColor = bjds.BackColor
+        cx.BackColor = bjds.BackColor
+        hf.BackColor = bjds.BackColor
     End Sub
 
     ''' <summary>
-    ''' Highlights SecondaryHoverPicture and resets the other icons.
+    ''' Highlights xhx and resets the other icons.
     ''' </summary>
-    Private Sub MouseEnterXhx(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles SecondaryHoverPicture.MouseMove
+    Private Sub MouseEnterXhx(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles xhx.MouseMove
         On Error Resume Next
-        SecondaryHoverPicture.BackColor = ThumbPicture.BackColor
-        MoveTrackPicture.BackColor = StatusLabel.BackColor
-        HoverPicture.BackColor = StatusLabel.BackColor
-        MainPicture.BackColor = StatusLabel.BackColor
-        TrackingPicture.BackColor = StatusLabel.BackColor
-        TipPicture.BackColor = StatusLabel.BackColor
-        LogoPicture.BackColor = StatusLabel.BackColor
-        ClosePicture.BackColor = StatusLabel.BackColor
-        HelpPicture.BackColor = StatusLabel.BackColor
+        xhx.BackColor = dm.BackColor
+        xt.BackColor = bjds.BackColor
+        ct.BackColor = bjds.BackColor
+        zts.BackColor = bjds.BackColor
+        bjs.BackColor = bjds.BackColor
+        tp.BackColor = bjds.BackColor
+        lj.BackColor = bjds.BackColor
+        cx.BackColor = bjds.BackColor
+        hf.BackColor = bjds.BackColor
     End Sub
 
     ''' <summary>
-    ''' Highlights MoveTrackPicture and resets the other icons.
+    ''' Highlights xt and resets the other icons.
     ''' </summary>
-    Private Sub MouseEnterXt(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MoveTrackPicture.MouseMove
+    Private Sub MouseEnterXt(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles xt.MouseMove
         On Error Resume Next
-        MoveTrackPicture.BackColor = ThumbPicture.BackColor
-        HoverPicture.BackColor = StatusLabel.BackColor
-        SecondaryHoverPicture.BackColor = StatusLabel.BackColor
-        MainPicture.BackColor = StatusLabel.BackColor
-        TrackingPicture.BackColor = StatusLabel.BackColor
-        TipPicture.BackColor = StatusLabel.BackColor
-        LogoPicture.BackColor = StatusLabel.BackColor
-        ClosePicture.BackColor = StatusLabel.BackColor
-        HelpPicture.BackColor = StatusLabel.BackColor
+        xt.BackColor = dm.BackColor
+        ct.BackColor = bjds.BackColor
+        xhx.BackColor = bjds.BackColor
+        zts.BackColor = bjds.BackColor
+        bjs.BackColor = bjds.BackColor
+        tp.BackColor = bjds.BackColor
+        lj.BackColor = bjds.BackColor
+        cx.BackColor = bjds.BackColor
+        hf.BackColor = bjds.BackColor
     End Sub
 
     ''' <summary>
-    ''' Highlights MainPicture and resets the other icons.
+    ''' Highlights zts and resets the other icons.
     ''' </summary>
-    Private Sub MouseEnterZts(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MainPicture.MouseMove
+    Private Sub MouseEnterZts(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles zts.MouseMove
         On Error Resume Next
-        MainPicture.BackColor = ThumbPicture.BackColor
-        MoveTrackPicture.BackColor = StatusLabel.BackColor
-        SecondaryHoverPicture.BackColor = StatusLabel.BackColor
-        HoverPicture.BackColor = StatusLabel.BackColor
-        TrackingPicture.BackColor = StatusLabel.BackColor
-        TipPicture.BackColor = StatusLabel.BackColor
-        LogoPicture.BackColor = StatusLabel.BackColor
-        ClosePicture.BackColor = StatusLabel.BackColor
-        HelpPicture.BackColor = StatusLabel.BackColor
+        zts.BackColor = dm.BackColor
+        xt.BackColor = bjds.BackColor
+        xhx.BackColor = bjds.BackColor
+        ct.BackColor = bjds.BackColor
+        bjs.BackColor = bjds.BackColor
+        tp.BackColor = bjds.BackColor
+        lj.BackColor = bjds.BackColor
+        cx.BackColor = bjds.BackColor
+        hf.BackColor = bjds.BackColor
     End Sub
 
     ''' <summary>
-    ''' Highlights TrackingPicture and resets the other icons.
+    ''' Highlights bjs and resets the other icons.
     ''' </summary>
-    Private Sub MouseEnterBjs(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TrackingPicture.MouseMove
+    Private Sub MouseEnterBjs(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles bjs.MouseMove
         On Error Resume Next
-        TrackingPicture.BackColor = ThumbPicture.BackColor
-        MoveTrackPicture.BackColor = StatusLabel.BackColor
-        SecondaryHoverPicture.BackColor = StatusLabel.BackColor
-        MainPicture.BackColor = StatusLabel.BackColor
-        HoverPicture.BackColor = StatusLabel.BackColor
-        TipPicture.BackColor = StatusLabel.BackColor
-        LogoPicture.BackColor = StatusLabel.BackColor
-        ClosePicture.BackColor = StatusLabel.BackColor
-        HelpPicture.BackColor = StatusLabel.BackColor
+        bjs.BackColor = dm.BackColor
+        xt.BackColor = bjds.BackColor
+        xhx.BackColor = bjds.BackColor
+        zts.BackColor = bjds.BackColor
+        ct.BackColor = bjds.BackColor
+        tp.BackColor = bjds.BackColor
+        lj.BackColor = bjds.BackColor
+        cx.BackColor = bjds.BackColor
+        hf.BackColor = bjds.BackColor
     End Sub
 
     ''' <summary>
-    ''' Switches from the rendered view to the raw markup view. ThumbPicture and SearchPicture swap
+    ''' Switches from the rendered view to the raw markup view. dm and sj swap
     ''' visibility, so only the button for the other view is offered. The body markup is then copied
     ''' into Text2 after some fixed substrings are removed.
     ''' </summary>
-    Private Sub ShowTextView(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ThumbPicture.Click
+    Private Sub ShowTextView(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dm.Click
         On Error Resume Next
-        ThumbPicture.Visible = False
-        SearchPicture.Visible = True
+        dm.Visible = False
+        sj.Visible = True
         WebBrowser1.Visible = False
         Text2.Visible = True
         Dim htmltext As String = WebBrowser1.Document.Body.InnerHtml
@@ -311,10 +311,10 @@ Partial Public Class 中分发
     ''' Reverse switch. Whatever is in Text2, including the user's edits, becomes the body markup of
     ''' the rendered view.
     ''' </summary>
-    Private Sub ShowWebView(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SearchPicture.Click
+    Private Sub ShowWebView(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sj.Click
         On Error Resume Next
-        ThumbPicture.Visible = True
-        SearchPicture.Visible = False
+        dm.Visible = True
+        sj.Visible = False
         WebBrowser1.Visible = True
         Text2.Visible = False
         Dim abc As String = Text2.Text
@@ -324,7 +324,7 @@ Partial Public Class 中分发
     ''' <summary>
     ''' Opens a new, non-modal 图片 window on each click.
     ''' </summary>
-    Private Sub OpenImageForm(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TipPicture.Click
+    Private Sub OpenImageForm(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tp.Click
         On Error Resume Next
         Dim A1 As New 图片
         A1.Show()
@@ -335,7 +335,7 @@ Partial Public Class 中分发
     ''' paragraph tag is unwrapped. Otherwise the selection is wrapped in a paragraph or a div,
     ''' chosen by a count of the markup that comes before it.
     ''' </summary>
-    Private Sub ToggleHtmlSelection(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HoverPicture.Click
+    Private Sub ToggleHtmlSelection(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ct.Click
         On Error Resume Next
         Dim htmltext, ext, fill, process, process1 As String
         Dim v1, v2 As Long

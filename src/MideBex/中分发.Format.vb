@@ -8,7 +8,7 @@ Partial Public Class 中分发
     Sub 格式()
         ' Errors are skipped, so a failing step can leave RecipientLine at its previous value.
         On Error Resume Next
-        Dim Y1$ = ThirdComboBox.Text
+        Dim Y1$ = CB1.Text
         If TextBox1.Text Like "*@*.com*" Or TextBox1.Text Like "*@*.net*" Or TextBox1.Text Like "*@*.cn*" Or TextBox1.Text Like "*@*.org*" Then
             单元格式D()
             单元格格式D()

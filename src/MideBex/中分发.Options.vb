@@ -3,25 +3,25 @@ Namespace MideBex
 Partial Public Class 中分发
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents MainPicture As System.Windows.Forms.PictureBox
+    Friend WithEvents zts As System.Windows.Forms.PictureBox
     Friend WithEvents StatusLabel2 As System.Windows.Forms.Label
     Friend WithEvents PrimaryComboBox As System.Windows.Forms.ComboBox
     Friend WithEvents SecondaryComboBox As System.Windows.Forms.ComboBox
-    Friend WithEvents HelpPicture As System.Windows.Forms.PictureBox
-    Friend WithEvents ClosePicture As System.Windows.Forms.PictureBox
-    Friend WithEvents LogoPicture As System.Windows.Forms.PictureBox
-    Friend WithEvents TipPicture As System.Windows.Forms.PictureBox
-    Friend WithEvents PreviewPicture As System.Windows.Forms.PictureBox
-    Friend WithEvents ThumbPicture As System.Windows.Forms.PictureBox
-    Friend WithEvents SearchPicture As System.Windows.Forms.PictureBox
-    Friend WithEvents ThirdComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents hf As System.Windows.Forms.PictureBox
+    Friend WithEvents cx As System.Windows.Forms.PictureBox
+    Friend WithEvents lj As System.Windows.Forms.PictureBox
+    Friend WithEvents tp As System.Windows.Forms.PictureBox
+    Friend WithEvents yl As System.Windows.Forms.PictureBox
+    Friend WithEvents dm As System.Windows.Forms.PictureBox
+    Friend WithEvents sj As System.Windows.Forms.PictureBox
+    Friend WithEvents CB1 As System.Windows.Forms.ComboBox
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
     Friend WithEvents Timer2 As System.Windows.Forms.Timer
     Friend WithEvents Timer3 As System.Windows.Forms.Timer
-    Friend WithEvents CaptionLabel As System.Windows.Forms.Label
-    Friend WithEvents InfoLabel As System.Windows.Forms.Label
-    Friend WithEvents NoteLabel As System.Windows.Forms.Label
+    Friend WithEvents L2 As System.Windows.Forms.Label
+    Friend WithEvents L3 As System.Windows.Forms.Label
+    Friend WithEvents L8 As System.Windows.Forms.Label
     Friend WithEvents Button1 As System.Windows.Forms.Button
     Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
     Friend WithEvents Label6 As System.Windows.Forms.Label

@@ -93,9 +93,9 @@ Partial Public Class 中分发
         s = Replace(s, "</P>", "")
         s = Replace(s, "<H3>发件人：例如，自己的部门名称", "")
         c = s
-        PidForm = ThirdComboBox.SelectedIndex
-        PidStr = ThirdComboBox.Text
-        PidTitle = ThirdComboBox.Text
+        PidForm = CB1.SelectedIndex
+        PidStr = CB1.Text
+        PidTitle = CB1.Text
         PidEmail = "syrinia"
 
         zh = ""
@@ -232,7 +232,7 @@ Partial Public Class 中分发
         Me.Hide()
         PidFrom = "中分发"
         ResultForm.Show()
-        Text3.ForeColor = NoteLabel2.ForeColor
+        Text3.ForeColor = y3.ForeColor
     End Sub
 
     Private Sub OpenSenderForm(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
@@ -267,13 +267,13 @@ Partial Public Class 中分发
         PidValue = New String(100000) {}
         Text3.Text = "双击选择收件人或者在此输入收件人邮箱地址，多人时换行分开" & vbCrLf & "可以使用中软件来填写，点帮助可以查看使用说明"
         Text1.Text = "【写邮件主体内容】" & vbCrLf & "请输入邮件主体：(此行不发送)" & vbCrLf & "　此邮件需要收件人______在______之前______。"
-        ' Placeholder text takes TitleLabel2's colour; the recipient handler switches Text3 to
-        ' NoteLabel2's colour.
-        Text3.ForeColor = TitleLabel2.ForeColor
-        Text1.ForeColor = TitleLabel2.ForeColor
+        ' Placeholder text takes y1's colour; the recipient handler switches Text3 to
+        ' y3's colour.
+        Text3.ForeColor = y1.ForeColor
+        Text1.ForeColor = y1.ForeColor
         TextBox1.Text = ""
         Text4.Text = ""
-        NoteLabel.Text = "邮件总数：0"
+        L8.Text = "邮件总数：0"
         Check1.Checked = False
         Check2.Checked = False
         Check3.Checked = False
@@ -293,9 +293,9 @@ Partial Public Class 中分发
         Me.Height = 145
         Me.Text = "执行中....."
         ProgressBar1.Visible = True
-        CaptionLabel.Visible = True
-        InfoLabel.Visible = True
-        NoteLabel.Visible = False
+        L2.Visible = True
+        L3.Visible = True
+        L8.Visible = False
         Button3.Visible = False
         Button4.Visible = False
         Button5.Visible = False
@@ -319,9 +319,9 @@ Partial Public Class 中分发
         Label1.Visible = True
         Text1.Visible = True
         Text3.Visible = True
-        CaptionLabel.Visible = False
-        InfoLabel.Visible = False
-        NoteLabel.Visible = True
+        L2.Visible = False
+        L3.Visible = False
+        L8.Visible = True
         TitleLabel.Text = "*请保持Outlook状态，只有这样才能群发邮件！"
     End Sub
     ''' <summary>

@@ -31,20 +31,20 @@ Namespace MideBex
             GetToolTip().SetToolTip(Me.Check4, "单元格中的收件人的邮箱地址用逗号分隔")
             GetToolTip().SetToolTip(Me.Text1, "邮件主题")
             GetToolTip().SetToolTip(Me.Text2, "列不同单元格中的收件人，可以使用搜索函数达到换列")
-            GetToolTip().SetToolTip(Me.HoverPicture, "要发邮件的收件人所在列;如果是多个收件人，例如c1:H1,则需要市镇C1")
-            GetToolTip().SetToolTip(Me.MoveTrackPicture, "要发邮件的收件人所在行")
-            GetToolTip().SetToolTip(Me.SecondaryHoverPicture, "收件人所在列的行号")
-            GetToolTip().SetToolTip(Me.MainPicture, "多个收件人时，发件人和名称之间的行差数，例如第1行是收件人行，第2行发件人，差1行")
-            GetToolTip().SetToolTip(Me.TrackingPicture, "第几个工作表名称,默认为1，也就是第一个工作表")
-            GetToolTip().SetToolTip(Me.TipPicture, "抄送人")
-            GetToolTip().SetToolTip(Me.LogoPicture, "附件存放的路径，记得用文件名，例如D:\abc.txt")
-            GetToolTip().SetToolTip(Me.ClosePicture, "要发邮件的收件人所在列,搜索函数")
-            GetToolTip().SetToolTip(Me.HelpPicture, "邮件内容")
-            GetToolTip().SetToolTip(Me.ThumbPicture, "不填写则为自己，写了用，隔开")
-            GetToolTip().SetToolTip(Me.SearchPicture, "设计收件人邮箱地址，西略")
-            GetToolTip().SetToolTip(Me.PreviewPicture, "设置主题中的{}内容，即代码列的行号")
+            GetToolTip().SetToolTip(Me.ct, "要发邮件的收件人所在列;如果是多个收件人，例如c1:H1,则需要市镇C1")
+            GetToolTip().SetToolTip(Me.xt, "要发邮件的收件人所在行")
+            GetToolTip().SetToolTip(Me.xhx, "收件人所在列的行号")
+            GetToolTip().SetToolTip(Me.zts, "多个收件人时，发件人和名称之间的行差数，例如第1行是收件人行，第2行发件人，差1行")
+            GetToolTip().SetToolTip(Me.bjs, "第几个工作表名称,默认为1，也就是第一个工作表")
+            GetToolTip().SetToolTip(Me.tp, "抄送人")
+            GetToolTip().SetToolTip(Me.lj, "附件存放的路径，记得用文件名，例如D:\abc.txt")
+            GetToolTip().SetToolTip(Me.cx, "要发邮件的收件人所在列,搜索函数")
+            GetToolTip().SetToolTip(Me.hf, "邮件内容")
+            GetToolTip().SetToolTip(Me.dm, "不填写则为自己，写了用，隔开")
+            GetToolTip().SetToolTip(Me.sj, "设计收件人邮箱地址，西略")
+            GetToolTip().SetToolTip(Me.yl, "设置主题中的{}内容，即代码列的行号")
             GetToolTip().SetToolTip(Me.StatusLabel2, "写表名-例如sheet1，代码列在sheet1中，或是下标数字1，2，3，（1时可不写）、代码所在工作表的名称或下标数字，1,2,3，的顺序")
-            GetToolTip().SetToolTip(Me.ThirdComboBox, "根据你的邮箱选择，CC邮箱选择smtp.qq.com,MAC邮箱选择smtp.qiye.aliyun.com")
+            GetToolTip().SetToolTip(Me.CB1, "根据你的邮箱选择，CC邮箱选择smtp.qq.com,MAC邮箱选择smtp.qiye.aliyun.com")
 
             ' An empty Text1台 is set to 0 by implicit conversion, so later reads see a number-like
             ' value instead of an empty string.
@@ -79,20 +79,20 @@ Namespace MideBex
 
             ' A server's index is its position in this list, so adding or reordering entries
             ' changes what each stored 服务器序号 means.
-            Me.ThirdComboBox.Items.Add("smtp.qq.com")
-            Me.ThirdComboBox.Items.Add("smtp.exmail.qq.com")
-            Me.ThirdComboBox.Items.Add("smtp.gmail.com")
-            Me.ThirdComboBox.Items.Add("smtp.263.net")
-            Me.ThirdComboBox.Items.Add("smtp.sohu.com")
-            Me.ThirdComboBox.Items.Add("smtp.163.com")
-            Me.ThirdComboBox.Items.Add("smtp.126.com")
-            Me.ThirdComboBox.Items.Add("smtp.aim.com")
-            Me.ThirdComboBox.Items.Add("smtp.live.com")
+            Me.CB1.Items.Add("smtp.qq.com")
+            Me.CB1.Items.Add("smtp.exmail.qq.com")
+            Me.CB1.Items.Add("smtp.gmail.com")
+            Me.CB1.Items.Add("smtp.263.net")
+            Me.CB1.Items.Add("smtp.sohu.com")
+            Me.CB1.Items.Add("smtp.163.com")
+            Me.CB1.Items.Add("smtp.126.com")
+            Me.CB1.Items.Add("smtp.aim.com")
+            Me.CB1.Items.Add("smtp.live.com")
             ' Index 7 selects the eighth entry, smtp.aim.com, and that index is copied into 服务器序号
             ' so the shared state matches the combo box before the user changes anything.
-            Me.ThirdComboBox.SelectedIndex = 7
+            Me.CB1.SelectedIndex = 7
 
-            SharedState.MailSettings.服务器序号 = Me.ThirdComboBox.SelectedIndex
+            SharedState.MailSettings.服务器序号 = Me.CB1.SelectedIndex
 
             ' These are the placeholder choices for PrimaryComboBox, added as literal text.
             Me.PrimaryComboBox.Items.Add("{H1}")
@@ -199,7 +199,7 @@ Namespace MideBex
             On Error Resume Next
             Me.Hide()
             SharedState.MailSettings.ResultForm.Show()
-            Text3.ForeColor = SubtitleLabel.ForeColor
+            Text3.ForeColor = y2.ForeColor
         End Sub
         ''' <summary>
         ''' Text3 is cleared only when it holds exactly the hint text, so addresses the user has
@@ -209,7 +209,7 @@ Namespace MideBex
             On Error Resume Next
             If Text3.Text = "收件人1@example.com,收件人2@example.com,收件人3@example.com" Then
                 Text3.Text = ""
-                Text3.ForeColor = SubtitleLabel.ForeColor
+                Text3.ForeColor = y2.ForeColor
             End If
         End Sub
         ''' <summary>
@@ -218,17 +218,17 @@ Namespace MideBex
         ''' </summary>
         Private Sub OnText3Changed(sender As Object, e As EventArgs) Handles Text3.TextChanged
             On Error Resume Next
-            If Text3.Text <> "" Then Text3.ForeColor = SubtitleLabel.ForeColor
+            If Text3.Text <> "" Then Text3.ForeColor = y2.ForeColor
 
         End Sub
         ''' <summary>
-        ''' When Text3 is left empty, the hint text is put back, shown in TitleLabel2's colour.
+        ''' When Text3 is left empty, the hint text is put back, shown in y1's colour.
         ''' </summary>
         Private Sub OnText3Leave(ByVal sender As Object, ByVal e As EventArgs) Handles Text3.LostFocus
             On Error Resume Next
             If Text3.Text = "" Then
                 Text3.Text = "收件人1@example.com,收件人2@example.com,收件人3@example.com"
-                Text3.ForeColor = TitleLabel2.ForeColor
+                Text3.ForeColor = y1.ForeColor
             End If
         End Sub
 
@@ -238,7 +238,7 @@ Namespace MideBex
         Private Sub OnText1Enter(ByVal sender As Object, ByVal e As EventArgs) Handles Text1.GotFocus
             On Error Resume Next
             If Text1.Text = "邮件标题" Then
-                Text1.ForeColor = SubtitleLabel.ForeColor
+                Text1.ForeColor = y2.ForeColor
             End If
         End Sub
         ''' <summary>
@@ -248,7 +248,7 @@ Namespace MideBex
             On Error Resume Next
             If Text1.Text = "" Then
                 Text1.Text = "邮件标题"
-                Text1.ForeColor = TitleLabel2.ForeColor
+                Text1.ForeColor = y1.ForeColor
             End If
         End Sub
         ''' <summary>
