@@ -92,7 +92,7 @@ Partial Public Class ES邮箱
     ''' reset to 发件人A before 单元格B, which may overwrite it. The tip window is made topmost after it
     ''' is shown.
     ''' </summary>
-    Private Sub OnProcessClick(sender As Object, e As EventArgs) Handles PictureBox1.Click
+    Private Sub PictureBox1_Click(sender As Object, e As EventArgs) Handles PictureBox1.Click
         Me.Hide()
         SharedState.MailSettings.Ls6qYRiA7v = 发件人A
         单元格B()
@@ -107,7 +107,7 @@ Partial Public Class ES邮箱
     ''' Clicking the address box itself runs the same pick sequence, so the user can choose the cell
     ''' again.
     ''' </summary>
-    Private Sub OnProcessRetryClick(sender As Object, e As EventArgs) Handles TextBox1.Click
+    Private Sub TextBox1_Click(sender As Object, e As EventArgs) Handles TextBox1.Click
         Me.Hide()
         SharedState.MailSettings.Ls6qYRiA7v = 发件人A
         单元格B()
@@ -121,7 +121,7 @@ Partial Public Class ES邮箱
     ''' Runs on LostFocus. Empty text, and text that already matches the lookup pattern, skip the
     ''' suffix step and go straight to the range check at label 1.
     ''' </summary>
-    Private Sub OnPercentTextChanged(sender As Object, e As EventArgs) Handles CB1.LostFocus
+    Private Sub CB1_LostFocus(sender As Object, e As EventArgs) Handles CB1.LostFocus
         On Error Resume Next
         Dim fdfrvr As String
         fdfrvr = CB1.Text

@@ -9,7 +9,7 @@ Partial Public Class ES邮箱
     ''' write the current body into SavedHtml before editing, so after one of them this swap brings
     ''' back the body as it was before that edit.
     ''' </summary>
-    Private Sub SwapBodyWithClipboard(ByVal sender As Object, ByVal e As System.EventArgs) Handles cx.Click
+    Private Sub cx_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cx.Click
         On Error Resume Next
         Dim storedHtml As String
         storedHtml = AppSession.SessionSettings.SavedHtml
@@ -21,7 +21,7 @@ Partial Public Class ES邮箱
     ''' Does exactly the same exchange as the cx handler, so either button swaps the body with the
     ''' same stored copy.
     ''' </summary>
-    Private Sub SwapHtmlWithClipboard(ByVal sender As Object, ByVal e As System.EventArgs) Handles hf.Click
+    Private Sub hf_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles hf.Click
         On Error Resume Next
         Dim storedHtml As String
         storedHtml = AppSession.SessionSettings.SavedHtml
@@ -42,7 +42,7 @@ Partial Public Class ES邮箱
         预览D()
     End Sub
 
-    Private Sub ApplyFontColorOne(ByVal sender As Object, ByVal e As System.EventArgs) Handles zts.Click
+    Private Sub zts_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles zts.Click
         On Error Resume Next
         Dim colorForm As New 颜色3
         ' The shared session setting is written before the colour window is shown; the two colour
@@ -51,21 +51,21 @@ Partial Public Class ES邮箱
         colorForm.Show()
     End Sub
 
-    Private Sub ApplyFontColorTwo(ByVal sender As Object, ByVal e As System.EventArgs) Handles bjs.Click
+    Private Sub bjs_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bjs.Click
         On Error Resume Next
         Dim colorForm As New 颜色3
         AppSession.SessionSettings.ColorTarget = "254"
         colorForm.Show()
     End Sub
 
-    Private Sub UpdateColorLabelOne(ByVal sender As Object, ByVal e As System.EventArgs) Handles CBZH.LostFocus
+    Private Sub CBZH_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles CBZH.LostFocus
         On Error Resume Next
         ' Whenever the combo box loses focus its text is reset. The SelectedIndexChanged handler
         ' skips its work only when the text equals the placeholder "选择字号".
         Me.CBZH.Text = "12"
     End Sub
 
-    Private Sub ApplyColorOneToSelection(ByVal sender As Object, ByVal e As System.EventArgs) Handles CBZH.SelectedIndexChanged
+    Private Sub CBZH_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CBZH.SelectedIndexChanged
         On Error Resume Next
         ' The empty Then branch skips the whole edit while the combo box still shows its
         ' placeholder text; every other value is used as the new size.
@@ -181,14 +181,14 @@ Partial Public Class ES邮箱
         End If
     End Sub
 
-    Private Sub UpdateColorLabelTwo(ByVal sender As Object, ByVal e As System.EventArgs) Handles CBHJ.LostFocus
+    Private Sub CBHJ_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles CBHJ.LostFocus
         On Error Resume Next
         ' Resetting to the placeholder makes the next SelectedIndexChanged a no-op, because the
         ' handler below ignores this exact text.
         Me.CBHJ.Text = "选择行距"
     End Sub
 
-    Private Sub ApplyColorTwoToSelection(ByVal sender As Object, ByVal e As System.EventArgs) Handles CBHJ.SelectedIndexChanged
+    Private Sub CBHJ_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CBHJ.SelectedIndexChanged
 
         On Error Resume Next
         If CBHJ.Text = "选择行距" Then : Else
@@ -275,9 +275,9 @@ Partial Public Class ES邮箱
     '键盘回车控制
     Private Sub ClearBlankBody(ByVal sender As Object, ByVal e As System.EventArgs) Handles WebBrowser1.GotFocus
         On Error Resume Next
-        ' Focus on the browser starts StatusTimer at 50 ms; LostFocus below turns it off again.
-        StatusTimer.Enabled = True
-        StatusTimer.Interval = 50
+        ' Focus on the browser starts Timer1 at 50 ms; LostFocus below turns it off again.
+        Timer1.Enabled = True
+        Timer1.Interval = 50
         Dim bodyHtml As String
         bodyHtml = WebBrowser1.Document.Body.InnerHtml
         ' Only the note that 复原 writes is emptied; a body the user wrote is kept.
@@ -287,26 +287,26 @@ Partial Public Class ES邮箱
 
     End Sub
 
-    Private Sub PollEnterKey(ByVal sender As Object, ByVal e As System.EventArgs) Handles StatusTimer.Tick
+    Private Sub PollEnterKey(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         On Error Resume Next
-        ' When another window is in the foreground, the fast StatusTimer is stopped and
-        ' AutoSaveTimer takes over at 50 ms. UpdateTimersForFocus reverses this once this form is
+        ' When another window is in the foreground, the fast Timer1 is stopped and
+        ' Timer2 takes over at 50 ms. UpdateTimersForFocus reverses this once this form is
         ' in front again.
         If CType(GetForegroundWindow(), Long) = Me.Handle.ToInt32() Then
         Else
-            StatusTimer.Enabled = False
-            AutoSaveTimer.Enabled = True
-            AutoSaveTimer.Interval = 50
+            Timer1.Enabled = False
+            Timer2.Enabled = True
+            Timer2.Interval = 50
 
         End If
         ' GetAsyncKeyState for virtual-key 13 (Enter) is nonzero when the key is down or was
         ' pressed since the previous query. On a hit, an Alt keystroke is sent, polling slows to
-        ' 80 ms and RefreshTimer is armed to insert the break.
+        ' 80 ms and Timer3 is armed to insert the break.
         If (CType(GetAsyncKeyState(13), Integer) <> 0) Then
             SendKeyPress()
-            StatusTimer.Interval = 80
-            RefreshTimer.Enabled = True
-            RefreshTimer.Interval = 50
+            Timer1.Interval = 80
+            Timer3.Enabled = True
+            Timer3.Interval = 50
 
         End If
     End Sub
@@ -322,29 +322,29 @@ Partial Public Class ES邮箱
         End With
     End Sub
 
-    Private Sub UpdateTimersForFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles AutoSaveTimer.Tick
+    Private Sub UpdateTimersForFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer2.Tick
         On Error Resume Next
         ' The foreground handle is compared with this form's handle. Only a match re-enables
-        ' StatusTimer and stops AutoSaveTimer; otherwise nothing changes.
+        ' Timer1 and stops Timer2; otherwise nothing changes.
         If CType(GetForegroundWindow(), Long) = Me.Handle.ToInt32() Then
-            StatusTimer.Enabled = True
-            AutoSaveTimer.Enabled = False
+            Timer1.Enabled = True
+            Timer2.Enabled = False
         Else
         End If
     End Sub
 
-    Private Sub FinishCommandAndStop(ByVal sender As Object, ByVal e As System.EventArgs) Handles RefreshTimer.Tick
-        ' Runs the break insertion once and then disables RefreshTimer, so each detected Enter
+    Private Sub FinishCommandAndStop(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer3.Tick
+        ' Runs the break insertion once and then disables Timer3, so each detected Enter
         ' press arms one insertion only.
         ExecuteDocumentCommand()
-        RefreshTimer.Enabled = False
+        Timer3.Enabled = False
     End Sub
 
 
     Private Sub DisablePollTimer(ByVal sender As Object, ByVal e As System.EventArgs) Handles WebBrowser1.LostFocus
         On Error Resume Next
         ' Stops Enter polling while the browser is unfocused; GotFocus restarts it.
-        StatusTimer.Enabled = False
+        Timer1.Enabled = False
     End Sub
 
 End Class

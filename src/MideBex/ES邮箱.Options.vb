@@ -35,7 +35,7 @@ Partial Public Class ES邮箱
     Friend WithEvents Check2 As System.Windows.Forms.CheckBox
     Friend WithEvents L8 As System.Windows.Forms.Label
     ''' <summary>
-    ''' Holds the body editor; ProcessBrowserPage reads and rewrites its body InnerHtml directly.
+    ''' Holds the body editor; Check2_Click reads and rewrites its body InnerHtml directly.
     ''' </summary>
     Friend WithEvents WebBrowser1 As System.Windows.Forms.WebBrowser
     Friend WithEvents Button3 As System.Windows.Forms.Button
@@ -85,7 +85,7 @@ Partial Public Class ES邮箱
     ''' <summary>
     ''' Works only when Check1 becomes checked; clearing Check1 asks nothing.
     ''' </summary>
-    Private Sub OnConfirmCheckClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check1.Click
+    Private Sub Check1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check1.Click
         On Error Resume Next
         If Me.Check1.Checked = True Then
             ' 36 is the sum of the Yes/No button constant and the question icon constant.
@@ -102,7 +102,7 @@ Partial Public Class ES邮箱
     ''' Errors are ignored, so a missing document or body leaves HTML empty, and the handler carries
     ''' on.
     ''' </summary>
-    Private Sub ProcessBrowserPage(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check2.Click
+    Private Sub Check2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check2.Click
         On Error Resume Next
         Dim DomItem As Object = WebBrowser1.Document.DomDocument.getElementsByTagName.Item
         Dim HTML As String

@@ -16,7 +16,7 @@ Partial Public Class ES邮箱
     ''' <summary>
     ''' Ticking Check3 clears Check1. Unticking Check3 leaves Check1 unchanged.
     ''' </summary>
-    Private Sub OnCheck3CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check3.Click
+    Private Sub Check3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check3.Click
         On Error Resume Next
         If Check3.Checked = True Then
             Check1.Checked = False
@@ -28,7 +28,7 @@ Partial Public Class ES邮箱
     ''' The first tick turns on design mode. Later ticks add a red marker around 代办. Unticking
     ''' strips the marker.
     ''' </summary>
-    Private Sub CleanPageContent(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check4.Click
+    Private Sub Check4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check4.Click
         On Error Resume Next
 
         ' Late-bound DOM document, so designMode can be set on it directly.
@@ -225,7 +225,7 @@ Partial Public Class ES邮箱
         LForm.Show()
     End Sub
 
-    Private Sub ReturnToEditor(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         On Error Resume Next
         SharedState.MailSettings.PromptText = "中的邮件正文"
         Hide()
@@ -235,7 +235,7 @@ Partial Public Class ES邮箱
         Text3.ForeColor = y3.ForeColor
     End Sub
 
-    Private Sub OpenRecipientsForm(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         On Error Resume Next
         SharedState.MailSettings.PromptText = "中的附加名单"
         Hide()

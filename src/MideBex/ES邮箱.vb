@@ -9,7 +9,7 @@ Partial Public Class ES邮箱
         xhx, xt, zts, bjs, yl As System.Windows.Forms.PictureBox
     Friend WithEvents CB1, CBZH, CBHJ As System.Windows.Forms.ComboBox
     Friend WithEvents RecipientLabel, FooterLabel, bjds As System.Windows.Forms.Label
-    Friend WithEvents StatusTimer, AutoSaveTimer, RefreshTimer As System.Windows.Forms.Timer
+    Friend WithEvents Timer1, Timer2, Timer3 As System.Windows.Forms.Timer
 
     Private Declare Function GetForegroundWindow Lib "user32" () As Integer
     Private Declare Function GetAsyncKeyState Lib "user32" (ByVal vKey As Integer) As Short

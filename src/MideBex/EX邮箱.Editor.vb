@@ -84,7 +84,7 @@ Partial Public Class EX邮箱
     ''' The form is hidden so the user can click cells in Excel while the InputBox is open. It is
     ''' shown again afterwards, and then a new 提示1 window is opened on top of it.
     ''' </summary>
-    Private Sub OnConfirmClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
+    Private Sub PictureBox1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
 
         Me.Hide()
         ' The status is cleared first, so any message left after the call comes from this run of
@@ -101,7 +101,7 @@ Partial Public Class EX邮箱
     ''' Clicking the address text box repeats the same pick-and-check sequence as the confirm
     ''' picture.
     ''' </summary>
-    Private Sub OnRestartClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox1.Click
+    Private Sub TextBox1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox1.Click
         Me.Hide()
         AppSession.SessionSettings.StatusText = ""
         Call 单元格B()

@@ -118,7 +118,7 @@ Partial Class EX邮箱
     ''' Runs on Check2 clicks. Editing is turned on only when the body has no "o:p" text and Check4
     ''' is off; Like with * wildcards matches that text anywhere in the body.
     ''' </summary>
-    Private Sub OnBrowserNavigated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Check2.Click
+    Private Sub Check2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Check2.Click
 
         On Error Resume Next
         Dim doc As Object

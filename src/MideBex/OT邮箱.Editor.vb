@@ -34,43 +34,43 @@ Partial Public Class OT邮箱
     End Sub
 
     ''' <summary>
-    ''' Each ExecuteEditCommand handler runs one editor command on the current selection.
+    ''' Each of these Click handlers runs one editor command on the current selection.
     ''' DBNull.Value fills the value slot, and False keeps the command from showing any UI of its
     ''' own.
     ''' </summary>
-    Private Sub ExecuteEditCommand01(ByVal e As Object, ByVal k As System.EventArgs) Handles ToolStripButton21.Click
+    Private Sub ToolStripButton21_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton21.Click
         On Error Resume Next
         WebBrowser1.Document.ExecCommand(StringResources.StringLookup.GetString(67038), False, DBNull.Value)
     End Sub
 
-    Private Sub ExecuteEditCommand02(ByVal e As Object, ByVal k As System.EventArgs) Handles ToolStripButton22.Click
+    Private Sub ToolStripButton22_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton22.Click
         On Error Resume Next
         WebBrowser1.Document.ExecCommand(StringResources.StringLookup.GetString(67050), False, DBNull.Value)
 
     End Sub
 
-    Private Sub ExecuteEditCommand03(ByVal e As Object, ByVal k As System.EventArgs) Handles ToolStripButton23.Click
+    Private Sub ToolStripButton23_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton23.Click
         On Error Resume Next
         WebBrowser1.Document.ExecCommand(StringResources.StringLookup.GetString(67066), False, DBNull.Value)
 
     End Sub
 
-    Private Sub ExecuteEditCommand04(ByVal e As Object, ByVal k As System.EventArgs) Handles ToolStripButton24.Click
+    Private Sub ToolStripButton24_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton24.Click
         On Error Resume Next
         WebBrowser1.Document.ExecCommand(StringResources.StringLookup.GetString(67088), False, DBNull.Value)
     End Sub
 
-    Private Sub ExecuteEditCommand05(ByVal e As Object, ByVal k As System.EventArgs) Handles ToolStripButton20.Click
+    Private Sub ToolStripButton20_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton20.Click
         On Error Resume Next
         WebBrowser1.Document.ExecCommand(StringResources.StringLookup.GetString(67118), False, DBNull.Value)
     End Sub
 
-    Private Sub ExecuteEditCommand06(ByVal e As Object, ByVal k As System.EventArgs) Handles ToolStripButton1.Click
+    Private Sub ToolStripButton1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
         On Error Resume Next
         WebBrowser1.Document.ExecCommand(StringResources.StringLookup.GetString(67146), False, DBNull.Value)
     End Sub
 
-    Private Sub ExecuteEditCommand07(ByVal e As Object, ByVal k As System.EventArgs) Handles ToolStripButton2.Click
+    Private Sub ToolStripButton2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
         On Error Resume Next
         WebBrowser1.Document.ExecCommand(StringResources.StringLookup.GetString(67172), False, DBNull.Value)
     End Sub
@@ -94,58 +94,58 @@ Partial Public Class OT邮箱
     End Sub
 
     ''' <summary>
-    ''' Each SelectFontName handler stores a face name from the string table and applies it at once.
+    ''' Each of these font-face handlers stores a face name from the string table and applies it at once.
     ''' Menu items and toolbar labels therefore share one path through 字体.
     ''' </summary>
-    Private Sub SelectFontName01(ByVal e As Object, ByVal k As System.EventArgs) Handles 宋体ToolStripMenuItem.Click
+    Private Sub 宋体ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles 宋体ToolStripMenuItem.Click
         On Error Resume Next
         _fontName = StringResources.StringLookup.GetString(67242)
         字体()
     End Sub
 
-    Private Sub SelectFontName02(ByVal e As Object, ByVal k As System.EventArgs) Handles 幼圆ToolStripMenuItem.Click
+    Private Sub 幼圆ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles 幼圆ToolStripMenuItem.Click
         On Error Resume Next
         _fontName = StringResources.StringLookup.GetString(67250)
         字体()
     End Sub
 
-    Private Sub SelectFontName03(ByVal e As Object, ByVal k As System.EventArgs) Handles ArialToolStripMenuItem.Click
+    Private Sub ArialToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ArialToolStripMenuItem.Click
         On Error Resume Next
         _fontName = StringResources.StringLookup.GetString(67258)
         字体()
     End Sub
 
-    Private Sub SelectFontName04(ByVal e As Object, ByVal k As System.EventArgs) Handles ArialBlackToolStripMenuItem.Click
+    Private Sub ArialBlackToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ArialBlackToolStripMenuItem.Click
         On Error Resume Next
         _fontName = StringResources.StringLookup.GetString(67272)
         字体()
     End Sub
 
-    Private Sub SelectFontName05(ByVal e As Object, ByVal k As System.EventArgs) Handles VerdanaToolStripMenuItem.Click
+    Private Sub VerdanaToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles VerdanaToolStripMenuItem.Click
         On Error Resume Next
         _fontName = StringResources.StringLookup.GetString(67296)
         字体()
     End Sub
 
-    Private Sub SelectFontName06(ByVal e As Object, ByVal k As System.EventArgs) Handles ToolStripLabel1.Click
+    Private Sub ToolStripLabel1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripLabel1.Click
         On Error Resume Next
         _fontName = StringResources.StringLookup.GetString(67314)
         字体()
     End Sub
 
-    Private Sub SelectFontName07(ByVal e As Object, ByVal k As System.EventArgs) Handles ToolStripLabel2.Click
+    Private Sub ToolStripLabel2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripLabel2.Click
         On Error Resume Next
         _fontName = StringResources.StringLookup.GetString(67322)
         字体()
     End Sub
 
-    Private Sub SelectFontName08(ByVal e As Object, ByVal k As System.EventArgs) Handles ToolStripLabel3.Click
+    Private Sub ToolStripLabel3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripLabel3.Click
         On Error Resume Next
         _fontName = StringResources.StringLookup.GetString(67352)
         字体()
     End Sub
 
-    Private Sub SelectFontName09(ByVal e As Object, ByVal k As System.EventArgs) Handles ToolStripLabel4.Click
+    Private Sub ToolStripLabel4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripLabel4.Click
         On Error Resume Next
         _fontName = StringResources.StringLookup.GetString(67360)
         字体()
@@ -153,68 +153,68 @@ Partial Public Class OT邮箱
     End Sub
 
     ''' <summary>
-    ''' Each SelectFontSize handler stores an index and applies it at once. The values 4, 5 and 6
+    ''' Each of these font-size handlers stores an index and applies it at once. The values 4, 5 and 6
     ''' are each stored by two different controls, so those pairs produce identical output.
     ''' </summary>
-    Private Sub SelectFontSize01(ByVal e As Object, ByVal k As System.EventArgs) Handles ToolStripMenuItem4.Click
+    Private Sub ToolStripMenuItem4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem4.Click
         On Error Resume Next
         _fontSize = 3
         字号()
     End Sub
 
-    Private Sub SelectFontSize02(ByVal e As Object, ByVal k As System.EventArgs) Handles ToolStripMenuItem3.Click
+    Private Sub ToolStripMenuItem3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem3.Click
         On Error Resume Next
         _fontSize = 2
         字号()
     End Sub
 
-    Private Sub SelectFontSize03(ByVal e As Object, ByVal k As System.EventArgs) Handles ToolStripMenuItem2.Click
+    Private Sub ToolStripMenuItem2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem2.Click
         On Error Resume Next
         _fontSize = 1
         字号()
     End Sub
 
 
-    Private Sub SelectFontSize04(ByVal e As Object, ByVal k As System.EventArgs) Handles ToolStripMenuItem5.Click
+    Private Sub ToolStripMenuItem5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem5.Click
         On Error Resume Next
         _fontSize = 4
         字号()
     End Sub
 
-    Private Sub SelectFontSize05(ByVal e As Object, ByVal k As System.EventArgs) Handles ToolStripLabel6.Click
+    Private Sub ToolStripLabel6_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripLabel6.Click
         On Error Resume Next
         _fontSize = 4
         字号()
     End Sub
 
-    Private Sub SelectFontSize06(ByVal e As System.Object, ByVal k As System.EventArgs) Handles ToolStripLabel7.Click
+    Private Sub ToolStripLabel7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripLabel7.Click
         On Error Resume Next
         _fontSize = 5
         字号()
 
     End Sub
 
-    Private Sub SelectFontSize07(ByVal e As System.Object, ByVal k As System.EventArgs) Handles ToolStripMenuItem7.Click
+    Private Sub ToolStripMenuItem7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem7.Click
         On Error Resume Next
         _fontSize = 5
         字号()
 
     End Sub
 
-    Private Sub SelectFontSize08(ByVal e As System.Object, ByVal k As System.EventArgs) Handles ToolStripLabel8.Click
+    Private Sub ToolStripLabel8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripLabel8.Click
         On Error Resume Next
         _fontSize = 6
         字号()
 
     End Sub
 
-    Private Sub SelectFontSize09(ByVal e As System.Object, ByVal k As System.EventArgs) Handles ToolStripMenuItem8.Click
+    Private Sub ToolStripMenuItem8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem8.Click
         On Error Resume Next
         _fontSize = 6
         字号()
     End Sub
 
-    Private Sub SelectFontSize10(ByVal e As System.Object, ByVal k As System.EventArgs) Handles ToolStripMenuItem9.Click
+    Private Sub ToolStripMenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem9.Click
         On Error Resume Next
         _fontSize = 7
         字号()
@@ -225,7 +225,7 @@ Partial Public Class OT邮箱
     ''' Hides the browser and shows Text2 in its place, filled with the body markup after a series
     ''' of fixed removals.
     ''' </summary>
-    Private Sub SwitchToSourceView(ByVal e As System.Object, ByVal k As System.EventArgs) Handles ToolStripButton27.Click
+    Private Sub SwitchToSourceView(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton27.Click
         On Error Resume Next
         ' Copying the browser's size makes the text box cover the same area, so the swap looks
         ' like one view changing mode.
@@ -273,7 +273,7 @@ Partial Public Class OT邮箱
     ''' Reverses SwitchToSourceView and writes the text box back as the body markup. The removals
     ''' made on entering source view, along with any hand edits, become the editor content.
     ''' </summary>
-    Private Sub SwitchToDesignView(ByVal e As Object, ByVal k As System.EventArgs) Handles ToolStripButton28.Click
+    Private Sub SwitchToDesignView(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton28.Click
         On Error Resume Next
         ToolStripButton27.Visible = True
         ToolStripButton28.Visible = False
@@ -287,118 +287,118 @@ Partial Public Class OT邮箱
     End Sub
 
     ''' <summary>
-    ''' Each PickColorOnMouse handler stores a preset colour from the string table in the shared
+    ''' Each of these swatch handlers stores a preset colour from the string table in the shared
     ''' setting. A left-button press then applies it through 字体颜色, and any other button applies it
     ''' through 字体背景. MouseDown is handled because Click on a tool strip item does not report which
     ''' button was pressed.
     ''' </summary>
-    Private Sub PickColorOnMouse01(ByVal e As System.Object, ByVal k As System.Windows.Forms.MouseEventArgs) Handles ToolStripButton7.MouseDown
+    Private Sub ToolStripButton7_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ToolStripButton7.MouseDown
         On Error Resume Next
         ' This assignment must come before the call on the next line, which reads the colour back
         ' from the shared setting.
         SharedState.MailSettings.CurrentColor = StringResources.StringLookup.GetString(67864)
-        If k.Button = MouseButtons.Left Then 字体颜色() Else 字体背景()
+        If e.Button = MouseButtons.Left Then 字体颜色() Else 字体背景()
 
     End Sub
 
-    Private Sub PickColorOnMouse02(ByVal e As System.Object, ByVal k As System.Windows.Forms.MouseEventArgs) Handles ToolStripButton8.MouseDown
+    Private Sub ToolStripButton8_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ToolStripButton8.MouseDown
         On Error Resume Next
         SharedState.MailSettings.CurrentColor = StringResources.StringLookup.GetString(67882)
-        If k.Button = MouseButtons.Left Then 字体颜色() Else 字体背景()
+        If e.Button = MouseButtons.Left Then 字体颜色() Else 字体背景()
 
     End Sub
 
-    Private Sub PickColorOnMouse03(ByVal e As System.Object, ByVal k As System.Windows.Forms.MouseEventArgs) Handles ToolStripButton9.MouseDown
+    Private Sub ToolStripButton9_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ToolStripButton9.MouseDown
         On Error Resume Next
         SharedState.MailSettings.CurrentColor = StringResources.StringLookup.GetString(67900)
-        If k.Button = MouseButtons.Left Then 字体颜色() Else 字体背景()
+        If e.Button = MouseButtons.Left Then 字体颜色() Else 字体背景()
 
     End Sub
 
-    Private Sub PickColorOnMouse04(ByVal e As System.Object, ByVal k As System.Windows.Forms.MouseEventArgs) Handles ToolStripButton10.MouseDown
+    Private Sub ToolStripButton10_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ToolStripButton10.MouseDown
         On Error Resume Next
         SharedState.MailSettings.CurrentColor = StringResources.StringLookup.GetString(67918)
-        If k.Button = MouseButtons.Left Then 字体颜色() Else 字体背景()
+        If e.Button = MouseButtons.Left Then 字体颜色() Else 字体背景()
 
     End Sub
 
-    Private Sub PickColorOnMouse05(ByVal e As System.Object, ByVal k As System.Windows.Forms.MouseEventArgs) Handles ToolStripButton3.MouseDown
+    Private Sub ToolStripButton3_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ToolStripButton3.MouseDown
         On Error Resume Next
         SharedState.MailSettings.CurrentColor = StringResources.StringLookup.GetString(67936)
-        If k.Button = MouseButtons.Left Then 字体颜色() Else 字体背景()
+        If e.Button = MouseButtons.Left Then 字体颜色() Else 字体背景()
 
     End Sub
 
-    Private Sub PickColorOnMouse06(ByVal e As System.Object, ByVal k As System.Windows.Forms.MouseEventArgs) Handles ToolStripButton15.MouseDown
+    Private Sub ToolStripButton15_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ToolStripButton15.MouseDown
         On Error Resume Next
         SharedState.MailSettings.CurrentColor = StringResources.StringLookup.GetString(67954)
-        If k.Button = MouseButtons.Left Then 字体颜色() Else 字体背景()
+        If e.Button = MouseButtons.Left Then 字体颜色() Else 字体背景()
 
     End Sub
 
-    Private Sub PickColorOnMouse07(ByVal e As System.Object, ByVal k As System.Windows.Forms.MouseEventArgs) Handles ToolStripButton14.MouseDown
+    Private Sub ToolStripButton14_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ToolStripButton14.MouseDown
         On Error Resume Next
         SharedState.MailSettings.CurrentColor = StringResources.StringLookup.GetString(67972)
-        If k.Button = MouseButtons.Left Then 字体颜色() Else 字体背景()
+        If e.Button = MouseButtons.Left Then 字体颜色() Else 字体背景()
 
     End Sub
 
-    Private Sub PickColorOnMouse08(ByVal e As System.Object, ByVal k As System.Windows.Forms.MouseEventArgs) Handles ToolStripButton13.MouseDown
+    Private Sub ToolStripButton13_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ToolStripButton13.MouseDown
         On Error Resume Next
         SharedState.MailSettings.CurrentColor = StringResources.StringLookup.GetString(67990)
-        If k.Button = MouseButtons.Left Then 字体颜色() Else 字体背景()
+        If e.Button = MouseButtons.Left Then 字体颜色() Else 字体背景()
 
     End Sub
 
-    Private Sub PickColorOnMouse09(ByVal e As System.Object, ByVal k As System.Windows.Forms.MouseEventArgs) Handles ToolStripButton6.MouseDown
+    Private Sub ToolStripButton6_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ToolStripButton6.MouseDown
         On Error Resume Next
         SharedState.MailSettings.CurrentColor = StringResources.StringLookup.GetString(68008)
-        If k.Button = MouseButtons.Left Then 字体颜色() Else 字体背景()
+        If e.Button = MouseButtons.Left Then 字体颜色() Else 字体背景()
 
     End Sub
 
-    Private Sub PickColorOnMouse10(ByVal e As System.Object, ByVal k As System.Windows.Forms.MouseEventArgs) Handles ToolStripButton11.MouseDown
+    Private Sub ToolStripButton11_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ToolStripButton11.MouseDown
         On Error Resume Next
         SharedState.MailSettings.CurrentColor = StringResources.StringLookup.GetString(68026)
-        If k.Button = MouseButtons.Left Then 字体颜色() Else 字体背景()
+        If e.Button = MouseButtons.Left Then 字体颜色() Else 字体背景()
 
     End Sub
 
-    Private Sub PickColorOnMouse11(ByVal e As System.Object, ByVal k As System.Windows.Forms.MouseEventArgs) Handles ToolStripButton12.MouseDown
+    Private Sub ToolStripButton12_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ToolStripButton12.MouseDown
         On Error Resume Next
         SharedState.MailSettings.CurrentColor = StringResources.StringLookup.GetString(68044)
-        If k.Button = MouseButtons.Left Then 字体颜色() Else 字体背景()
+        If e.Button = MouseButtons.Left Then 字体颜色() Else 字体背景()
 
     End Sub
 
-    Private Sub PickColorOnMouse12(ByVal e As System.Object, ByVal k As System.Windows.Forms.MouseEventArgs) Handles ToolStripButton16.MouseDown
+    Private Sub ToolStripButton16_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ToolStripButton16.MouseDown
         On Error Resume Next
         SharedState.MailSettings.CurrentColor = StringResources.StringLookup.GetString(68062)
-        If k.Button = MouseButtons.Left Then 字体颜色() Else 字体背景()
+        If e.Button = MouseButtons.Left Then 字体颜色() Else 字体背景()
 
     End Sub
 
-    Private Sub PickColorOnMouse13(ByVal e As System.Object, ByVal k As System.Windows.Forms.MouseEventArgs) Handles ToolStripButton17.MouseDown
+    Private Sub ToolStripButton17_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ToolStripButton17.MouseDown
         On Error Resume Next
         SharedState.MailSettings.CurrentColor = StringResources.StringLookup.GetString(68080)
-        If k.Button = MouseButtons.Left Then 字体颜色() Else 字体背景()
+        If e.Button = MouseButtons.Left Then 字体颜色() Else 字体背景()
 
     End Sub
 
     ''' <summary>
     ''' These later handlers follow the same pattern as the first group of edit commands.
     ''' </summary>
-    Private Sub ExecuteEditCommand08(ByVal e As System.Object, ByVal k As System.EventArgs) Handles ToolStripButton30.Click
+    Private Sub ToolStripButton30_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton30.Click
         On Error Resume Next
         WebBrowser1.Document.ExecCommand(StringResources.StringLookup.GetString(68098), False, DBNull.Value)
     End Sub
 
-    Private Sub ExecuteEditCommand09(ByVal e As System.Object, ByVal k As System.EventArgs) Handles ToolStripButton29.Click
+    Private Sub ToolStripButton29_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton29.Click
         On Error Resume Next
         WebBrowser1.Document.ExecCommand(StringResources.StringLookup.GetString(68110), False, DBNull.Value)
     End Sub
 
-    Private Sub ExecuteEditCommand10(ByVal e As System.Object, ByVal k As System.EventArgs) Handles ToolStripButton19.Click
+    Private Sub ToolStripButton19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton19.Click
         On Error Resume Next
         ' Unlike the other commands, this one passes True so the editor may show its own interface
         ' for the command, with no value supplied here.
@@ -406,29 +406,29 @@ Partial Public Class OT邮箱
 
     End Sub
 
-    Private Sub ExecuteEditCommand11(ByVal e As System.Object, ByVal k As System.EventArgs) Handles ToolStripButton25.Click
+    Private Sub ToolStripButton25_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton25.Click
         On Error Resume Next
         WebBrowser1.Document.ExecCommand(StringResources.StringLookup.GetString(68146), False, DBNull.Value)
     End Sub
 
-    Private Sub ExecuteEditCommand12(ByVal e As System.Object, ByVal k As System.EventArgs) Handles ToolStripButton26.Click
+    Private Sub ToolStripButton26_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton26.Click
         On Error Resume Next
         WebBrowser1.Document.ExecCommand(StringResources.StringLookup.GetString(68188), False, DBNull.Value)
     End Sub
 
-    Private Sub ExecuteEditCommand13(ByVal e As System.Object, ByVal k As System.EventArgs) Handles ToolStripButton33.Click
+    Private Sub ToolStripButton33_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton33.Click
         On Error Resume Next
         WebBrowser1.Document.ExecCommand(StringResources.StringLookup.GetString(68226), False, DBNull.Value)
 
     End Sub
 
-    Private Sub ExecuteEditCommand14(ByVal e As System.Object, ByVal k As System.EventArgs) Handles ToolStripButton34.Click
+    Private Sub ToolStripButton34_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton34.Click
         On Error Resume Next
         WebBrowser1.Document.ExecCommand(StringResources.StringLookup.GetString(68244), False, DBNull.Value)
 
     End Sub
 
-    Private Sub ExecuteEditCommand15(ByVal e As System.Object, ByVal k As System.EventArgs) Handles ToolStripButton32.Click
+    Private Sub ToolStripButton32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton32.Click
         On Error Resume Next
         WebBrowser1.Document.ExecCommand(StringResources.StringLookup.GetString(68260), False, DBNull.Value)
     End Sub
@@ -453,7 +453,7 @@ Partial Public Class OT邮箱
     ''' Opens the colour dialog, splits the chosen colour into base-16 digits in the shared fields,
     ''' then hands off to 颜色转换 to build and apply the colour string.
     ''' </summary>
-    Private Sub PickForeColor(ByVal e As Object, ByVal k As System.EventArgs) Handles ToolStripButton4.Click
+    Private Sub PickForeColor(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton4.Click
         On Error Resume Next
         _colorTarget = StringResources.StringLookup.GetString(68304)
         ' 颜色转换 applies the colour only when OK was pressed; a dismissed dialog changes nothing.
@@ -519,7 +519,7 @@ Partial Public Class OT邮箱
     ''' Mirrors PickForeColor except for the _colorTarget value it stores, which 颜色转换 checks to pick
     ''' between 字体颜色 and 字体背景.
     ''' </summary>
-    Private Sub PickBackColor(ByVal e As System.Object, ByVal k As System.EventArgs) Handles ToolStripButton5.Click
+    Private Sub PickBackColor(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
         On Error Resume Next
         _colorTarget = StringResources.StringLookup.GetString(68362)
         If GetColorDialog.ShowDialog = DialogResult.OK Then

@@ -294,7 +294,7 @@ Partial Public Class OT邮箱
     ''' <summary>
     ''' Picture1's counterpart of OnSelectCellClick (Text4), with the same hide, clear, pick and show sequence.
     ''' </summary>
-    Private Sub OnSelectCellMenuClick(sender As System.Object, e As System.EventArgs) Handles Picture1.Click
+    Private Sub Picture1_Click(sender As System.Object, e As System.EventArgs) Handles Picture1.Click
         Me.Hide()
         SharedState.MailSettings.Ls3 = ""
         单元格()

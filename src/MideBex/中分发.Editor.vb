@@ -88,7 +88,7 @@ Partial Public Class 中分发
     ''' The flag is cleared first, so a value from an earlier pick never survives when no branch
     ''' sets it. Afterwards a 提示 window is opened on top.
     ''' </summary>
-    Private Sub OnSecondButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox1.Click
+    Private Sub TextBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox1.Click
         Me.Hide()
         AppSession.SessionSettings.Ls6qYRiA7v = ""
         单元格B()
@@ -101,7 +101,7 @@ Partial Public Class 中分发
     ''' <summary>
     ''' Same sequence as the address-box click, started from PictureBox1.
     ''' </summary>
-    Private Sub OnFirstButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
+    Private Sub PictureBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
         Me.Hide()
         AppSession.SessionSettings.Ls6qYRiA7v = ""
         单元格B()
@@ -136,7 +136,7 @@ Partial Public Class 中分发
     ''' highlighted. MouseMove fires repeatedly, so this runs many times per hover. Adding an icon
     ''' means adding it to every handler in this group.
     ''' </summary>
-    Private Sub MouseEnterCt(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ct.MouseMove
+    Private Sub ct_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ct.MouseMove
         On Error Resume Next
         ct.BackColor = dm.BackColor
         xt.BackColor = bjds.BackColor
@@ -152,7 +152,7 @@ Partial Public Class 中分发
     ''' <summary>
     ''' Highlights cx and resets the others, as in the ct handler.
     ''' </summary>
-    Private Sub MouseEnterCx(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cx.MouseMove
+    Private Sub cx_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cx.MouseMove
         On Error Resume Next
         cx.BackColor = dm.BackColor
         xt.BackColor = bjds.BackColor
@@ -168,7 +168,7 @@ Partial Public Class 中分发
     ''' <summary>
     ''' Highlights hf and resets the other icons.
     ''' </summary>
-    Private Sub MouseEnterHf(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles hf.MouseMove
+    Private Sub hf_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles hf.MouseMove
         On Error Resume Next
         hf.BackColor = dm.BackColor
         xt.BackColor = bjds.BackColor
@@ -184,7 +184,7 @@ Partial Public Class 中分发
     ''' <summary>
     ''' Highlights lj and resets the other icons.
     ''' </summary>
-    Private Sub MouseEnterLj(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lj.MouseMove
+    Private Sub lj_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lj.MouseMove
         On Error Resume Next
         lj.BackColor = dm.BackColor
         xt.BackColor = bjds.BackColor
@@ -200,7 +200,7 @@ Partial Public Class 中分发
     ''' <summary>
     ''' Highlights tp and resets the other icons.
     ''' </summary>
-    Private Sub MouseEnterTp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles tp.MouseMove
+    Private Sub tp_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles tp.MouseMove
         On Error Resume Next
         tp.BackColor = dm.BackColor
         xt.BackColor = bjds.BackColor
@@ -216,7 +216,7 @@ Partial Public Class 中分发
     ''' <summary>
     ''' Highlights xhx and resets the other icons.
     ''' </summary>
-    Private Sub MouseEnterXhx(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles xhx.MouseMove
+    Private Sub xhx_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles xhx.MouseMove
         On Error Resume Next
         xhx.BackColor = dm.BackColor
         xt.BackColor = bjds.BackColor
@@ -232,7 +232,7 @@ Partial Public Class 中分发
     ''' <summary>
     ''' Highlights xt and resets the other icons.
     ''' </summary>
-    Private Sub MouseEnterXt(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles xt.MouseMove
+    Private Sub xt_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles xt.MouseMove
         On Error Resume Next
         xt.BackColor = dm.BackColor
         ct.BackColor = bjds.BackColor
@@ -248,7 +248,7 @@ Partial Public Class 中分发
     ''' <summary>
     ''' Highlights zts and resets the other icons.
     ''' </summary>
-    Private Sub MouseEnterZts(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles zts.MouseMove
+    Private Sub zts_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles zts.MouseMove
         On Error Resume Next
         zts.BackColor = dm.BackColor
         xt.BackColor = bjds.BackColor
@@ -264,7 +264,7 @@ Partial Public Class 中分发
     ''' <summary>
     ''' Highlights bjs and resets the other icons.
     ''' </summary>
-    Private Sub MouseEnterBjs(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles bjs.MouseMove
+    Private Sub bjs_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles bjs.MouseMove
         On Error Resume Next
         bjs.BackColor = dm.BackColor
         xt.BackColor = bjds.BackColor

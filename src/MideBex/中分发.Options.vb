@@ -78,7 +78,7 @@ Partial Public Class 中分发
     ''' click has just checked it. Yes clears Check3 so both options are never left on together. No
     ''' unchecks Check1 again. Unchecking Check1 needs no prompt.
     ''' </summary>
-    Private Sub ConfirmUncheckOnPrompt(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check1.Click
+    Private Sub Check1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check1.Click
         On Error Resume Next
         If Check1.Checked = True Then
             If MsgBox("允许自动换行可能在会导致数字类单元格重新被打乱,确认执行吗？", vbYesNo + vbQuestion, "HBG信息所") = vbYes Then
@@ -90,7 +90,7 @@ Partial Public Class 中分发
 
     End Sub
 
-    Private Sub CheckWebPageContent(sender As System.Object, e As System.EventArgs) Handles Check2.Click
+    Private Sub Check2_Click(sender As System.Object, e As System.EventArgs) Handles Check2.Click
         On Error Resume Next
         Dim ErrObj As Object
         ' The member chain is late bound. If any step is missing, errors are ignored and ErrObj

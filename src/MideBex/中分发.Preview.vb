@@ -18,7 +18,7 @@ Partial Public Class 中分发
     ''' <summary>
     ''' Ticking Check3 clears Check1, but unticking Check3 leaves Check1 as it is.
     ''' </summary>
-    Private Sub _格式D_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check3.Click
+    Private Sub Check3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check3.Click
         On Error Resume Next
         If Check3.Checked = True Then
             Check1.Checked = False
@@ -31,7 +31,7 @@ Partial Public Class 中分发
     ''' "&lt;BODY&gt;" seam into "&lt;BODY&gt;". Unticking Check4 clears Check2 and removes every
     ''' "&lt;P/&gt; " from the body.
     ''' </summary>
-    Private Sub ApplyHtmlCleanup(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check4.Click
+    Private Sub Check4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check4.Click
         On Error Resume Next
         Dim doc As Object, x As String
         ' Under On Error Resume Next, a failure here leaves doc as Nothing, and the later
@@ -228,7 +228,7 @@ Partial Public Class 中分发
     ''' <summary>
     ''' All three handlers that open a child form set PidFrom to "中分发" and hide this form first.
     ''' </summary>
-    Private Sub _中收件人_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Me.Hide()
         PidFrom = "中分发"
         ResultForm.Show()

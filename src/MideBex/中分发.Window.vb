@@ -195,7 +195,7 @@ Namespace MideBex
         ''' <summary>
         ''' Clicking Text3 leaves this dialog and shows the shared ResultForm instead.
         ''' </summary>
-        Private Sub ReturnToSettings(sender As Object, e As EventArgs) Handles Text3.Click
+        Private Sub Text3_Click(sender As Object, e As EventArgs) Handles Text3.Click
             On Error Resume Next
             Me.Hide()
             SharedState.MailSettings.ResultForm.Show()
@@ -327,7 +327,7 @@ Namespace MideBex
         ''' "Mail" value from an earlier pick does not carry over. Afterwards the form comes back
         ''' and 提示B is shown on top.
         ''' </summary>
-        Private Sub ConfirmAndShowTip(sender As Object, e As EventArgs) Handles Text4.Click
+        Private Sub Text4_Click(sender As Object, e As EventArgs) Handles Text4.Click
             Me.Hide()
             SharedState.MailSettings.垃圾U = ""
             单元格()
@@ -339,7 +339,7 @@ Namespace MideBex
         ''' <summary>
         ''' Clicking Picture1 runs the same sequence as clicking Text4.
         ''' </summary>
-        Private Sub ConfirmAndShowTipAgain(sender As Object, e As EventArgs) Handles Picture1.Click
+        Private Sub Picture1_Click(sender As Object, e As EventArgs) Handles Picture1.Click
             Me.Hide()
             SharedState.MailSettings.垃圾U = ""
             单元格()

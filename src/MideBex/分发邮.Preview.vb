@@ -35,7 +35,7 @@ Partial Public Class 分发邮
     ''' moves a text range onto a search string. When unchecked, it strips one fixed border
     ''' attribute string from the body HTML. On Error Resume Next skips any failing step silently.
     ''' </summary>
-    Private Sub OnBrowserDocumentCompleted(ByVal e As System.Object, ByVal k As System.EventArgs) Handles Check2.Click
+    Private Sub Check2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check2.Click
         On Error Resume Next
  
         Dim o = WebBrowser1.Document.DomDocument.body.createTextRange
@@ -208,7 +208,7 @@ Partial Public Class 分发邮
     ''' <summary>
     ''' Sets 附件倒位置 to a fixed value, then hides this form while the 中附件 form is shown.
     ''' </summary>
-    Private Sub OnAttachmentButtonClick(ByVal e As System.Object, ByVal k As System.EventArgs) Handles Button7.Click
+    Private Sub OnAttachmentButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
 
 
         Dim 附件D As New 中附件
@@ -320,14 +320,14 @@ Partial Public Class 分发邮
     ''' <summary>
     ''' Cancelling the close and hiding instead keeps this instance and its fields alive for reuse.
     ''' </summary>
-    Private Sub OnFormClosing(ByVal e As Object, ByVal k As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub OnFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         On Error Resume Next
 
         GroupBox4.Visible = False
         GroupBox2.Visible = True
         GroupBox3.Visible = True
         Me.Hide()
-        k.Cancel = True
+        e.Cancel = True
     End Sub
 #End Region
 
@@ -461,7 +461,7 @@ Partial Public Class 分发邮
     ''' The form is hidden so the sheet can be clicked during the InputBox. CellMessage is cleared
     ''' first so 提示B reflects only this run.
     ''' </summary>
-    Private Sub OnPrimaryActionClick(ByVal e As System.Object, ByVal k As System.EventArgs) Handles PictureBox1.Click
+    Private Sub PictureBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
 
         Me.Hide()
 
@@ -483,9 +483,9 @@ Partial Public Class 分发邮
 
 
     ''' <summary>
-    ''' Does the same as OnPrimaryActionClick.
+    ''' Does the same as PictureBox1_Click.
     ''' </summary>
-    Private Sub OnSecondaryActionClick(ByVal e As Object, ByVal k As System.EventArgs) Handles TextBox1.Click
+    Private Sub TextBox1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox1.Click
 
         Me.Hide()
         CellMessage = ""

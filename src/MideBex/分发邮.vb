@@ -46,27 +46,27 @@ Partial Public Class 分发邮
 
     ' The tool strip's edit commands, as OT邮箱 has them for the same buttons: each runs one
     ' editor command on the selection.
-    Private Sub ExecuteEditCommand01(ByVal e As Object, ByVal k As System.EventArgs) Handles ToolStripButton21.Click
+    Private Sub ToolStripButton21_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton21.Click
         On Error Resume Next
         WebBrowser1.Document.ExecCommand(StringResources.StringLookup.GetString(67038), False, DBNull.Value)
     End Sub
 
-    Private Sub ExecuteEditCommand02(ByVal e As Object, ByVal k As System.EventArgs) Handles ToolStripButton22.Click
+    Private Sub ToolStripButton22_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton22.Click
         On Error Resume Next
         WebBrowser1.Document.ExecCommand(StringResources.StringLookup.GetString(67050), False, DBNull.Value)
     End Sub
 
-    Private Sub ExecuteEditCommand03(ByVal e As Object, ByVal k As System.EventArgs) Handles ToolStripButton23.Click
+    Private Sub ToolStripButton23_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton23.Click
         On Error Resume Next
         WebBrowser1.Document.ExecCommand(StringResources.StringLookup.GetString(67066), False, DBNull.Value)
     End Sub
 
-    Private Sub ExecuteEditCommand04(ByVal e As Object, ByVal k As System.EventArgs) Handles ToolStripButton24.Click
+    Private Sub ToolStripButton24_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton24.Click
         On Error Resume Next
         WebBrowser1.Document.ExecCommand(StringResources.StringLookup.GetString(67088), False, DBNull.Value)
     End Sub
 
-    Private Sub ExecuteEditCommand14(ByVal e As System.Object, ByVal k As System.EventArgs) Handles ToolStripButton34.Click
+    Private Sub ToolStripButton34_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton34.Click
         On Error Resume Next
         WebBrowser1.Document.ExecCommand(StringResources.StringLookup.GetString(68244), False, DBNull.Value)
     End Sub
