@@ -123,11 +123,11 @@ Partial Public Class ES邮箱
     ''' </summary>
     Private Sub CB1_LostFocus(sender As Object, e As EventArgs) Handles CB1.LostFocus
         On Error Resume Next
-        Dim fdfrvr As String
-        fdfrvr = CB1.Text
-        If fdfrvr = "" Then GoTo 1
-        If fdfrvr Like StringResources.StringLookup.wVdcdL3He5(20708) Then GoTo 1
-        CB1.Text = fdfrvr + StringResources.StringLookup.wVdcdL3He5(20718)
+        Dim 宽度 As String
+        宽度 = CB1.Text
+        If 宽度 = "" Then GoTo 1
+        If 宽度 Like StringResources.StringLookup.wVdcdL3He5(20708) Then GoTo 1
+        CB1.Text = 宽度 + StringResources.StringLookup.wVdcdL3He5(20718)
 1:
         ' The number is taken from all but the final character of the text, and * 1 does not
         ' change it. The test is strict: 99 passes and 99.5 is rejected.

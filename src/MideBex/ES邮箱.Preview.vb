@@ -32,7 +32,7 @@ Partial Public Class ES邮箱
         On Error Resume Next
 
         ' Late-bound DOM document, so designMode can be set on it directly.
-        Dim MSVB2010 As Object = WebBrowser1.Document.DomDocument
+        Dim 文档 As Object = WebBrowser1.Document.DomDocument
 
         Dim Tstring As String = WebBrowser1.Document.Body.InnerHtml
         ' Like with * wildcards is a substring test. Any occurrence of background-image in the
@@ -42,8 +42,8 @@ Partial Public Class ES邮箱
                 ' First pass: make the page editable and set Check2, so the next click takes the
                 ' Else branch.
                 If Not Check2.Checked Then
-                    MSVB2010.designMode = "on"
-                    MSVB2010 = Nothing
+                    文档.designMode = "on"
+                    文档 = Nothing
                     Check2.Checked = True
                 Else
                     ' Replace with count -1 changes every occurrence. Example: 业代办 becomes 业<font
@@ -52,10 +52,10 @@ Partial Public Class ES邮箱
                         Tstring = Replace(Tstring, "业代办", "业<font color=red>代办</font>", 1, -1)
 
                         WebBrowser1.Document.Body.InnerHtml = Tstring
-                        MSVB2010 = Nothing
+                        文档 = Nothing
                     Else
-                        MSVB2010.designMode = "off"
-                        MSVB2010 = Nothing
+                        文档.designMode = "off"
+                        文档 = Nothing
                     End If
                 End If
             End If
@@ -69,7 +69,7 @@ Partial Public Class ES邮箱
             Tstring = WebBrowser1.Document.Body.InnerHtml
             Tstring = Replace(Tstring, "<font color=red>代办</font>", "", 1, -1)
             WebBrowser1.Document.Body.InnerHtml = Tstring
-            MSVB2010 = Nothing
+            文档 = Nothing
         End If
 
     End Sub
@@ -94,7 +94,7 @@ Partial Public Class ES邮箱
         Dim Ejsryx As String
         Dim Ejsrsj As String
         Dim TResText As String
-        Dim Efrom As String, Fform2 As New 邮件预览
+        Dim Efrom As String, 预览窗 As New 邮件预览
         Dim Edate As String
         Dim Tusername As String
 
@@ -198,8 +198,8 @@ Partial Public Class ES邮箱
                 MsgBox("请填写邮件主题", MsgBoxStyle.Exclamation, "提示")
             End If
         End If
-        Fform2.Show()
-        Fform2.TopMost = True
+        预览窗.Show()
+        预览窗.TopMost = True
         ' Subject is cleared after the preview opens, so each preview starts from an empty
         ' subject.
         SharedState.MailSettings.Subject = ""
@@ -210,19 +210,19 @@ Partial Public Class ES邮箱
     ''' Each click opens a new 中帮助 window and keeps it above other windows.
     ''' </summary>
     Private Sub ShowHelpForm(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        Dim Lform2 As New 中帮助
-        Lform2.Show()
-        Lform2.TopMost = True
+        Dim 帮助窗 As New 中帮助
+        帮助窗.Show()
+        帮助窗.TopMost = True
     End Sub
 
     Private Sub OpenAttachmentsForm(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
-        Dim LForm As New 中附件
+        Dim 附件窗 As New 中附件
         On Error Resume Next
         ' PromptText is written to shared state before this dialog hides, so it is already set
         ' when the next screen appears.
         SharedState.MailSettings.PromptText = "中的附件"
         Hide()
-        LForm.Show()
+        附件窗.Show()
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
@@ -239,8 +239,8 @@ Partial Public Class ES邮箱
         On Error Resume Next
         SharedState.MailSettings.PromptText = "中的附加名单"
         Hide()
-        Dim Form1 As New 中发人
-        Form1.Show()
+        Dim 发件人窗 As New 中发人
+        发件人窗.Show()
     End Sub
 
     ''' <summary>

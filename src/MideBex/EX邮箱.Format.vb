@@ -19,15 +19,15 @@ Partial Public Class EX邮箱
     Public Sub 格式()
         ' Errors do not stop the method; a failing statement is skipped and the next one runs.
         On Error Resume Next
-        Dim ba11111 As String
-        ba11111 = CB1.Text
+        Dim 抄送 As String
+        抄送 = CB1.Text
         ' Like "*.*" matches any text containing a period, e.g. "a.txt", but not "report".
         If TextBox1.Text Like "*.*" Then
             单元格式D()
             单元格格式D()
             If SharedState.MailSettings.PrimaryText <> "" Then
                 ' Chr(39) is an apostrophe, so the font-family reads 'Verdana'.
-                SharedState.MailSettings.dp_ba = "<div style=" & Chr(34) & "MARGIN: 0px;FONT-SIZE: 10.5pt; FONT-FAMILY: " & Chr(39) & "Verdana" & Chr(39) & ";" & Chr(34) & ">" & ba11111 & "<br>" & SharedState.MailSettings.PrimaryText & SharedState.MailSettings.Result & "</div>"
+                SharedState.MailSettings.dp_ba = "<div style=" & Chr(34) & "MARGIN: 0px;FONT-SIZE: 10.5pt; FONT-FAMILY: " & Chr(39) & "Verdana" & Chr(39) & ";" & Chr(34) & ">" & 抄送 & "<br>" & SharedState.MailSettings.PrimaryText & SharedState.MailSettings.Result & "</div>"
 
                 ' vbBinaryCompare is case-sensitive, so only the exact "ARIAL, sans-serif" is
                 ' replaced.
@@ -38,7 +38,7 @@ Partial Public Class EX邮箱
         Else
             单元格格式D()
             If SharedState.MailSettings.Result <> "" Then
-                SharedState.MailSettings.dp_ba = "<div style=" & Chr(34) & "MARGIN: 0px;FONT-SIZE: 10.5pt; FONT-FAMILY: " & Chr(39) & "仿宋" & Chr(39) & ";" & Chr(34) & ">" & ba11111 & "<br>" & SharedState.MailSettings.Result & "</div>"
+                SharedState.MailSettings.dp_ba = "<div style=" & Chr(34) & "MARGIN: 0px;FONT-SIZE: 10.5pt; FONT-FAMILY: " & Chr(39) & "仿宋" & Chr(39) & ";" & Chr(34) & ">" & 抄送 & "<br>" & SharedState.MailSettings.Result & "</div>"
                 SharedState.MailSettings.dp_ba = Replace(SharedState.MailSettings.dp_ba, "Verdana", "仿宋", 1, , vbBinaryCompare)
             Else
                 SharedState.MailSettings.dp_ba = ""

@@ -230,11 +230,11 @@ Partial Public Class OT邮箱
         ' Excel alerts are off for the whole pick and turned back on at the end.
         OfficeAddIn.AddInHost.ThisAddIn.Application.DisplayAlerts = False
         ' Type 8 makes InputBox return a Range instead of text.
-        Dim mu1_1 As Excel.Range = OfficeAddIn.AddInHost.ThisAddIn.Application.InputBox("在工作表内点击首个单元格", "请点击单元格(仅部分单元格)", OfficeAddIn.AddInHost.ThisAddIn.Application.Selection.Address, Type:=8)
+        Dim 选区 As Excel.Range = OfficeAddIn.AddInHost.ThisAddIn.Application.InputBox("在工作表内点击首个单元格", "请点击单元格(仅部分单元格)", OfficeAddIn.AddInHost.ThisAddIn.Application.Selection.Address, Type:=8)
         _workbookName2 = OfficeAddIn.AddInHost.ThisAddIn.Application.ActiveWorkbook.Name
-        _sheetName2 = mu1_1.Parent.Name
+        _sheetName2 = 选区.Parent.Name
         ' Address(0, 0) yields a relative address without $ signs, e.g. "C2".
-        _cellAddress = mu1_1.Address(0, 0)
+        _cellAddress = 选区.Address(0, 0)
         ' Selecting the cell makes the Selection.Row and Selection.Column reads below refer to it.
         OfficeAddIn.AddInHost.ThisAddIn.Application.Range(_cellAddress).Select()
         Dim t1, a11 As String

@@ -92,10 +92,10 @@ Partial Public Class 中分发
 
     Private Sub Check2_Click(sender As System.Object, e As System.EventArgs) Handles Check2.Click
         On Error Resume Next
-        Dim ErrObj As Object
-        ' The member chain is late bound. If any step is missing, errors are ignored and ErrObj
+        Dim 样式表 As Object
+        ' The member chain is late bound. If any step is missing, errors are ignored and 样式表
         ' stays Nothing, so the later addrule call does nothing.
-        ErrObj = Me.WebBrowser1.Document.DomDocument.selection.styleSheets
+        样式表 = Me.WebBrowser1.Document.DomDocument.selection.styleSheets
         Dim htmlText As String
         htmlText = Me.WebBrowser1.Document.Body.InnerHtml
         ' With the * wildcards, this matches any body containing that fragment directly after a 0.
@@ -105,8 +105,8 @@ Partial Public Class 中分发
             If Check2.Checked = True Then
                 Me.Check4.Enabled = True
                 If Check4.Checked = False Then
-                    ErrObj.addrule("body table")
-                    ErrObj = Nothing
+                    样式表.addrule("body table")
+                    样式表 = Nothing
                 End If
             End If
         End If
@@ -119,7 +119,7 @@ Partial Public Class 中分发
             htmlText = Replace(htmlText, "visibility:hidden", "") ' 替换文字
             htmlText = Replace(htmlText, "mso-hide:all", "") ' 替换文字
             Me.WebBrowser1.Document.Body.InnerHtml = htmlText
-            ErrObj = Nothing
+            样式表 = Nothing
         End If
     End Sub
 

@@ -49,22 +49,22 @@ Namespace MideBex
             ' An empty Text1台 is set to 0 by implicit conversion, so later reads see a number-like
             ' value instead of an empty string.
             If SharedState.MailSettings.Text1台 = "" Then SharedState.MailSettings.Text1台 = 0
-            Dim xsBMaill7() As String, xsBMaill As String
+            Dim 配置项() As String, 配置文本 As String
             ' The saved settings are read as one text and split on the "%...%" separator, and the
             ' parts go in order into five fields. If there are fewer than five parts, the
             ' out-of-range index raises an error that is skipped, so the later fields keep their
             ' earlier values.
-            xsBMaill = CreateObject("Scripting.FileSystemObject").readalltext("gb2312")
-            xsBMaill7 = Split(xsBMaill, "%...%")
-            SharedState.MailSettings.配置1 = xsBMaill7(0)
+            配置文本 = CreateObject("Scripting.FileSystemObject").readalltext("gb2312")
+            配置项 = Split(配置文本, "%...%")
+            SharedState.MailSettings.配置1 = 配置项(0)
 
-            SharedState.MailSettings.ZT = xsBMaill7(1)
+            SharedState.MailSettings.ZT = 配置项(1)
 
-            SharedState.MailSettings.HfB = xsBMaill7(2)
+            SharedState.MailSettings.HfB = 配置项(2)
 
-            SharedState.MailSettings.配置4 = xsBMaill7(3)
+            SharedState.MailSettings.配置4 = 配置项(3)
 
-            SharedState.MailSettings.配置5 = xsBMaill7(4)
+            SharedState.MailSettings.配置5 = 配置项(4)
 
             ' The editor starts empty: the control goes to about:blank, an empty HTML string is
             ' written, and then EditMode makes the document editable so the user can type the
