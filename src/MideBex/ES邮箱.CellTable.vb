@@ -1,3 +1,4 @@
+Imports Microsoft.Office.Interop
 Namespace MideBex
 Partial Public Class ES邮箱
     Inherits System.Windows.Forms.Form
@@ -87,10 +88,10 @@ Partial Public Class ES邮箱
 
                             ' Only the two listed alignment codes get their own labels; every
                             ' other horizontal value falls to the centred label.
-                            If OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(编辑抄送, 抄送).HorizontalAlignment = -4131 Then
+                            If OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(编辑抄送, 抄送).HorizontalAlignment = Excel.Constants.xlLeft Then
                                 U4 = "左对齐，"
                             Else
-                                If OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(编辑抄送, 抄送).HorizontalAlignment = -4152 Then
+                                If OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(编辑抄送, 抄送).HorizontalAlignment = Excel.Constants.xlRight Then
                                     U4 = "右对齐，"
                                 Else
                                     U4 = "居中对齐，"
@@ -98,10 +99,10 @@ Partial Public Class ES邮箱
                             End If
                             ' Vertical alignment follows the same pattern: two codes are labelled
                             ' and any other value gets the third text.
-                            If OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(编辑抄送, 抄送).VerticalAlignment = -4160 Then
+                            If OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(编辑抄送, 抄送).VerticalAlignment = Excel.Constants.xlTop Then
                                 U6 = ",设置黑体，"
                             Else
-                                If OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(编辑抄送, 抄送).VerticalAlignment = -4108 Then
+                                If OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(编辑抄送, 抄送).VerticalAlignment = Excel.Constants.xlCenter Then
                                     U6 = ",设置居中，"
                                 Else
                                     U6 = ",未设置横向对齐，"

@@ -100,19 +100,18 @@ Partial Public Class EX邮箱
                             Else
                                 b3b = ""
                             End If
-                            ' Alignment codes -4131 and -4152 map to left and right, and anything
-                            ' else maps to center. Vertically, -4160 maps to top, -4108 to middle,
-                            ' and anything else to bottom.
-                            If OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(b4b, b15).HorizontalAlignment = -4131 Then
+                            ' Left and right stay, and anything else maps to center. Vertically,
+                            ' top stays, center maps to middle, and anything else to bottom.
+                            If OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(b4b, b15).HorizontalAlignment = Excel.Constants.xlLeft Then
                                 brd3 = "left"
-                            ElseIf OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(b4b, b15).HorizontalAlignment = -4152 Then
+                            ElseIf OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(b4b, b15).HorizontalAlignment = Excel.Constants.xlRight Then
                                 brd3 = "right"
                             Else
                                 brd3 = "center"
                             End If
-                            If OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(b4b, b15).VerticalAlignment = -4160 Then
+                            If OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(b4b, b15).VerticalAlignment = Excel.Constants.xlTop Then
                                 b5b = "top"
-                            ElseIf OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(b4b, b15).VerticalAlignment = -4108 Then
+                            ElseIf OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(b4b, b15).VerticalAlignment = Excel.Constants.xlCenter Then
                                 b5b = "middle"
                             Else
                                 b5b = "bottom"

@@ -1,3 +1,4 @@
+Imports Microsoft.Office.Interop
 Imports OfficeAddIn
 Imports SharedState
 Imports StringResources
@@ -80,20 +81,20 @@ Partial Public Class EX邮箱
 
                     ' Horizontal alignment maps to one of three strings: two Excel values each
                     ' have their own string, and every other value gets the third.
-                    If AddInHost.ThisAddIn.Application.Cells(R, C).HorizontalAlignment = (-4131) Then
+                    If AddInHost.ThisAddIn.Application.Cells(R, C).HorizontalAlignment = Excel.Constants.xlLeft Then
                         cwText1 = StringLookup.GetString(37618)
                     Else
-                        If AddInHost.ThisAddIn.Application.Cells(R, C).HorizontalAlignment = (-4152) Then
+                        If AddInHost.ThisAddIn.Application.Cells(R, C).HorizontalAlignment = Excel.Constants.xlRight Then
                             cwText1 = StringLookup.GetString(37688)
                         Else
                             cwText1 = StringLookup.GetString(37718)
                         End If
                     End If
 
-                    If AddInHost.ThisAddIn.Application.Cells(R, C).VerticalAlignment = (-4160) Then
+                    If AddInHost.ThisAddIn.Application.Cells(R, C).VerticalAlignment = Excel.Constants.xlTop Then
                         ccText1 = StringLookup.GetString(37788)
                     Else
-                        If AddInHost.ThisAddIn.Application.Cells(R, C).VerticalAlignment = (-4108) Then
+                        If AddInHost.ThisAddIn.Application.Cells(R, C).VerticalAlignment = Excel.Constants.xlCenter Then
                             ccText1 = StringLookup.GetString(37854)
                         Else
                             ccText1 = StringLookup.GetString(37888)

@@ -1,3 +1,4 @@
+Imports Microsoft.Office.Interop
 Imports OfficeAddIn
 Imports SharedState
 
@@ -88,19 +89,19 @@ Partial Public Class OT邮箱
                             ' The alignment codes each choose a fixed tag, and any other value
                             ' falls back to the "X" variant. The vertical test below works the
                             ' same way.
-                            If AddInHost.ThisAddIn.Application.Cells(cellRow, cellColumn).HorizontalAlignment = -4131 Then
+                            If AddInHost.ThisAddIn.Application.Cells(cellRow, cellColumn).HorizontalAlignment = Excel.Constants.xlLeft Then
                                 horizontalTag = "/WD白色"
                             Else
-                                If AddInHost.ThisAddIn.Application.Cells(cellRow, cellColumn).HorizontalAlignment = -4152 Then
+                                If AddInHost.ThisAddIn.Application.Cells(cellRow, cellColumn).HorizontalAlignment = Excel.Constants.xlRight Then
                                     horizontalTag = "/WD黒色"
                                 Else
                                     horizontalTag = "/WX背景色"
                                 End If
                             End If
-                            If AddInHost.ThisAddIn.Application.Cells(cellRow, cellColumn).VerticalAlignment = -4160 Then
+                            If AddInHost.ThisAddIn.Application.Cells(cellRow, cellColumn).VerticalAlignment = Excel.Constants.xlTop Then
                                 verticalTag = "/FD赤色"
                             Else
-                                If AddInHost.ThisAddIn.Application.Cells(cellRow, cellColumn).VerticalAlignment = -4108 Then
+                                If AddInHost.ThisAddIn.Application.Cells(cellRow, cellColumn).VerticalAlignment = Excel.Constants.xlCenter Then
                                     verticalTag = "/FD黄色"
                                 Else
                                     verticalTag = "/FX文字色"

@@ -1,3 +1,4 @@
+Imports Microsoft.Office.Interop
 Namespace MideBex
     Partial Public Class OT邮箱
         Inherits System.Windows.Forms.Form
@@ -80,9 +81,9 @@ Namespace MideBex
 
                         ' Only the two matched alignment values map to left or right; every other
                         ' value falls through to center.
-                        If OfficeIntegration.AddInHost.ThisAddIn.Application.Cells(m, n).HorizontalAlignment = -4131 Then
+                        If OfficeIntegration.AddInHost.ThisAddIn.Application.Cells(m, n).HorizontalAlignment = Excel.Constants.xlLeft Then
                             B = " align=left"
-                        ElseIf OfficeIntegration.AddInHost.ThisAddIn.Application.Cells(m, n).HorizontalAlignment = -4152 Then
+                        ElseIf OfficeIntegration.AddInHost.ThisAddIn.Application.Cells(m, n).HorizontalAlignment = Excel.Constants.xlRight Then
                             B = " align=right"
                         Else
                             B = " align=center"
@@ -90,9 +91,9 @@ Namespace MideBex
 
                         ' As above, only the two matched values give top or middle; everything
                         ' else is written as bottom.
-                        If OfficeIntegration.AddInHost.ThisAddIn.Application.Cells(m, n).VerticalAlignment = -4160 Then
+                        If OfficeIntegration.AddInHost.ThisAddIn.Application.Cells(m, n).VerticalAlignment = Excel.Constants.xlTop Then
                             对齐方式 = " valign=top"
-                        ElseIf OfficeIntegration.AddInHost.ThisAddIn.Application.Cells(m, n).VerticalAlignment = -4108 Then
+                        ElseIf OfficeIntegration.AddInHost.ThisAddIn.Application.Cells(m, n).VerticalAlignment = Excel.Constants.xlCenter Then
                             对齐方式 = " valign=middle"
                         Else
                             对齐方式 = " valign=bottom"

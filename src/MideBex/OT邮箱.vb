@@ -87,10 +87,10 @@ Partial Public Class OT邮箱
             SharedState.MailSettings.html内容 = xg
             SharedState.MailSettings.预览内容 = mm3_preview
         End If
-        If Text3.Text Like "*%a%*" Then MsgBox("[%A%]是不需要变量的,应删除", 48, "完成")
+        If Text3.Text Like "*%a%*" Then MsgBox("[%A%]是不需要变量的,应删除", MsgBoxStyle.Exclamation, "完成")
         ' This check runs before OLE_IMG is cleared below, so it sees the image state produced by
         ' the loop.
-        If Check2.Checked = True And SharedState.MailSettings.OLE_IMG = "" Then MsgBox("未在单元格插入图片,操作无效", 48, "完成")
+        If Check2.Checked = True And SharedState.MailSettings.OLE_IMG = "" Then MsgBox("未在单元格插入图片,操作无效", MsgBoxStyle.Exclamation, "完成")
         邮件预览.Show()
         邮件预览.TopMost = True
         ' Cleared so the next preview starts without an image from this one.

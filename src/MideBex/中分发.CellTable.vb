@@ -1,3 +1,4 @@
+Imports Microsoft.Office.Interop
 Namespace MideBex
 Partial Public Class 中分发
     Inherits System.Windows.Forms.Form
@@ -92,24 +93,22 @@ Partial Public Class 中分发
                                 ColSpanStr = ""
                             End If
 
-                            ' -4131 is xlLeft and gives "E". Right (-4152) and every other
-                            ' alignment give "D".
-                            If OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(Q, Column).HorizontalAlignment = -4131 Then
+                            ' Left gives "E". Right and every other alignment give "D".
+                            If OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(Q, Column).HorizontalAlignment = Excel.Constants.xlLeft Then
                                 halfstr = "E"
                             Else
-                                If OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(Q, Column).HorizontalAlignment = -4152 Then
+                                If OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(Q, Column).HorizontalAlignment = Excel.Constants.xlRight Then
                                     halfstr = "D"
                                 Else
                                     halfstr = "D"
                                 End If
                             End If
 
-                            ' -4160 is xlTop and gives "G". Centre (-4108) and all other vertical
-                            ' alignments give "H".
-                            If OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(Q, Column).VerticalAlignment = -4160 Then
+                            ' Top gives "G". Centre and all other vertical alignments give "H".
+                            If OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(Q, Column).VerticalAlignment = Excel.Constants.xlTop Then
                                 Hsum = "G"
                             Else
-                                If OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(Q, Column).VerticalAlignment = -4108 Then
+                                If OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(Q, Column).VerticalAlignment = Excel.Constants.xlCenter Then
                                     Hsum = "H"
                                 Else
                                     Hsum = "H"

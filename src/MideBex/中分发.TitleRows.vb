@@ -1,3 +1,4 @@
+Imports Microsoft.Office.Interop
 Namespace MideBex
     Partial Public Class 中分发
         Inherits Form
@@ -77,18 +78,18 @@ Namespace MideBex
                         Dim str2, str6 As String
                         '对齐方式
 
-                        If OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(i, j).HorizontalAlignment = -4131 Then
+                        If OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(i, j).HorizontalAlignment = Excel.Constants.xlLeft Then
                             str2 = ">"
-                        ElseIf OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(i, j).HorizontalAlignment = -4152 Then
+                        ElseIf OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(i, j).HorizontalAlignment = Excel.Constants.xlRight Then
                             str2 = "<"
                         Else
                             str2 = "="
                         End If
                         '垂直对齐
 
-                        If OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(i, j).VerticalAlignment = -4160 Then
+                        If OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(i, j).VerticalAlignment = Excel.Constants.xlTop Then
                             str6 = "T"
-                        ElseIf OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(i, j).VerticalAlignment = -4108 Then
+                        ElseIf OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(i, j).VerticalAlignment = Excel.Constants.xlCenter Then
                             str6 = "C"
                         Else
                             str6 = "B"

@@ -1,3 +1,4 @@
+Imports Microsoft.Office.Interop
 Imports StringResources
 
 Namespace MideBex
@@ -103,16 +104,16 @@ Namespace MideBex
                                 ' Each alignment property is compared against two fixed codes. Any
                                 ' other value falls to the third text, so there is always exactly
                                 ' one horizontal and one vertical piece.
-                                If CallByName(OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(cellRow, cellColumn), StringLookup.wVdcdL3He5(145424), CallType.Get) = -4131 Then
+                                If CallByName(OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(cellRow, cellColumn), StringLookup.wVdcdL3He5(145424), CallType.Get) = Excel.Constants.xlLeft Then
                                     horizontalText = StringLookup.wVdcdL3He5(145466)
-                                ElseIf CallByName(OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(cellRow, cellColumn), StringLookup.wVdcdL3He5(145494), CallType.Get) = -4152 Then
+                                ElseIf CallByName(OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(cellRow, cellColumn), StringLookup.wVdcdL3He5(145494), CallType.Get) = Excel.Constants.xlRight Then
                                     horizontalText = StringLookup.wVdcdL3He5(145536)
                                 Else
                                     horizontalText = StringLookup.wVdcdL3He5(145566)
                                 End If
-                                If CallByName(OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(cellRow, cellColumn), StringLookup.wVdcdL3He5(145598), CallType.Get) = -4160 Then
+                                If CallByName(OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(cellRow, cellColumn), StringLookup.wVdcdL3He5(145598), CallType.Get) = Excel.Constants.xlTop Then
                                     verticalText = StringLookup.wVdcdL3He5(145636)
-                                ElseIf CallByName(OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(cellRow, cellColumn), StringLookup.wVdcdL3He5(145664), CallType.Get) = -4108 Then
+                                ElseIf CallByName(OfficeAddIn.AddInHost.ThisAddIn.Application.Cells(cellRow, cellColumn), StringLookup.wVdcdL3He5(145664), CallType.Get) = Excel.Constants.xlCenter Then
                                     verticalText = StringLookup.wVdcdL3He5(145702)
                                 Else
                                     verticalText = StringLookup.wVdcdL3He5(145736)

@@ -182,12 +182,12 @@ Partial Public Class 分发邮
         ' and the preview is still shown.
         If Text3.Text Like "_*,_*" Then
         Else
-            MsgBox("请检查邮箱与主题内容！", 48, "错误！")
+            MsgBox("请检查邮箱与主题内容！", MsgBoxStyle.Exclamation, "错误！")
         End If
 
         If Check2.Checked = True Then
             If CellContentHtml = "" Then
-                MsgBox("请检查是否使用了““所有工作表””功能，如果有请重新运行宏将邮件内容修改完！", 48, "错误！")
+                MsgBox("请检查是否使用了““所有工作表””功能，如果有请重新运行宏将邮件内容修改完！", MsgBoxStyle.Exclamation, "错误！")
 
             End If
         End If
