@@ -2,7 +2,7 @@ Namespace MideBex
 Partial Public Class ES邮箱
     Inherits System.Windows.Forms.Form
 
-    ' Controls that the code of this version uses and its field list leaves out.
+    ' The screen's other controls.
     Friend WithEvents Check4 As System.Windows.Forms.CheckBox
     Friend WithEvents TextBox1, Text4, TextBox3, TextBox4, TextBox5, TextBox6, TextBox7 As System.Windows.Forms.TextBox
     Friend WithEvents PictureBox1, dm, sj, cx, hf, lj, tp,
@@ -14,12 +14,12 @@ Partial Public Class ES邮箱
     Private Declare Function GetForegroundWindow Lib "user32" () As Integer
     Private Declare Function GetAsyncKeyState Lib "user32" (ByVal vKey As Integer) As Short
 
-    ''' <summary>What the picker's outcome starts as before each pick, as its siblings start theirs.</summary>
+    ''' <summary>What the picker's outcome starts as before each pick.</summary>
     Private Const 发件人A As String = ""
 
     ''' <summary>
     ''' The editor gets its document (about:blank, in EditMode), the combos their items and the
-    ''' screen its defaults, as the siblings' Load does.
+    ''' screen its defaults.
     ''' </summary>
     Private Sub ES邮箱_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         On Error Resume Next

@@ -4,7 +4,7 @@ Namespace MideBex
 Partial Public Class EX邮箱
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>The editor gets its document (about:blank, in EditMode), as the siblings' Load does.</summary>
+    ''' <summary>The editor gets its document (about:blank, in EditMode).</summary>
     Private Sub EX邮箱_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         On Error Resume Next
         WebBrowser1.ScriptErrorsSuppressed = True
@@ -72,7 +72,7 @@ Partial Public Class EX邮箱
         Text3.ForeColor = SubjectLabel.ForeColor
     End Sub
 
-    ''' <summary>Picks the content range that 单元格格式D reads, as the siblings' 单元格 does, into Text4.</summary>
+    ''' <summary>Picks the content range that 单元格格式D reads into Text4.</summary>
     Sub 单元格()
         On Error Resume Next
         OfficeIntegration.AddInHost.ThisAddIn.Application.DisplayAlerts = False

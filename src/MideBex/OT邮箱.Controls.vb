@@ -2,7 +2,7 @@ Namespace MideBex
 Partial Class OT邮箱
     Inherits System.Windows.Forms.Form
 
-    ' Controls that the code of this version uses and its field lists leave out.
+    ' The screen's other controls.
     Friend WithEvents ToolStripButton1, ToolStripButton2, ToolStripButton3, ToolStripButton6, ToolStripButton11, ToolStripButton12,
         ToolStripButton13, ToolStripButton14, ToolStripButton15, ToolStripButton16, ToolStripButton17, ToolStripButton20,
         ToolStripButton34 As System.Windows.Forms.ToolStripButton

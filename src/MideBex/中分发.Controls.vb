@@ -3,7 +3,7 @@ Namespace MideBex
 Partial Class 中分发
     Inherits System.Windows.Forms.Form
 
-    ' Controls that the code of this version uses and its field list leaves out.
+    ' The screen's other controls.
     Friend WithEvents Button3, Button4, Button5, Button7 As System.Windows.Forms.Button
     Friend WithEvents Check1, Check2, Check3, Check4 As System.Windows.Forms.CheckBox
     Friend WithEvents Text1, Text3, Text4, TextBox1 As System.Windows.Forms.TextBox

@@ -446,7 +446,7 @@ Partial Public Class 分发邮
         End If
 
 
-        ' The box shows the picked address, as the siblings' pickers show theirs.
+        ' The box shows the picked address.
         TextBox1.Text = _cellAddress
         ' Restores the alerts that were switched off at the start.
         ThisAddIn.Application.DisplayAlerts = True

@@ -2,7 +2,7 @@ Namespace MideBex
 Partial Public Class 分发邮
     Inherits System.Windows.Forms.Form
 
-    ' Controls that the code of this version uses and its field list leaves out.
+    ' The screen's other controls.
     Friend WithEvents GroupBox2, GroupBox3, GroupBox4 As System.Windows.Forms.GroupBox
     Friend WithEvents WebBrowser1 As System.Windows.Forms.WebBrowser
     Friend WithEvents Text1, Text3 As System.Windows.Forms.TextBox
@@ -10,7 +10,7 @@ Partial Public Class 分发邮
     Friend WithEvents Button3, Button4, Button7 As System.Windows.Forms.Button
     Friend WithEvents Label1, L1, FooterLabel As System.Windows.Forms.Label
 
-    ''' <summary>The editor gets its document (about:blank, in EditMode) and the screen its defaults, as the siblings' Load does.</summary>
+    ''' <summary>The editor gets its document (about:blank, in EditMode) and the screen its defaults.</summary>
     Private Sub 分发邮_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         On Error Resume Next
         WebBrowser1.ScriptErrorsSuppressed = True
