@@ -67,9 +67,9 @@ Partial Public Class ES邮箱
 
     Private Sub CBZH_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CBZH.SelectedIndexChanged
         On Error Resume Next
-        ' The empty Then branch skips the whole edit while the combo box still shows its
-        ' placeholder text; every other value is used as the new size.
-        If CBZH.Text = "选择字号" Then : Else
+        ' The edit is skipped while the combo box still shows its placeholder text; every other
+        ' value is used as the new size.
+        If CBZH.Text <> "选择字号" Then
 
             Dim selectedHtml, newHtml, selectedText As String
             Dim selection As mshtml.IHTMLSelectionObject
@@ -191,7 +191,7 @@ Partial Public Class ES邮箱
     Private Sub CBHJ_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CBHJ.SelectedIndexChanged
 
         On Error Resume Next
-        If CBHJ.Text = "选择行距" Then : Else
+        If CBHJ.Text <> "选择行距" Then
 
             Dim selectedHtml, newHtml, selectedText As String
             Dim selection As mshtml.IHTMLSelectionObject
@@ -292,17 +292,16 @@ Partial Public Class ES邮箱
         ' When another window is in the foreground, the fast Timer1 is stopped and
         ' Timer2 takes over at 50 ms. UpdateTimersForFocus reverses this once this form is
         ' in front again.
-        If CType(GetForegroundWindow(), Long) = Me.Handle.ToInt32() Then
-        Else
+        If GetForegroundWindow() <> Me.Handle.ToInt32() Then
             Timer1.Enabled = False
             Timer2.Enabled = True
             Timer2.Interval = 50
 
         End If
-        ' GetAsyncKeyState for virtual-key 13 (Enter) is nonzero when the key is down or was
+        ' GetAsyncKeyState for the Enter key is nonzero when the key is down or was
         ' pressed since the previous query. On a hit, an Alt keystroke is sent, polling slows to
         ' 80 ms and Timer3 is armed to insert the break.
-        If (CType(GetAsyncKeyState(13), Integer) <> 0) Then
+        If GetAsyncKeyState(Keys.Enter) <> 0 Then
             SendKeyPress()
             Timer1.Interval = 80
             Timer3.Enabled = True
@@ -326,10 +325,9 @@ Partial Public Class ES邮箱
         On Error Resume Next
         ' The foreground handle is compared with this form's handle. Only a match re-enables
         ' Timer1 and stops Timer2; otherwise nothing changes.
-        If CType(GetForegroundWindow(), Long) = Me.Handle.ToInt32() Then
+        If GetForegroundWindow() = Me.Handle.ToInt32() Then
             Timer1.Enabled = True
             Timer2.Enabled = False
-        Else
         End If
     End Sub
 

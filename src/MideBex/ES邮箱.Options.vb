@@ -109,8 +109,7 @@ Partial Public Class ES邮箱
         HTML = WebBrowser1.Document.Body.InnerHtml
         ' If the body contains this marker text, Check4 is left as it is, even when Check2 is
         ' checked.
-        If HTML Like "*正文内容*" Then
-        Else
+        If Not HTML Like "*正文内容*" Then
             If Check2.Checked = True Then
                 Check4.Enabled = True
                 If Check4.Checked = False Then

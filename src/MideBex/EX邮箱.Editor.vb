@@ -116,9 +116,7 @@ Partial Public Class EX邮箱
         Dim cc As String
         cc = Me.CB1.Text
         If cc <> "" Then
-            If cc Like "*;" Then
-
-            Else
+            If Not cc Like "*;" Then
                 Me.CB1.Text = cc + ";"
             End If
         End If

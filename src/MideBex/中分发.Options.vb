@@ -100,8 +100,7 @@ Partial Public Class 中分发
         htmlText = Me.WebBrowser1.Document.Body.InnerHtml
         ' With the * wildcards, this matches any body containing that fragment directly after a 0.
         ' Such content skips the branch that adds the table rule.
-        If htmlText Like "*0<?mso-application progid=*" Then
-        Else
+        If Not htmlText Like "*0<?mso-application progid=*" Then
             If Check2.Checked = True Then
                 Me.Check4.Enabled = True
                 If Check4.Checked = False Then

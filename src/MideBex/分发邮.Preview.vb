@@ -180,8 +180,7 @@ Partial Public Class 分发邮
 
         ' The pattern needs at least one character on each side of a comma. Failing it only warns,
         ' and the preview is still shown.
-        If Text3.Text Like "_*,_*" Then
-        Else
+        If Not Text3.Text Like "_*,_*" Then
             MsgBox("请检查邮箱与主题内容！", MsgBoxStyle.Exclamation, "错误！")
         End If
 
