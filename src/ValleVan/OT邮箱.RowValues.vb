@@ -26,19 +26,19 @@ Partial Public Class OT邮箱
     ''' </summary>
     Sub 单元格式D()
         On Error Resume Next
-        Dim 内容区域 As String() = {wn, sn, rn, hqyxdz, yall, tjsbx}
+        Dim 保存值 As String() = {wn, sn, rn, hqyxdz, yall, tjsbx}
         wn = nwn
         sn = nsn
         rn = nrn
         hqyxdz = Globals.ThisAddIn.Application.Workbooks(nwn).Sheets(nsn).Range(nrn).Cells(1, 1).Text
         单元格格式D()
         zall = yall
-        wn = 内容区域(0)
-        sn = 内容区域(1)
-        rn = 内容区域(2)
-        hqyxdz = 内容区域(3)
-        yall = 内容区域(4)
-        tjsbx = 内容区域(5)
+        wn = 保存值(0)
+        sn = 保存值(1)
+        rn = 保存值(2)
+        hqyxdz = 保存值(3)
+        yall = 保存值(4)
+        tjsbx = 保存值(5)
     End Sub
 
     ''' <summary>值 for the preview: yall is empty when the recipient was not found.</summary>
@@ -82,11 +82,11 @@ Partial Public Class OT邮箱
         Globals.ThisAddIn.Application.Workbooks(nwn).Sheets(nsn).Activate()
         Globals.ThisAddIn.Application.Range(nrn).Select()
         Dim bs, hs, ls, rs, tt, ed As Long
-        bs = Globals.ThisAddIn.Application.ActiveSheet.UsedRange.EntireRow.rows.Count() '数据表的行数
+        bs = Globals.ThisAddIn.Application.ActiveSheet.UsedRange.EntireRow.rows.Count '数据表的行数
         tt = Globals.ThisAddIn.Application.Selection.Row '起去始行数
         ed = Globals.ThisAddIn.Application.Selection.Column '起始列数
-        hs = Globals.ThisAddIn.Application.Selection.rows.Count() '行数
-        ls = Globals.ThisAddIn.Application.Selection.Columns.Count() '列数
+        hs = Globals.ThisAddIn.Application.Selection.rows.Count '行数
+        ls = Globals.ThisAddIn.Application.Selection.Columns.Count '列数
         '确定显示的的行数和列数
         If hs > 65532 Then
             rs = bs
@@ -101,7 +101,7 @@ Partial Public Class OT邮箱
             If Globals.ThisAddIn.Application.Cells(tt, ls).Value = "" Then Exit For
             ' Each cell's displayed text is followed by eight spaces. For example, cells "A" and
             ' "B" add "A        B        ".
-            tos = Globals.ThisAddIn.Application.Cells(tt, ls).Text() & "        "
+            tos = Globals.ThisAddIn.Application.Cells(tt, ls).Text & "        "
             ' Appends to ndygqx. Nothing here clears it, so repeated calls keep adding to the same
             ' text.
             ndygqx = ndygqx & tos

@@ -20,19 +20,19 @@ Partial Public Class 中分发
     ''' </summary>
     Sub 单元格式D()
         On Error Resume Next
-        Dim 内容区域 As String() = {wn, sn, rn, hqyxdz, yall, tjsbx}
+        Dim 保存值 As String() = {wn, sn, rn, hqyxdz, yall, tjsbx}
         wn = nwn
         sn = nsn
         rn = nrn
         hqyxdz = Globals.ThisAddIn.Application.Workbooks(nwn).Sheets(nsn).Range(nrn).Cells(1, 1).Text
         单元格格式D()
         zall = yall
-        wn = 内容区域(0)
-        sn = 内容区域(1)
-        rn = 内容区域(2)
-        hqyxdz = 内容区域(3)
-        yall = 内容区域(4)
-        tjsbx = 内容区域(5)
+        wn = 保存值(0)
+        sn = 保存值(1)
+        rn = 保存值(2)
+        hqyxdz = 保存值(3)
+        yall = 保存值(4)
+        tjsbx = 保存值(5)
     End Sub
 
     ''' <summary>
