@@ -15,7 +15,7 @@ Partial Class OT邮箱
     Friend WithEvents Button4 As System.Windows.Forms.Button
     Friend WithEvents ProgressBar1 As System.Windows.Forms.ProgressBar
     Friend WithEvents GroupBox2, GroupBox4 As System.Windows.Forms.GroupBox
-    Friend WithEvents Label1, StatusLabel1, TitleLabel, ValueLabel, HintLabel As System.Windows.Forms.Label
+    Friend WithEvents Label1, y1, TitleLabel, L2, L3 As System.Windows.Forms.Label
     Private _colorDialog As ColorDialog
 
     ''' <summary>The colour picker of the tool strip's fore and back colour buttons.</summary>

@@ -136,9 +136,9 @@ Partial Public Class OT邮箱
         ReDim SharedState.MailSettings.S_内容(100000)
         Text3.Text = " ★拖选会有问题,要整个贴进去:::<a href=""%s%"">docs.example/p-00000000?noCopy=true</a>" & vbCrLf & "此贴专用于邮件群组发送,【设置】或【高级设置】导入单元格有提示" & "  -_-  第%i%行"
         Text1.Text = "<table><tr>" & vbCrLf & "<td style='padding-left:8px;'>%a%</td><td style='padding-left:60px;'>%b%</td><td style='padding-left:60px;'>%c%</td>" & vbCrLf & "</tr></table>" & vbCrLf & "<table style=margin-top:10px;><tr>" & vbCrLf & "<td style='padding-left:8px;' >亲爱的 %a%(nickname):</td>" & vbCrLf & "</tr></table>"
-        ' Text colours go back to the colour used by StatusLabel1.
-        Text3.ForeColor = StatusLabel1.ForeColor
-        Text1.ForeColor = StatusLabel1.ForeColor
+        ' Text colours go back to the colour used by y1.
+        Text3.ForeColor = y1.ForeColor
+        Text1.ForeColor = y1.ForeColor
         TextBox1.Text = ""
         TitleLabel.Text = ""
         Check2.Checked = False
@@ -159,8 +159,8 @@ Partial Public Class OT邮箱
 
         Me.Text = "进度报表正在加载...基本完成后会自动关闭!"
         ProgressBar1.Visible = True
-        ValueLabel.Visible = True
-        HintLabel.Visible = True
+        L2.Visible = True
+        L3.Visible = True
         TitleLabel.Visible = False
         Button3.Visible = False
         Button4.Visible = False
@@ -184,8 +184,8 @@ Partial Public Class OT邮箱
         Label1.Visible = True
         Text1.Visible = True
         Text3.Visible = True
-        ValueLabel.Visible = False
-        HintLabel.Visible = False
+        L2.Visible = False
+        L3.Visible = False
         TitleLabel.Visible = True
         SubjectLabel.Text = "工作完成了!"
     End Sub

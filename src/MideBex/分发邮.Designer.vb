@@ -30,11 +30,11 @@ Partial Class 分发邮
     Friend WithEvents Check2 As System.Windows.Forms.CheckBox
     Friend WithEvents Check5 As System.Windows.Forms.CheckBox
     Friend WithEvents ProgressBar1 As System.Windows.Forms.ProgressBar
-    Friend WithEvents SecondLabel As System.Windows.Forms.Label
-    Friend WithEvents ThirdLabel As System.Windows.Forms.Label
-    Friend WithEvents ThirdInfoLabel As System.Windows.Forms.Label
-    Friend WithEvents SecondInfoLabel As System.Windows.Forms.Label
-    Friend WithEvents FirstInfoLabel As System.Windows.Forms.Label
+    Friend WithEvents L2 As System.Windows.Forms.Label
+    Friend WithEvents L3 As System.Windows.Forms.Label
+    Friend WithEvents y3 As System.Windows.Forms.Label
+    Friend WithEvents y2 As System.Windows.Forms.Label
+    Friend WithEvents y1 As System.Windows.Forms.Label
     Friend WithEvents ColorDialog1 As ColorDialog
     Friend WithEvents ToolTip1 As ToolTip
     Friend WithEvents ToolStripDropDownButton4 As ToolStripDropDownButton

@@ -253,9 +253,9 @@ Partial Public Class 分发邮
         Text3.Text = "请选择邮箱内容..."
         Text1.Text = "请选择邮箱主题..."
 
-        ' The prompt texts take FirstInfoLabel's colour.
-        Text3.ForeColor = FirstInfoLabel.ForeColor
-        Text1.ForeColor = FirstInfoLabel.ForeColor
+        ' The prompt texts take y1's colour.
+        Text3.ForeColor = y1.ForeColor
+        Text1.ForeColor = y1.ForeColor
 
         TextBox1.Text = ""
         FooterLabel.Text = "发件人:"
@@ -285,8 +285,8 @@ Partial Public Class 分发邮
         Height = 145
         Text = "           进度"
         ProgressBar1.Visible = True
-        SecondLabel.Visible = True
-        ThirdLabel.Visible = True
+        L2.Visible = True
+        L3.Visible = True
         FooterLabel.Visible = False
 
         Button3.Visible = False
@@ -309,8 +309,8 @@ Partial Public Class 分发邮
         Label1.Visible = True
         Text1.Visible = True
         Text3.Visible = True
-        SecondLabel.Visible = False
-        ThirdLabel.Visible = False
+        L2.Visible = False
+        L3.Visible = False
         FooterLabel.Visible = True
         L1.Text = "准备就绪"
 
