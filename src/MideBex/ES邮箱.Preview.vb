@@ -229,8 +229,7 @@ Partial Public Class ES邮箱
         On Error Resume Next
         SharedState.MailSettings.PromptText = "中的邮件正文"
         Hide()
-        ' Reopens the form stored in RecipientsForm and gives Text3 the colour of
-        ' y3.
+        ' Reopens the form stored in RecipientsForm and gives Text3 the colour of y3.
         SharedState.MailSettings.RecipientsForm.Show()
         Text3.ForeColor = y3.ForeColor
     End Sub
